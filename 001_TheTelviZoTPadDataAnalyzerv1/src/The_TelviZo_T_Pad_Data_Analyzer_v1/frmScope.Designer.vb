@@ -1,0 +1,75 @@
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
+Partial Class frmScope
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents waveformPlot3 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot4 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot5 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot6 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot7 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot8 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot9 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot10 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot11 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot12 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot13 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot14 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot15 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot16 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot17 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot18 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot19 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents waveformPlot20 As NationalInstruments.UI.WaveformPlot
+    Friend WithEvents xAxis As NationalInstruments.UI.XAxis
+    Friend WithEvents yAxis As NationalInstruments.UI.YAxis
+    Friend WithEvents toolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents waveformPlot3Button As System.Windows.Forms.Button
+    Friend WithEvents XYCursor As NationalInstruments.UI.XYCursor
+    Friend WithEvents StartCursor As NationalInstruments.UI.XYCursor
+    Friend WithEvents StopCursor As NationalInstruments.UI.XYCursor
+    Friend WithEvents ctnFlyOutMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ZoomIn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CursorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MeasureToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ZoomOutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PanToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UnPanToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ZoomAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents nobPanX As NationalInstruments.UI.WindowsForms.Knob
+    Friend WithEvents cmdResetPlot As System.Windows.Forms.Button
+    Friend WithEvents nobCursorXY As NationalInstruments.UI.WindowsForms.Knob
+    Friend WithEvents lstRTLStatistics As System.Windows.Forms.ListView
+    Friend WithEvents colAttribute As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colValue As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lblMouseStatus As System.Windows.Forms.Label
+    Friend WithEvents lblPan As System.Windows.Forms.Label
+    Friend WithEvents lblCursor As System.Windows.Forms.Label
+    Friend WithEvents cmdDebug As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ShowTooltipToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HighlightInDataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdXYCursor As System.Windows.Forms.Button
+    Friend WithEvents LabelJALROTECInputOutputLinesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LineArrangerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents swi1Min As NationalInstruments.UI.WindowsForms.Switch
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents swi5Min As NationalInstruments.UI.WindowsForms.Switch
+    Friend WithEvents swi10Min As NationalInstruments.UI.WindowsForms.Switch
+    Friend WithEvents swi15Min As NationalInstruments.UI.WindowsForms.Switch
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cmdScopeNext As System.Windows.Forms.Button
+    Friend WithEvents cmdScopePrev As System.Windows.Forms.Button
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txtNavigationFeedback As System.Windows.Forms.TextBox
+    Friend WithEvents cmdTest As System.Windows.Forms.Button
+End Class
+End Namespace

@@ -1,0 +1,17 @@
+Namespace ValvaVik
+Partial Public Class frmLineArranger
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' This runs on every close request, and e.Cancel is never set, so no close is refused.
+    ''' </summary>
+    Private Sub frmLineArranger_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+
+        ' After this call the window has no native handle, so the form's controls must not be used
+        ' again.
+        Me.DestroyHandle()
+        Me.Close()
+
+    End Sub
+End Class
+End Namespace

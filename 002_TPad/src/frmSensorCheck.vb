@@ -1,0 +1,826 @@
+Partial Public Class frmSensorCheck
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Handles key release. The released key's on-screen button goes back to the default colour,
+    ''' and the keyboard activity panel goes back to black.
+    ''' </summary>
+    Private Sub frmSensorCheck_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+
+        panKeyboardActivity.BackColor = Color.Black
+
+        ' Shows the numeric Keys value, e.g. 65 for A, so keys without a button can still be
+        ' identified.
+        lblCurrentKey.Text = CInt(e.KeyCode)
+
+        Select Case e.KeyCode
+
+            Case Keys.Left
+                Button94.BackColor = DefaultBackColor
+
+            Case Keys.Right
+                Button96.BackColor = DefaultBackColor
+
+            Case Keys.Up
+                Button93.BackColor = DefaultBackColor
+
+            Case Keys.Down
+                Button95.BackColor = DefaultBackColor
+
+            Case Keys.Enter
+                Button104.BackColor = DefaultBackColor
+
+            Case Keys.CapsLock
+                Button82.BackColor = DefaultBackColor
+
+            Case Keys.D0
+                Button37.BackColor = DefaultBackColor
+            Case Keys.D1
+                Button28.BackColor = DefaultBackColor
+            Case Keys.D2
+                Button29.BackColor = DefaultBackColor
+            Case Keys.D3
+                Button30.BackColor = DefaultBackColor
+            Case Keys.D4
+                Button31.BackColor = DefaultBackColor
+            Case Keys.D5
+                Button32.BackColor = DefaultBackColor
+            Case Keys.D6
+                Button33.BackColor = DefaultBackColor
+            Case Keys.D7
+                Button34.BackColor = DefaultBackColor
+            Case Keys.D8
+                Button35.BackColor = DefaultBackColor
+            Case Keys.D9
+                Button36.BackColor = DefaultBackColor
+
+            Case Keys.NumPad0
+                Button47.BackColor = DefaultBackColor
+            Case Keys.NumPad1
+                Button44.BackColor = DefaultBackColor
+            Case Keys.NumPad2
+                Button45.BackColor = DefaultBackColor
+            Case Keys.NumPad3
+                Button46.BackColor = DefaultBackColor
+            Case Keys.NumPad4
+                Button41.BackColor = DefaultBackColor
+            Case Keys.NumPad5
+                Button42.BackColor = DefaultBackColor
+            Case Keys.NumPad6
+                Button43.BackColor = DefaultBackColor
+            Case Keys.NumPad7
+                Button38.BackColor = DefaultBackColor
+            Case Keys.NumPad8
+                Button39.BackColor = DefaultBackColor
+            Case Keys.NumPad9
+                Button40.BackColor = DefaultBackColor
+
+            Case Keys.Q
+                Button106.BackColor = DefaultBackColor
+            Case Keys.W
+                Button2.BackColor = DefaultBackColor
+            Case Keys.E
+                Button3.BackColor = DefaultBackColor
+            Case Keys.R
+                Button4.BackColor = DefaultBackColor
+            Case Keys.T
+                Button5.BackColor = DefaultBackColor
+            Case Keys.Y
+                Button6.BackColor = DefaultBackColor
+            Case Keys.U
+                Button7.BackColor = DefaultBackColor
+            Case Keys.I
+                Button8.BackColor = DefaultBackColor
+            Case Keys.O
+                Button9.BackColor = DefaultBackColor
+            Case Keys.P
+                Button10.BackColor = DefaultBackColor
+
+            Case Keys.A
+                Button11.BackColor = DefaultBackColor
+            Case Keys.S
+                Button12.BackColor = DefaultBackColor
+            Case Keys.D
+                Button13.BackColor = DefaultBackColor
+            Case Keys.F
+                Button14.BackColor = DefaultBackColor
+            Case Keys.G
+                Button15.BackColor = DefaultBackColor
+            Case Keys.H
+                Button16.BackColor = DefaultBackColor
+            Case Keys.J
+                Button17.BackColor = DefaultBackColor
+            Case Keys.K
+                Button18.BackColor = DefaultBackColor
+            Case Keys.L
+                Button19.BackColor = DefaultBackColor
+
+            Case Keys.Z
+                Button20.BackColor = DefaultBackColor
+            Case Keys.X
+                Button21.BackColor = DefaultBackColor
+            Case Keys.C
+                Button22.BackColor = DefaultBackColor
+            Case Keys.V
+                Button23.BackColor = DefaultBackColor
+            Case Keys.B
+                Button24.BackColor = DefaultBackColor
+            Case Keys.N
+                Button25.BackColor = DefaultBackColor
+            Case Keys.M
+                Button26.BackColor = DefaultBackColor
+
+
+            Case Keys.Space
+                Button27.BackColor = DefaultBackColor
+
+            Case Keys.OemOpenBrackets
+                Button48.BackColor = DefaultBackColor
+            Case Keys.OemCloseBrackets
+                Button49.BackColor = DefaultBackColor
+            Case Keys.Back
+                Button52.BackColor = DefaultBackColor
+            Case Keys.OemMinus
+                Button50.BackColor = DefaultBackColor
+            Case Keys.Oemplus
+                Button51.BackColor = DefaultBackColor
+            Case Keys.OemSemicolon
+                Button53.BackColor = DefaultBackColor
+            Case Keys.Oemtilde
+                Button54.BackColor = DefaultBackColor
+            Case Keys.OemQuotes
+                Button55.BackColor = DefaultBackColor
+            Case Keys.Oemcomma
+                Button56.BackColor = DefaultBackColor
+            Case Keys.OemPeriod
+                Button57.BackColor = DefaultBackColor
+            Case Keys.OemQuestion
+                Button58.BackColor = DefaultBackColor
+
+            ' KeyCode does not tell left from right for Shift, Ctrl or Alt, so releasing either
+            ' side resets both buttons of the pair.
+            Case Keys.ShiftKey
+                Button59.BackColor = DefaultBackColor
+                Button83.BackColor = DefaultBackColor
+
+
+            Case Keys.Menu
+                Button60.BackColor = DefaultBackColor
+                Button86.BackColor = DefaultBackColor
+
+            Case Keys.RWin
+                Button61.BackColor = DefaultBackColor
+
+            Case Keys.Apps
+                Button62.BackColor = DefaultBackColor
+
+            Case Keys.ControlKey
+                Button63.BackColor = DefaultBackColor
+                Button84.BackColor = DefaultBackColor
+
+            Case Keys.Escape
+                Button65.BackColor = DefaultBackColor
+
+            Case Keys.F1
+                Button66.BackColor = DefaultBackColor
+            Case Keys.F2
+                Button67.BackColor = DefaultBackColor
+            Case Keys.F3
+                Button68.BackColor = DefaultBackColor
+            Case Keys.F4
+                Button69.BackColor = DefaultBackColor
+            Case Keys.F5
+                Button70.BackColor = DefaultBackColor
+            Case Keys.F6
+                Button71.BackColor = DefaultBackColor
+            Case Keys.F7
+                Button72.BackColor = DefaultBackColor
+            Case Keys.F8
+                Button73.BackColor = DefaultBackColor
+            Case Keys.F9
+                Button74.BackColor = DefaultBackColor
+            Case Keys.F10
+                Button75.BackColor = DefaultBackColor
+            Case Keys.F11
+                Button76.BackColor = DefaultBackColor
+            Case Keys.F12
+                Button77.BackColor = DefaultBackColor
+
+            Case Keys.Oem8
+                Button64.BackColor = DefaultBackColor
+
+            Case 999
+                Button81.BackColor = DefaultBackColor
+
+            ' Select Case runs only the first matching Case, and F9 is matched earlier.
+            Case Keys.F9
+                Button82.BackColor = DefaultBackColor
+
+            Case Keys.LWin
+                Button85.BackColor = DefaultBackColor
+
+            Case Keys.Scroll
+                Button79.BackColor = DefaultBackColor
+
+            Case Keys.Pause
+                Button80.BackColor = DefaultBackColor
+
+            Case Keys.Insert
+                Button87.BackColor = DefaultBackColor
+
+            Case Keys.Home
+                Button88.BackColor = DefaultBackColor
+
+            Case Keys.PageUp ' = 33
+                Button89.BackColor = DefaultBackColor
+
+            Case Keys.Decimal
+                Button103.BackColor = DefaultBackColor
+
+            Case Keys.End
+                Button91.BackColor = DefaultBackColor
+
+            Case Keys.PageDown ' = 34
+                Button92.BackColor = DefaultBackColor
+
+            Case Keys.NumLock '= 144
+                Button97.BackColor = DefaultBackColor
+
+            Case Keys.Multiply '= 106
+                Button99.BackColor = DefaultBackColor
+
+            Case Keys.Subtract '= 109
+                Button100.BackColor = DefaultBackColor
+
+            Case Keys.Add ' = 107
+                Button101.BackColor = DefaultBackColor
+
+            Case Keys.Delete '=46
+                Button90.BackColor = DefaultBackColor
+
+
+            Case Keys.OemPipe '=220
+                Button105.BackColor = DefaultBackColor
+
+            Case Else
+        End Select
+
+        ' With KeyPreview on, the form sees the key before the focused control. Handled stops the
+        ' control from also acting on the release.
+        e.Handled = True
+
+        ' Focus is put back on cmdFocus after every key, so key events keep arriving at the same
+        ' control whatever was clicked.
+        cmdFocus.Focus()
+
+    End Sub
+
+    Private Sub frmSensorCheck_Load(sender As Object, e As System.EventArgs)
+
+        ' Without KeyPreview, key events go only to the focused control, and the form's key
+        ' handlers would not fire.
+        KeyPreview = True
+        cmdFocus.Focus()
+
+        AddHandler MouseDown, AddressOf MouseDownHandling
+        ' Mouse events in Windows Forms do not bubble up to parent controls, so every child
+        ' control needs its own handler. Controls added after Load are not covered.
+        MouseDownSetting(Me)
+
+        AddHandler MouseUp, AddressOf MouseUpHandling
+        MouseUpSetting(Me)
+
+    End Sub
+
+    ''' <summary>
+    ''' Recurses through nested containers so controls inside panels and group boxes also report
+    ''' MouseDown.
+    ''' </summary>
+    Private Sub MouseDownSetting(ByVal parentCtr As Control)
+
+        Dim sControl As Control
+
+        For Each sControl In parentCtr.Controls
+            AddHandler sControl.MouseDown, AddressOf MouseDownHandling
+            MouseDownSetting(sControl)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Every press on the form or any child control counts once. The panel stays white until the
+    ''' matching MouseUp turns it black.
+    ''' </summary>
+    Private Sub MouseDownHandling(ByVal sender As Object, ByVal e As MouseEventArgs)
+
+        intMouseActivityCount = intMouseActivityCount + 1
+
+        lblMouseCount.Text = intMouseActivityCount
+        panMouseActivity.BackColor = Color.White
+
+    End Sub
+
+    Private Sub MouseUpSetting(ByVal parentCtr As Control)
+
+        Dim sControl As Control
+
+        For Each sControl In parentCtr.Controls
+            AddHandler sControl.MouseUp, AddressOf MouseUpHandling
+            MouseUpSetting(sControl)
+        Next
+    End Sub
+
+    Private Sub MouseUpHandling(ByVal sender As Object, ByVal e As MouseEventArgs)
+
+        panMouseActivity.BackColor = Color.Black
+
+    End Sub
+
+    ''' <summary>
+    ''' Each tick flips the block, so one full on/off cycle takes two intervals. For example,
+    ''' Interval 500 gives a 1 s period, i.e. 1 Hz.
+    ''' </summary>
+    Private Sub tmrOptoTest_Tick(sender As Object, e As System.EventArgs) Handles tmrOptoTest.Tick
+
+        If panOpto.BackColor = Color.Black Then
+            panOpto.BackColor = Color.White
+        Else
+            panOpto.BackColor = Color.Black
+        End If
+
+    End Sub
+
+    Private Sub MSToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles MSToolStripMenuItem.Click
+
+        ' The Windows Forms timer ticks on the UI message loop, so very short intervals such as 5
+        ' or 10 ms are limited by system timer resolution and UI load.
+        tmrOptoTest.Interval = 5
+        tmrOptoTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem.Click
+
+        tmrOptoTest.Interval = 10
+        tmrOptoTest.Enabled = True
+
+    End Sub
+
+    Private Sub StopToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles StopToolStripMenuItem.Click
+
+        tmrOptoTest.Enabled = False
+        ' Forces black so stopping mid-cycle never leaves the block lit.
+        panOpto.BackColor = Color.Black
+
+    End Sub
+
+    Private Sub HideWhiteBlockToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles HideWhiteBlockToolStripMenuItem.Click
+
+        panOpto.BackColor = Color.Black
+
+    End Sub
+
+    Private Sub ShowWhiteBlockToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles ShowWhiteBlockToolStripMenuItem.Click
+
+        panOpto.BackColor = Color.White
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem1_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem1.Click
+
+        tmrOptoTest.Interval = 25
+        tmrOptoTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem2_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem2.Click
+
+        tmrOptoTest.Interval = 50
+        tmrOptoTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem3_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem3.Click
+
+        tmrOptoTest.Interval = 100
+        tmrOptoTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem4_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem4.Click
+
+        tmrOptoTest.Interval = 250
+        tmrOptoTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem5_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem5.Click
+
+        tmrOptoTest.Interval = 500
+        tmrOptoTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem6_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem6.Click
+
+        tmrOptoTest.Interval = 1000
+        tmrOptoTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem7_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem7.Click
+
+        tmrOptoTest.Interval = 2500
+        tmrOptoTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem8_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem8.Click
+
+        ' Image and Tag are reset before enabling, so every run starts on image 1 and the tick's
+        ' Tag test begins from a known value.
+        tmrBitmapTest.Interval = 5
+
+        picStimulus.Image = picImage1.Image
+        picStimulus.Tag = "1"
+        picStimulus.Visible = True
+        tmrBitmapTest.Enabled = True
+
+    End Sub
+
+    Private Sub StopToolStripMenuItem1_Click(sender As Object, e As System.EventArgs) Handles StopToolStripMenuItem1.Click
+
+        tmrBitmapTest.Enabled = False
+        ' Hides the picture. The stop-all-visuals item instead clears the picture and leaves it
+        ' visible.
+        picStimulus.Visible = False
+
+    End Sub
+
+    ''' <summary>
+    ''' Tag "1" or "2" records which image is showing. Each tick swaps to the other, so each image
+    ''' shows for one interval.
+    ''' </summary>
+    Private Sub tmrBitmapTest_Tick(sender As Object, e As System.EventArgs) Handles tmrBitmapTest.Tick
+
+        If picStimulus.Tag = "1" Then
+            picStimulus.Image = picImage2.Image
+            picStimulus.Tag = "2"
+        Else
+            picStimulus.Image = picImage1.Image
+            picStimulus.Tag = "1"
+        End If
+
+    End Sub
+
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As System.EventArgs) Handles ToolStripMenuItem1.Click
+
+        tmrBitmapTest.Interval = 10
+
+        picStimulus.Image = picImage1.Image
+        picStimulus.Tag = "1"
+        picStimulus.Visible = True
+        tmrBitmapTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem9_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem9.Click
+
+        tmrBitmapTest.Interval = 25
+
+        picStimulus.Image = picImage1.Image
+        picStimulus.Tag = "1"
+
+        picStimulus.Visible = True
+        tmrBitmapTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem10_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem10.Click
+
+        tmrBitmapTest.Interval = 50
+
+        picStimulus.Image = picImage1.Image
+        picStimulus.Tag = "1"
+
+        picStimulus.Visible = True
+        tmrBitmapTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem11_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem11.Click
+
+        tmrBitmapTest.Interval = 100
+
+        picStimulus.Image = picImage1.Image
+        picStimulus.Tag = "1"
+
+        picStimulus.Visible = True
+        tmrBitmapTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem12_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem12.Click
+
+        tmrBitmapTest.Interval = 250
+
+        picStimulus.Image = picImage1.Image
+        picStimulus.Tag = "1"
+
+        picStimulus.Visible = True
+        tmrBitmapTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem13_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem13.Click
+
+        tmrBitmapTest.Interval = 500
+
+        picStimulus.Image = picImage1.Image
+        picStimulus.Tag = "1"
+
+        picStimulus.Visible = True
+        tmrBitmapTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem14_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem14.Click
+
+        tmrBitmapTest.Interval = 1000
+
+        picStimulus.Image = picImage1.Image
+        picStimulus.Tag = "1"
+
+        picStimulus.Visible = True
+        tmrBitmapTest.Enabled = True
+
+    End Sub
+
+    Private Sub MSOnOffToolStripMenuItem15_Click(sender As Object, e As System.EventArgs) Handles MSOnOffToolStripMenuItem15.Click
+
+        tmrBitmapTest.Interval = 2500
+
+        picStimulus.Image = picImage1.Image
+        picStimulus.Tag = "1"
+
+        picStimulus.Visible = True
+        tmrBitmapTest.Enabled = True
+
+    End Sub
+
+    Private Sub Play500mSStereoToneToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+
+        ' WaitToComplete blocks the UI thread until the sound ends. Key, mouse and timer events
+        ' queue up meanwhile.
+        My.Computer.Audio.Play(Application.StartupPath & "\System\250ms.wav", AudioPlayMode.WaitToComplete)
+
+    End Sub
+
+    Private Sub StopAllTonesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+
+        tmrAudio.Enabled = False
+        tmrAudioPingPong.Enabled = False
+        ' tmrCrossModal also drives the stimulus images, so stopping tones here freezes the
+        ' picture on whichever image was last shown.
+        tmrCrossModal.Enabled = False
+
+        My.Computer.Audio.Stop()
+
+        panLeftSpeaker.BackColor = Color.Black
+        panRightSpeaker.BackColor = Color.Black
+
+    End Sub
+
+    Private Sub PlayLeftChannel500mSToneToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+
+        ' The current sound is stopped before the one-channel tone starts.
+        My.Computer.Audio.Stop()
+        My.Computer.Audio.Play(Application.StartupPath & "\System\L250ms.wav", AudioPlayMode.Background)
+
+    End Sub
+
+    Private Sub PlayRightChannel500mSToneToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+
+        My.Computer.Audio.Stop()
+        My.Computer.Audio.Play(Application.StartupPath & "\System\R250ms.wav", AudioPlayMode.Background)
+
+    End Sub
+
+    Private Sub Play500mSToneEvery1000mSToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+
+        ' "On" makes the first tick play the tone and light the panels.
+        panLeftSpeaker.Tag = "On"
+
+        tmrAudio.Interval = 500
+        tmrAudio.Enabled = True
+
+    End Sub
+
+    ''' <summary>
+    ''' The tone starts only on every other tick. With Interval 500 a tone starts every 1000 ms, and
+    ''' both speaker panels stay white for 500 ms of each cycle.
+    ''' </summary>
+    Private Sub tmrAudio_Tick(sender As Object, e As System.EventArgs)
+
+        ' panLeftSpeaker.Tag is shared state for tmrAudio ("On"/"Off") and for the ping-pong and
+        ' cross-modal timers ("L"/"R"). Starting one mode rewrites the flag the others read.
+        If panLeftSpeaker.Tag = "On" Then
+            panLeftSpeaker.Tag = "Off"
+            panLeftSpeaker.BackColor = Color.White
+            panRightSpeaker.BackColor = Color.White
+            My.Computer.Audio.Play(Application.StartupPath & "\System\250ms.wav", AudioPlayMode.Background)
+        Else
+            panLeftSpeaker.Tag = "On"
+            panLeftSpeaker.BackColor = Color.Black
+            panRightSpeaker.BackColor = Color.Black
+        End If
+
+    End Sub
+
+    Private Sub PingPongLeftRightChannelsEvey1000mSToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+
+        ' Starting at "L" makes the first tick play the left channel.
+        panLeftSpeaker.Tag = "L"
+
+        tmrAudioPingPong.Interval = 500
+        tmrAudioPingPong.Enabled = True
+
+    End Sub
+
+    ''' <summary>
+    ''' Tag names the side to play next. Each tick plays that side, lights its panel and flips Tag.
+    ''' With Interval 500 each side sounds once every 1000 ms.
+    ''' </summary>
+    Private Sub tmrAudioPingPong_Tick(sender As Object, e As System.EventArgs)
+
+        If panLeftSpeaker.Tag = "R" Then
+            panLeftSpeaker.Tag = "L"
+            panLeftSpeaker.BackColor = Color.Black
+            panRightSpeaker.BackColor = Color.White
+            My.Computer.Audio.Play(Application.StartupPath & "\System\R250ms.wav", AudioPlayMode.Background)
+        Else
+            panLeftSpeaker.Tag = "R"
+            panLeftSpeaker.BackColor = Color.White
+            panRightSpeaker.BackColor = Color.Black
+            My.Computer.Audio.Play(Application.StartupPath & "\System\L250ms.wav", AudioPlayMode.Background)
+        End If
+
+    End Sub
+
+    Private Sub CloseToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles CloseToolStripMenuItem.Click
+
+        Me.DestroyHandle()
+        Me.Close()
+
+    End Sub
+
+    Private Sub ResetCountersToolStripMenuItem_Click(sender As Object, e As System.EventArgs)
+
+        lblKeyboardCount.Text = "0"
+        lblMouseCount.Text = "0"
+
+    End Sub
+
+    Private Sub StopAllVisualsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+
+        tmrOptoTest.Enabled = False
+        ' This stops cross-modal ticks but not the sound already playing, so its current tone runs
+        ' to the end.
+        tmrCrossModal.Enabled = False
+        tmrBitmapTest.Enabled = False
+
+        panOpto.BackColor = Color.Black
+        ' The picture is cleared but left visible, while the bitmap Stop item hides it instead.
+        picStimulus.Image = Nothing
+        picStimulus.Visible = True
+
+    End Sub
+
+    Private Sub CustomTimingToolStripMenuItem3_Click(sender As System.Object, e As System.EventArgs)
+
+        Dim Ans As Integer
+
+        ' InputBox returns text, and converting it to Integer throws on empty input (which Cancel
+        ' gives) or on non-numeric input, before any timer is touched.
+        Ans = InputBox("Enter duty cycle in milliseconds.", "Delay")
+
+        panLeftSpeaker.Tag = "L"
+
+        tmrAudioPingPong.Interval = Ans
+        tmrAudioPingPong.Enabled = True
+
+
+    End Sub
+
+    Private Sub CustomTimingToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs)
+
+        Dim Ans As Integer
+
+        ' The text-to-Integer conversion throws on empty or non-numeric input, the same as the
+        ' other custom-timing prompts.
+        Ans = InputBox("Enter duty cycle in milliseconds.", "Delay")
+
+        panLeftSpeaker.Tag = "On"
+
+        ' Zero or negative input falls back to 1000 ms, because Timer.Interval does not accept
+        ' values below 1.
+        If Ans > 0 Then
+            tmrAudio.Interval = Ans
+        Else
+            tmrAudio.Interval = 1000
+        End If
+        tmrAudio.Enabled = True
+
+    End Sub
+
+    Private Sub MSToolStripMenuItem1_Click(sender As Object, e As System.EventArgs)
+
+        tmrCrossModal.Interval = 1000
+
+        picStimulus.Image = picImage1.Image
+        picStimulus.Tag = "1"
+
+
+        ' The left tone and image 1 are issued right away, and Tag "R" makes the first tick switch
+        ' to image 2 and the right tone. Changing this start state would desynchronise the
+        ' pairing.
+        panLeftSpeaker.Tag = "R"
+        picStimulus.Visible = True
+
+        panLeftSpeaker.BackColor = Color.White
+        My.Computer.Audio.Play(Application.StartupPath & "\System\L250ms.wav", AudioPlayMode.Background)
+
+        tmrCrossModal.Enabled = True
+
+    End Sub
+
+    ''' <summary>
+    ''' Image 1 always goes with the left tone and image 2 with the right tone. The side is tracked
+    ''' in panLeftSpeaker.Tag only. With Interval 1000, each side recurs every 2000 ms.
+    ''' </summary>
+    Private Sub tmrCrossModal_Tick(sender As Object, e As System.EventArgs)
+
+        If panLeftSpeaker.Tag = "R" Then
+
+            picStimulus.Image = picImage2.Image
+            panLeftSpeaker.Tag = "L"
+            panLeftSpeaker.BackColor = Color.Black
+            panRightSpeaker.BackColor = Color.White
+            My.Computer.Audio.Play(Application.StartupPath & "\System\R250ms.wav", AudioPlayMode.Background)
+
+        Else
+            picStimulus.Image = picImage1.Image
+            panLeftSpeaker.Tag = "R"
+            panLeftSpeaker.BackColor = Color.White
+            panRightSpeaker.BackColor = Color.Black
+            My.Computer.Audio.Play(Application.StartupPath & "\System\L250ms.wav", AudioPlayMode.Background)
+
+        End If
+
+    End Sub
+
+    Private Sub CustomTimingToolStripMenuItem4_Click(sender As System.Object, e As System.EventArgs)
+
+        Dim Ans As Integer
+
+        ' The entered value goes straight to Interval. Empty or non-numeric text fails the Integer
+        ' conversion first.
+        Ans = InputBox("Enter duty cycle in milliseconds.", "Delay")
+
+        tmrCrossModal.Interval = Ans
+
+        picStimulus.Image = picImage1.Image
+        picStimulus.Tag = "1"
+
+        ' Same start state as the fixed 1000 ms cross-modal mode: left and image 1 now, right and
+        ' image 2 on the first tick.
+        panLeftSpeaker.Tag = "R"
+        picStimulus.Visible = True
+
+        panLeftSpeaker.BackColor = Color.White
+        My.Computer.Audio.Play(Application.StartupPath & "\System\L250ms.wav", AudioPlayMode.Background)
+
+        tmrCrossModal.Enabled = True
+
+    End Sub
+
+    Private Sub StopToolStripMenuItem2_Click(sender As Object, e As System.EventArgs)
+
+        tmrCrossModal.Enabled = False
+        My.Computer.Audio.Stop()
+
+        panOpto.BackColor = Color.Black
+        ' The image is cleared and the box left visible, and both speaker panels are reset to
+        ' black.
+        picStimulus.Image = Nothing
+        picStimulus.Visible = True
+
+        panLeftSpeaker.BackColor = Color.Black
+        panRightSpeaker.BackColor = Color.Black
+
+    End Sub
+
+    Private Sub frmSensorCheck_MouseDown(sender As Object, e As MouseEventArgs)
+
+    End Sub
+
+End Class
