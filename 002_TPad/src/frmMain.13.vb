@@ -279,7 +279,7 @@ Partial Public Class frmMain
     ''' Checking mode 4 clears outputs, saves any running recording, enables the TTL output boxes
     ''' and sends "X" then "MOD4". Unchecking returns to mode 0 and sends "DUMP".
     ''' </summary>
-    Private Sub chkMode4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkMode4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMode4.Click
 
 
         If booCOMPortOrJALROTECConnected = True Then

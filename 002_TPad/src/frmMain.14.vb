@@ -7,7 +7,7 @@ Partial Public Class frmMain
     ''' This forces the form and the device into mode 0, requests a data dump, converts the lines
     ''' held in strGetSettings, and writes the file in section order.
     ''' </summary>
-    Private Sub cmdSaveRTLFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdSaveRTLFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveRTLFile.Click
         cmdResetMode4Timer.Enabled = False
         cmdUploadAgain.Enabled = True
 
@@ -285,7 +285,7 @@ Partial Public Class frmMain
     ''' This repeats the dump request without saving. Unlike the save path, it sends a single X
     ''' before DUMP.
     ''' </summary>
-    Private Sub cmdUploadAgain_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdUploadAgain_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUploadAgain.Click
 
         WriteCOM("X" & vbCrLf)
         Wait(250)
@@ -310,7 +310,7 @@ Partial Public Class frmMain
     ''' Each tick inverts the LED of every checked mode from 4 to 6, so the active mode blinks. LEDs
     ''' of unchecked modes keep whatever value they have.
     ''' </summary>
-    Private Sub tmrFlashLED_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tmrFlashLED_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrFlashLED.Tick
 
         If chkMode4.CheckState = CheckState.Checked Then
             If ledMode4Active.Value = True Then
@@ -342,7 +342,7 @@ Partial Public Class frmMain
     ''' Nothing happens unless booCOMPortOrJALROTECConnected is set. The checkbox can then show a
     ''' state the device never received.
     ''' </summary>
-    Private Sub chkMode5_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkMode5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkMode5.Click
         If booCOMPortOrJALROTECConnected Then
 
             ClearCOMPort()
@@ -476,13 +476,13 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub cmdResetMode5Timer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdResetMode5Timer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdResetMode5Timer.Click
         'reset the timer.
         WriteCOM("R")
         lblmSTimer.Text = 0
     End Sub
 
-    Private Sub cmdReadTimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdReadTimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReadTimer.Click
 
         ' T is also sent without a line ending. The tag is set first so it is already in place
         ' when the reply arrives.
@@ -490,7 +490,7 @@ Partial Public Class frmMain
         WriteCOM("T")
     End Sub
 
-    Private Sub ShowCurrentModeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowCurrentModeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowCurrentModeToolStripMenuItem.Click
         ' Both buffers are emptied so the reply to Z starts from a clean buffer.
         strGetSettings = ""
         strBuffer = ""
@@ -500,7 +500,7 @@ Partial Public Class frmMain
     End Sub
 
 
-    Private Sub ToolStripButtonShowCurrentMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonShowCurrentMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonShowCurrentMode.Click
         strGetSettings = ""
         strBuffer = ""
         strLastCommandSent = "Z"

@@ -147,7 +147,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Clipboard.SetText throws on an empty string, so copying is skipped when there is no text.
     ''' </summary>
-    Private Sub cmdCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCopy.Click
         If rtbReceive.Text.Length > 0 Then
             Clipboard.SetText(rtbReceive.Text)
         End If
@@ -208,7 +208,7 @@ Partial Public Class frmMain
         CheckManualOutput(13)
     End Sub
 
-    Private Sub cmdCopySend_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdCopySend_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCopySend.Click
         If txtSend.Text.Length > 0 Then
             Clipboard.SetText(txtSend.Text)
         End If
@@ -218,7 +218,7 @@ Partial Public Class frmMain
     ''' Forces mode 3 before opening the dialog. ShowDialog blocks until frmAutoExpGen closes, and
     ''' the button stays red after it closes.
     ''' </summary>
-    Private Sub ToolStripButtonAuto_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonAuto_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButtonAuto.Click
         If Module1.booCOMPortOrJALROTECConnected Then
             ToolStripButtonAuto.BackColor = Color.Red
             chkMode0.Checked = False

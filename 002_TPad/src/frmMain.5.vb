@@ -759,6 +759,8 @@ Partial Public Class frmMain
 
             'Set COM Port as connected control flag.
             booCOMPortOrJALROTECConnected = True
+            ' Recordings of this T-Pad carry the 20 raw lines that the Data Analyzer reads in this mode.
+            strJALROTECMode = "BBTKv2PRO"
 
             'Enable interface.
             Enable_Interface()

@@ -22,7 +22,7 @@ Partial Public Class frmMain
         Dim intPosEnd As Integer
 
         '-- Only process if we have a COM or Bluetooth Link                
-        If booCOMPortOrBBTKConnected = False Then Exit Sub
+        If booCOMPortOrJALROTECConnected = False Then Exit Sub
 
         '-- Clear any data in the serial port before sending command
         ClearCOMPort()
@@ -175,7 +175,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub chkMode3_Click(sender As System.Object, e As System.EventArgs) Handles chkMode3.Click
         '-- Only process if we have a COM or Bluetooth Link                
-        If booCOMPortOrBBTKConnected = False Then Exit Sub
+        If booCOMPortOrJALROTECConnected = False Then Exit Sub
 
         '-- Clear any data in the serial port before sending command
         ClearCOMPort()
@@ -340,7 +340,7 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub AutoCheckMode3RecordExpGenData()
         '-- Only process if we have a COM or Bluetooth Link                
-        If booCOMPortOrBBTKConnected = False Then Exit Sub
+        If booCOMPortOrJALROTECConnected = False Then Exit Sub
 
         '-- Clear any data in the serial port before sending command
         ClearCOMPort()
@@ -534,7 +534,7 @@ Partial Public Class frmMain
         booAutoSettingOptos = True
 
         '-- Only process if we have a COM or Bluetooth Link                
-        If booCOMPortOrBBTKConnected = False Then Exit Sub
+        If booCOMPortOrJALROTECConnected = False Then Exit Sub
 
         '-- Disable the normal modes
         chkMode1.Checked = False

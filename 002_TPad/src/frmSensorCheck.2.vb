@@ -23,7 +23,7 @@ Partial Public Class frmSensorCheck
 
     End Sub
 
-    Private Sub cmdFocus_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub cmdFocus_KeyDown(sender As Object, e As KeyEventArgs) Handles cmdFocus.KeyDown
         ' Only the four arrow keys light a button. Other keys are ignored.
         Select Case e.KeyCode
             Case Keys.Left
@@ -60,7 +60,7 @@ Partial Public Class frmSensorCheck
         tmrOptoTest.Enabled = True
     End Sub
 
-    Private Sub LargeWhiteBlockToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub LargeWhiteBlockToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LargeWhiteBlockToolStripMenuItem.Click
         ' Both sizes share nearly one centre. For example, the small square is at 606+72=678,
         ' 163+72=235 and the large block is at 415+262=677, 76+162=238.
         If LargeWhiteBlockToolStripMenuItem.CheckState = CheckState.Checked Then

@@ -1,11 +1,13 @@
 Partial Public Class frmSensorCheck
     Inherits System.Windows.Forms.Form
 
+    Dim intMouseActivityCount As Integer = 0
+
     ''' <summary>
     ''' Handles key release. The released key's on-screen button goes back to the default colour,
     ''' and the keyboard activity panel goes back to black.
     ''' </summary>
-    Private Sub frmSensorCheck_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmSensorCheck_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
 
         panKeyboardActivity.BackColor = Color.Black
 
@@ -275,7 +277,7 @@ Partial Public Class frmSensorCheck
 
     End Sub
 
-    Private Sub frmSensorCheck_Load(sender As Object, e As System.EventArgs)
+    Private Sub frmSensorCheck_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
         ' Without KeyPreview, key events go only to the focused control, and the form's key
         ' handlers would not fire.
@@ -567,7 +569,7 @@ Partial Public Class frmSensorCheck
 
     End Sub
 
-    Private Sub Play500mSStereoToneToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Play500mSStereoToneToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles Play500mSStereoToneToolStripMenuItem.Click
 
         ' WaitToComplete blocks the UI thread until the sound ends. Key, mouse and timer events
         ' queue up meanwhile.
@@ -575,7 +577,7 @@ Partial Public Class frmSensorCheck
 
     End Sub
 
-    Private Sub StopAllTonesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub StopAllTonesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles StopAllTonesToolStripMenuItem.Click
 
         tmrAudio.Enabled = False
         tmrAudioPingPong.Enabled = False
@@ -590,7 +592,7 @@ Partial Public Class frmSensorCheck
 
     End Sub
 
-    Private Sub PlayLeftChannel500mSToneToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub PlayLeftChannel500mSToneToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles PlayLeftChannel500mSToneToolStripMenuItem.Click
 
         ' The current sound is stopped before the one-channel tone starts.
         My.Computer.Audio.Stop()
@@ -598,14 +600,14 @@ Partial Public Class frmSensorCheck
 
     End Sub
 
-    Private Sub PlayRightChannel500mSToneToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub PlayRightChannel500mSToneToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles PlayRightChannel500mSToneToolStripMenuItem.Click
 
         My.Computer.Audio.Stop()
         My.Computer.Audio.Play(Application.StartupPath & "\System\R250ms.wav", AudioPlayMode.Background)
 
     End Sub
 
-    Private Sub Play500mSToneEvery1000mSToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Play500mSToneEvery1000mSToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles Play500mSToneEvery1000mSToolStripMenuItem.Click
 
         ' "On" makes the first tick play the tone and light the panels.
         panLeftSpeaker.Tag = "On"
@@ -619,7 +621,7 @@ Partial Public Class frmSensorCheck
     ''' The tone starts only on every other tick. With Interval 500 a tone starts every 1000 ms, and
     ''' both speaker panels stay white for 500 ms of each cycle.
     ''' </summary>
-    Private Sub tmrAudio_Tick(sender As Object, e As System.EventArgs)
+    Private Sub tmrAudio_Tick(sender As Object, e As System.EventArgs) Handles tmrAudio.Tick
 
         ' panLeftSpeaker.Tag is shared state for tmrAudio ("On"/"Off") and for the ping-pong and
         ' cross-modal timers ("L"/"R"). Starting one mode rewrites the flag the others read.
@@ -636,7 +638,7 @@ Partial Public Class frmSensorCheck
 
     End Sub
 
-    Private Sub PingPongLeftRightChannelsEvey1000mSToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub PingPongLeftRightChannelsEvey1000mSToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles PingPongLeftRightChannelsEvey1000mSToolStripMenuItem.Click
 
         ' Starting at "L" makes the first tick play the left channel.
         panLeftSpeaker.Tag = "L"
@@ -650,7 +652,7 @@ Partial Public Class frmSensorCheck
     ''' Tag names the side to play next. Each tick plays that side, lights its panel and flips Tag.
     ''' With Interval 500 each side sounds once every 1000 ms.
     ''' </summary>
-    Private Sub tmrAudioPingPong_Tick(sender As Object, e As System.EventArgs)
+    Private Sub tmrAudioPingPong_Tick(sender As Object, e As System.EventArgs) Handles tmrAudioPingPong.Tick
 
         If panLeftSpeaker.Tag = "R" Then
             panLeftSpeaker.Tag = "L"
@@ -673,14 +675,14 @@ Partial Public Class frmSensorCheck
 
     End Sub
 
-    Private Sub ResetCountersToolStripMenuItem_Click(sender As Object, e As System.EventArgs)
+    Private Sub ResetCountersToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles ResetCountersToolStripMenuItem.Click
 
         lblKeyboardCount.Text = "0"
         lblMouseCount.Text = "0"
 
     End Sub
 
-    Private Sub StopAllVisualsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub StopAllVisualsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles StopAllVisualsToolStripMenuItem.Click
 
         tmrOptoTest.Enabled = False
         ' This stops cross-modal ticks but not the sound already playing, so its current tone runs
@@ -695,7 +697,7 @@ Partial Public Class frmSensorCheck
 
     End Sub
 
-    Private Sub CustomTimingToolStripMenuItem3_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub CustomTimingToolStripMenuItem3_Click(sender As System.Object, e As System.EventArgs) Handles CustomTimingToolStripMenuItem3.Click
 
         Dim Ans As Integer
 
@@ -711,7 +713,7 @@ Partial Public Class frmSensorCheck
 
     End Sub
 
-    Private Sub CustomTimingToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub CustomTimingToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs) Handles CustomTimingToolStripMenuItem2.Click
 
         Dim Ans As Integer
 
@@ -732,7 +734,7 @@ Partial Public Class frmSensorCheck
 
     End Sub
 
-    Private Sub MSToolStripMenuItem1_Click(sender As Object, e As System.EventArgs)
+    Private Sub MSToolStripMenuItem1_Click(sender As Object, e As System.EventArgs) Handles MSToolStripMenuItem1.Click
 
         tmrCrossModal.Interval = 1000
 
@@ -757,7 +759,7 @@ Partial Public Class frmSensorCheck
     ''' Image 1 always goes with the left tone and image 2 with the right tone. The side is tracked
     ''' in panLeftSpeaker.Tag only. With Interval 1000, each side recurs every 2000 ms.
     ''' </summary>
-    Private Sub tmrCrossModal_Tick(sender As Object, e As System.EventArgs)
+    Private Sub tmrCrossModal_Tick(sender As Object, e As System.EventArgs) Handles tmrCrossModal.Tick
 
         If panLeftSpeaker.Tag = "R" Then
 
@@ -778,7 +780,7 @@ Partial Public Class frmSensorCheck
 
     End Sub
 
-    Private Sub CustomTimingToolStripMenuItem4_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub CustomTimingToolStripMenuItem4_Click(sender As System.Object, e As System.EventArgs) Handles CustomTimingToolStripMenuItem4.Click
 
         Dim Ans As Integer
 
@@ -803,7 +805,7 @@ Partial Public Class frmSensorCheck
 
     End Sub
 
-    Private Sub StopToolStripMenuItem2_Click(sender As Object, e As System.EventArgs)
+    Private Sub StopToolStripMenuItem2_Click(sender As Object, e As System.EventArgs) Handles StopToolStripMenuItem2.Click
 
         tmrCrossModal.Enabled = False
         My.Computer.Audio.Stop()

@@ -69,6 +69,7 @@ Module Module1
     Public lngProgressOutOf As Long
     Public booFirstRun As Boolean = True
     Public intPCDate As Integer
+    Public strFirmwareVersion As String = "N/A"
     Public booAutomaticUpdateCheck As Boolean
     Public strRTLFilename As String
     Public strShortRTLFilename As String

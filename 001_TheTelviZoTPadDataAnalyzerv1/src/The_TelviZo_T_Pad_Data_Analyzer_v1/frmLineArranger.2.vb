@@ -20,27 +20,6 @@ Partial Public Class frmLineArranger
     ''' </summary>
     Dim intPlotLineMin As Integer
     Dim intPlotLineMax As Integer
-    Friend WithEvents cboCustomDiv19 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv18 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv17 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv16 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv15 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv14 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv13 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv12 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv11 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv9 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv8 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv7 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv6 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv5 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv4 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv3 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv2 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv1 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboCustomDiv0 As System.Windows.Forms.ComboBox
-    Friend WithEvents YAxis1 As NationalInstruments.UI.YAxis
-    Friend WithEvents cboCustomDiv10 As System.Windows.Forms.ComboBox
 
     Public Sub CheckLineLabelColour()
         ' Colouring is decided by strInterfaceType, while WhatToPlot picks columns by

@@ -7,27 +7,6 @@ Partial Public Class frmLineArranger
     ''' </summary>
     Dim intXYDataCounter As Integer
 
-    Friend WithEvents ScatterPlot1 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot2 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot3 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot4 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot5 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot6 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot7 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot8 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot9 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot10 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot11 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot12 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot13 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot14 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot15 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot16 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot17 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot18 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot19 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents ScatterPlot20 As NationalInstruments.UI.ScatterPlot
-    Friend WithEvents tmrScopePreview As System.Windows.Forms.Timer
 
     Private Sub ScopePlot()
 

@@ -75,7 +75,7 @@ Partial Public Class frmMain
             strInterfaceType = strJALROTECMode
 
             ' Show interfaces for JALROTEC type
-            frmRawData.Show_Interface_For_JALROTEC_Type()
+            frmRawData.Show_Interface_For_BBTK_Type()
 
             ' Clear raw data spreadsheet 
             frmRawData.fpRawData.Sheets(0).RowCount = 1
@@ -161,7 +161,7 @@ Partial Public Class frmMain
         If strLastIterfaceType <> strJALROTECMode Then
 
             ' Show interfaces for JALROTEC type
-            frmRawData.Show_Interface_For_JALROTEC_Type()
+            frmRawData.Show_Interface_For_BBTK_Type()
 
             ' Prepare analysis spreadsheet 
             frmAnalysis.Prepare_Analysis_Spreadsheet()

@@ -64,9 +64,9 @@ Partial Class frmMain
         Me.EventGenerationPulseTrainEGPTToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DigitalStimulusResponseEchoDSREToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator11 = New System.Windows.Forms.ToolStripSeparator()
-        Me.LabelBBTKInputOutputLinesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.LabelJALROTECInputOutputLinesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator34 = New System.Windows.Forms.ToolStripSeparator()
-        Me.BBTKEliteExtensionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.JALROTECEliteExtensionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DigitalStimulusCaptureDSCToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.EliteEventGenerationEGToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EliteDigitalStimulusCaptureAndResponseDSCARToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -101,8 +101,8 @@ Partial Class frmMain
         Me.BothMicsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TestVisualStimulusRTToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator21 = New System.Windows.Forms.ToolStripSeparator()
-        Me.FormatBBTKMemoryToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.BBTKMemoryDiagnosticCheckToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FormatJALROTECMemoryToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.JALROTECMemoryDiagnosticCheckToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FlushUSBBufferToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.CheckSerialSpeedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ResetARMToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -578,7 +578,7 @@ Partial Class frmMain
         '
         'SelfValidateToolStripMenuItem
         '
-        Me.SelfValidateToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DigitalStimulusCaptureDSCToolStripMenuItem, Me.EventGenerationEGToolStripMenuItem, Me.DigitalStimulusCaptureAndResponseDSCARToolStripMenuItem, Me.ToolStripSeparator32, Me.EventGenerationPulseTrainEGPTToolStripMenuItem, Me.DigitalStimulusResponseEchoDSREToolStripMenuItem, Me.ToolStripSeparator11, Me.LabelBBTKInputOutputLinesToolStripMenuItem, Me.ToolStripSeparator34, Me.BBTKEliteExtensionsToolStripMenuItem})
+        Me.SelfValidateToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DigitalStimulusCaptureDSCToolStripMenuItem, Me.EventGenerationEGToolStripMenuItem, Me.DigitalStimulusCaptureAndResponseDSCARToolStripMenuItem, Me.ToolStripSeparator32, Me.EventGenerationPulseTrainEGPTToolStripMenuItem, Me.DigitalStimulusResponseEchoDSREToolStripMenuItem, Me.ToolStripSeparator11, Me.LabelJALROTECInputOutputLinesToolStripMenuItem, Me.ToolStripSeparator34, Me.JALROTECEliteExtensionsToolStripMenuItem})
         Me.SelfValidateToolStripMenuItem.Name = "SelfValidateToolStripMenuItem"
         Me.SelfValidateToolStripMenuItem.Size = New System.Drawing.Size(84, 20)
         Me.SelfValidateToolStripMenuItem.Text = "Self-Validate"
@@ -639,28 +639,28 @@ Partial Class frmMain
         Me.ToolStripSeparator11.Name = "ToolStripSeparator11"
         Me.ToolStripSeparator11.Size = New System.Drawing.Size(360, 6)
         '
-        'LabelBBTKInputOutputLinesToolStripMenuItem
+        'LabelJALROTECInputOutputLinesToolStripMenuItem
         '
-        Me.LabelBBTKInputOutputLinesToolStripMenuItem.Image = CType(resources.GetObject("LabelBBTKInputOutputLinesToolStripMenuItem.Image"), System.Drawing.Image)
-        Me.LabelBBTKInputOutputLinesToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.LabelBBTKInputOutputLinesToolStripMenuItem.Name = "LabelBBTKInputOutputLinesToolStripMenuItem"
-        Me.LabelBBTKInputOutputLinesToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.L), System.Windows.Forms.Keys)
-        Me.LabelBBTKInputOutputLinesToolStripMenuItem.Size = New System.Drawing.Size(363, 38)
-        Me.LabelBBTKInputOutputLinesToolStripMenuItem.Text = "Label BBTK Input/Output Lines"
+        Me.LabelJALROTECInputOutputLinesToolStripMenuItem.Image = CType(resources.GetObject("LabelJALROTECInputOutputLinesToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.LabelJALROTECInputOutputLinesToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.LabelJALROTECInputOutputLinesToolStripMenuItem.Name = "LabelJALROTECInputOutputLinesToolStripMenuItem"
+        Me.LabelJALROTECInputOutputLinesToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.L), System.Windows.Forms.Keys)
+        Me.LabelJALROTECInputOutputLinesToolStripMenuItem.Size = New System.Drawing.Size(363, 38)
+        Me.LabelJALROTECInputOutputLinesToolStripMenuItem.Text = "Label BBTK Input/Output Lines"
         '
         'ToolStripSeparator34
         '
         Me.ToolStripSeparator34.Name = "ToolStripSeparator34"
         Me.ToolStripSeparator34.Size = New System.Drawing.Size(360, 6)
         '
-        'BBTKEliteExtensionsToolStripMenuItem
+        'JALROTECEliteExtensionsToolStripMenuItem
         '
-        Me.BBTKEliteExtensionsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DigitalStimulusCaptureDSCToolStripMenuItem1, Me.EliteEventGenerationEGToolStripMenuItem, Me.EliteDigitalStimulusCaptureAndResponseDSCARToolStripMenuItem, Me.ToolStripSeparator36, Me.EventGenerationPulseTrainEGPTToolStripMenuItem1, Me.DigitalStimulusResponseEchoDSREToolStripMenuItem1})
-        Me.BBTKEliteExtensionsToolStripMenuItem.Image = CType(resources.GetObject("BBTKEliteExtensionsToolStripMenuItem.Image"), System.Drawing.Image)
-        Me.BBTKEliteExtensionsToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.BBTKEliteExtensionsToolStripMenuItem.Name = "BBTKEliteExtensionsToolStripMenuItem"
-        Me.BBTKEliteExtensionsToolStripMenuItem.Size = New System.Drawing.Size(363, 38)
-        Me.BBTKEliteExtensionsToolStripMenuItem.Text = "Elite Extensions"
+        Me.JALROTECEliteExtensionsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DigitalStimulusCaptureDSCToolStripMenuItem1, Me.EliteEventGenerationEGToolStripMenuItem, Me.EliteDigitalStimulusCaptureAndResponseDSCARToolStripMenuItem, Me.ToolStripSeparator36, Me.EventGenerationPulseTrainEGPTToolStripMenuItem1, Me.DigitalStimulusResponseEchoDSREToolStripMenuItem1})
+        Me.JALROTECEliteExtensionsToolStripMenuItem.Image = CType(resources.GetObject("JALROTECEliteExtensionsToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.JALROTECEliteExtensionsToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.JALROTECEliteExtensionsToolStripMenuItem.Name = "JALROTECEliteExtensionsToolStripMenuItem"
+        Me.JALROTECEliteExtensionsToolStripMenuItem.Size = New System.Drawing.Size(363, 38)
+        Me.JALROTECEliteExtensionsToolStripMenuItem.Text = "Elite Extensions"
         '
         'DigitalStimulusCaptureDSCToolStripMenuItem1
         '
@@ -772,7 +772,7 @@ Partial Class frmMain
         '
         'ToolsMenu
         '
-        Me.ToolsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.InputLineCheckToolStripMenuItem, Me.tbbOutputLineCheck, Me.RoboticKeyActuatorCalibrationToolStripMenuItem, Me.ToolStripSeparator20, Me.AutomaticallySetOptoThresholdsASOTToolStripMenuItem, Me.SensorCheckUtilityToolStripMenuItem, Me.SensorThresholdManagerToolStripMenuItem, Me.CRTTFTCorrectionToolStripMenuItem, Me.MicrophoneSmoothingToolStripMenuItem, Me.TestVisualStimulusRTToolStripMenuItem, Me.ToolStripSeparator21, Me.FormatBBTKMemoryToolStripMenuItem, Me.BBTKMemoryDiagnosticCheckToolStripMenuItem, Me.FlushUSBBufferToolStripMenuItem1, Me.CheckSerialSpeedToolStripMenuItem, Me.ResetARMToolStripMenuItem, Me.ToolStripSeparator31, Me.OptionsToolStripMenuItem, Me.CurrentOperatingModeToolStripMenuItem, Me.ToolStripSeparator37, Me.EliteExtensionsToolStripMenuItem, Me.ToolStripSeparator23, Me.DEBUGToolStripMenuItem})
+        Me.ToolsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.InputLineCheckToolStripMenuItem, Me.tbbOutputLineCheck, Me.RoboticKeyActuatorCalibrationToolStripMenuItem, Me.ToolStripSeparator20, Me.AutomaticallySetOptoThresholdsASOTToolStripMenuItem, Me.SensorCheckUtilityToolStripMenuItem, Me.SensorThresholdManagerToolStripMenuItem, Me.CRTTFTCorrectionToolStripMenuItem, Me.MicrophoneSmoothingToolStripMenuItem, Me.TestVisualStimulusRTToolStripMenuItem, Me.ToolStripSeparator21, Me.FormatJALROTECMemoryToolStripMenuItem, Me.JALROTECMemoryDiagnosticCheckToolStripMenuItem, Me.FlushUSBBufferToolStripMenuItem1, Me.CheckSerialSpeedToolStripMenuItem, Me.ResetARMToolStripMenuItem, Me.ToolStripSeparator31, Me.OptionsToolStripMenuItem, Me.CurrentOperatingModeToolStripMenuItem, Me.ToolStripSeparator37, Me.EliteExtensionsToolStripMenuItem, Me.ToolStripSeparator23, Me.DEBUGToolStripMenuItem})
         Me.ToolsMenu.Name = "ToolsMenu"
         Me.ToolsMenu.Size = New System.Drawing.Size(47, 20)
         Me.ToolsMenu.Text = "&Tools"
@@ -939,23 +939,23 @@ Partial Class frmMain
         Me.ToolStripSeparator21.Name = "ToolStripSeparator21"
         Me.ToolStripSeparator21.Size = New System.Drawing.Size(355, 6)
         '
-        'FormatBBTKMemoryToolStripMenuItem
+        'FormatJALROTECMemoryToolStripMenuItem
         '
-        Me.FormatBBTKMemoryToolStripMenuItem.Image = CType(resources.GetObject("FormatBBTKMemoryToolStripMenuItem.Image"), System.Drawing.Image)
-        Me.FormatBBTKMemoryToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.FormatBBTKMemoryToolStripMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.FormatBBTKMemoryToolStripMenuItem.Name = "FormatBBTKMemoryToolStripMenuItem"
-        Me.FormatBBTKMemoryToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.F), System.Windows.Forms.Keys)
-        Me.FormatBBTKMemoryToolStripMenuItem.Size = New System.Drawing.Size(358, 38)
-        Me.FormatBBTKMemoryToolStripMenuItem.Text = "Format BBTK Memory"
+        Me.FormatJALROTECMemoryToolStripMenuItem.Image = CType(resources.GetObject("FormatJALROTECMemoryToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.FormatJALROTECMemoryToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.FormatJALROTECMemoryToolStripMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.FormatJALROTECMemoryToolStripMenuItem.Name = "FormatJALROTECMemoryToolStripMenuItem"
+        Me.FormatJALROTECMemoryToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.F), System.Windows.Forms.Keys)
+        Me.FormatJALROTECMemoryToolStripMenuItem.Size = New System.Drawing.Size(358, 38)
+        Me.FormatJALROTECMemoryToolStripMenuItem.Text = "Format BBTK Memory"
         '
-        'BBTKMemoryDiagnosticCheckToolStripMenuItem
+        'JALROTECMemoryDiagnosticCheckToolStripMenuItem
         '
-        Me.BBTKMemoryDiagnosticCheckToolStripMenuItem.Image = CType(resources.GetObject("BBTKMemoryDiagnosticCheckToolStripMenuItem.Image"), System.Drawing.Image)
-        Me.BBTKMemoryDiagnosticCheckToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.BBTKMemoryDiagnosticCheckToolStripMenuItem.Name = "BBTKMemoryDiagnosticCheckToolStripMenuItem"
-        Me.BBTKMemoryDiagnosticCheckToolStripMenuItem.Size = New System.Drawing.Size(358, 38)
-        Me.BBTKMemoryDiagnosticCheckToolStripMenuItem.Text = "BBTK Memory Diagnostic Check"
+        Me.JALROTECMemoryDiagnosticCheckToolStripMenuItem.Image = CType(resources.GetObject("JALROTECMemoryDiagnosticCheckToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.JALROTECMemoryDiagnosticCheckToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.JALROTECMemoryDiagnosticCheckToolStripMenuItem.Name = "JALROTECMemoryDiagnosticCheckToolStripMenuItem"
+        Me.JALROTECMemoryDiagnosticCheckToolStripMenuItem.Size = New System.Drawing.Size(358, 38)
+        Me.JALROTECMemoryDiagnosticCheckToolStripMenuItem.Text = "BBTK Memory Diagnostic Check"
         '
         'FlushUSBBufferToolStripMenuItem1
         '

@@ -36,32 +36,32 @@ Partial Public Class frmRawData
         intRTLPCDate = sr.ReadLine
 
         'LINE THREE - BBTK MODE
-        strLastFileBBTKMode = sr.ReadLine()
+        strLastFileJALROTECMode = sr.ReadLine()
         Dim strTempModeArray() As String
-        strTempModeArray = Split(strLastFileBBTKMode, " ")
+        strTempModeArray = Split(strLastFileJALROTECMode, " ")
         ' Keeps the first space-separated token minus its first character, e.g. a first token
         ' "#BBTKv2ELITE" gives "BBTKv2ELITE". Only that token is used; the rest of the line is
         ' ignored.
-        strLastFileBBTKMode = Mid(strTempModeArray(0), 2, strTempModeArray(0).Length - 1)
+        strLastFileJALROTECMode = Mid(strTempModeArray(0), 2, strTempModeArray(0).Length - 1)
 
         ' Any unrecognised model name falls back to BBTKv2PRO. Every branch sets strInterfaceType
-        ' to the same value as strBBTKMode.
-        Select Case strLastFileBBTKMode
+        ' to the same value as strJALROTECMode.
+        Select Case strLastFileJALROTECMode
             Case "BBTKv2ENTRY"
-                strBBTKMode = "BBTKv2ENTRY"
-                strInterfaceType = strBBTKMode
+                strJALROTECMode = "BBTKv2ENTRY"
+                strInterfaceType = strJALROTECMode
             Case "BBTKv2PRO"
-                strBBTKMode = "BBTKv2PRO"
-                strInterfaceType = strBBTKMode
+                strJALROTECMode = "BBTKv2PRO"
+                strInterfaceType = strJALROTECMode
             Case "BBTKv2ELITE"
-                strBBTKMode = "BBTKv2ELITE"
-                strInterfaceType = strBBTKMode
+                strJALROTECMode = "BBTKv2ELITE"
+                strInterfaceType = strJALROTECMode
             Case "mBBTKv2"
-                strBBTKMode = "mBBTKv2"
-                strInterfaceType = strBBTKMode
+                strJALROTECMode = "mBBTKv2"
+                strInterfaceType = strJALROTECMode
             Case Else
-                strBBTKMode = "BBTKv2PRO"
-                strInterfaceType = strBBTKMode
+                strJALROTECMode = "BBTKv2PRO"
+                strInterfaceType = strJALROTECMode
         End Select
 
         ' Must run after strInterfaceType is set so the main window picks up the model read from
@@ -432,7 +432,7 @@ Partial Public Class frmRawData
 
 
             Resize_Raw_Data_And_TTLe()
-            Relabel_Raw_Data_For_BBTK_Type()
+            Relabel_Raw_Data_For_JALROTEC_Type()
 
         End If
 
@@ -449,7 +449,7 @@ Partial Public Class frmRawData
 
 
             Resize_Raw_Data_And_TTLe()
-            Relabel_Raw_Data_For_BBTK_Type()
+            Relabel_Raw_Data_For_JALROTEC_Type()
 
         End If
 
@@ -468,7 +468,7 @@ Partial Public Class frmRawData
 
 
             Resize_Raw_Data_And_TTLe()
-            Relabel_Raw_Data_For_BBTK_Type()
+            Relabel_Raw_Data_For_JALROTEC_Type()
         End If
 
         If strInterfaceType = "mBBTKv2" Then
@@ -485,7 +485,7 @@ Partial Public Class frmRawData
 
 
             Resize_Raw_Data_And_TTLe()
-            Relabel_Raw_Data_For_BBTK_Type()
+            Relabel_Raw_Data_For_JALROTEC_Type()
         End If
         
     End Sub

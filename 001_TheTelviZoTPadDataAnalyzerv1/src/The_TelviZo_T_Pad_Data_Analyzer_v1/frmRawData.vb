@@ -6,14 +6,10 @@ Partial Public Class frmRawData
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents sprRawData As System.Windows.Forms.DataGridView
     Friend WithEvents txtRawData As System.Windows.Forms.TextBox
     Friend WithEvents txtRawDataTTL As System.Windows.Forms.TextBox
-    Friend WithEvents sprRawDataTTL As System.Windows.Forms.DataGridView
     Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents fpRawData As FarPoint.Win.Spread.FpSpread
     Friend WithEvents fpRawData_Sheet1 As FarPoint.Win.Spread.SheetView
-    Friend WithEvents fpRawDataTTL As FarPoint.Win.Spread.FpSpread
     Friend WithEvents fpRawDataTTL_Sheet1 As FarPoint.Win.Spread.SheetView
     Friend WithEvents grpStuffToDelete As System.Windows.Forms.GroupBox
     Friend WithEvents ctnFlyOutMenuRawData As System.Windows.Forms.ContextMenuStrip

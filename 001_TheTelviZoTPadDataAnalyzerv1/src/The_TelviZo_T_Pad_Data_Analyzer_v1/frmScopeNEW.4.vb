@@ -9,22 +9,6 @@ Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
 Partial Public Class frmScopeNEW
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Highlight state kept between calls: the last marked row and column let the next call repaint
-    ''' that cell white.
-    ''' </summary>
-    Dim booHighlightedDataFound As Boolean
-    Dim colHighlightedLineColor
-    Dim intHighlightDataElapsed As Integer
-    Dim intHighlightDataFromSpreadsheet As Integer
-    Dim strHighlightDataFromSpreadsheet As String
-    Dim intHighlightDataOnsetCol As Integer
-    Dim intHighlightedDataLastValueInSpreadsheet As Integer
-    Dim intHighlightedMidpoint As Integer
-    Dim intHighlightedLastRow As Integer
-    Dim intHighlightedLastCol As Integer
-    Dim intHighlightedLastRowCursorA As Integer
-    Dim intHighlightedLastColCursorA As Integer
 
     ''' <summary>
     ''' Rebuilds the statistics list from scratch: six capture rows, then fourteen sensor-setting

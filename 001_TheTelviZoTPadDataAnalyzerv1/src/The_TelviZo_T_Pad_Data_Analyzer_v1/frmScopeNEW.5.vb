@@ -6,8 +6,6 @@ Partial Public Class frmScopeNEW
     Inherits System.Windows.Forms.Form
 
 
-    Dim intHighlightedLastRowCursorB As Integer
-    Dim intHighlightedLastColCursorB As Integer
 
 
 #Region "User subroutines"

@@ -57,12 +57,6 @@ Partial Public Class frmTimeLockMDI
     Friend WithEvents ConvertPSLFileToTABFiletxtToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents lblRAMCPU As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents cmdDebug As System.Windows.Forms.Button
-    ''' <summary>
-    ''' Fields without an initializer start as Nothing, so cpuCounter and proc must be assigned
-    ''' before first use.
-    ''' </summary>
-    Protected cpuCounter As PerformanceCounter
-    Dim proc As Process
 
     Dim strStartupPath As String
 
@@ -101,20 +95,9 @@ Partial Public Class frmTimeLockMDI
     Dim intPSLCalibrationWeight As Integer
     Dim booPSLConstantlyStreamEnabled As Boolean
     Dim booPSLStreamOnlyWhenThresholdReachedEnabled As Boolean
-    ''' <summary>
-    ''' These arrays have no bounds and stay Nothing until sized with ReDim or assigned; indexing
-    ''' one before that throws NullReferenceException.
-    ''' </summary>
-    Dim intPSLDownThresholds() As Integer
-    Dim intPSLUpThresholds() As Integer
-    Dim booButtonsInstalled() As Boolean
     Dim booPSLTTLOutputsEnabled As Boolean
     Dim booPSLLEDOuputsEnabled As Boolean
-    Dim strPSLHIDCharsToOutput() As String
     Dim booPSLTTLEventMarkersToHIDEnabled As Boolean
-    Dim strPSLHIDEventMarkCharsToOutput() As String
-    Dim intPSLTAREValues() As Integer
-    Dim intPSLCalibrationValues() As Integer
 
     'Number of PSL log data rows
     Dim lngDataRows As Long

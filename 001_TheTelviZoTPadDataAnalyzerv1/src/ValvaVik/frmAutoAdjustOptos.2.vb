@@ -1,6 +1,6 @@
 Imports System.IO
 Imports System.IO.Ports
-Namespace ValvaVik
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
 Partial Class frmAutoAdjustOptos
     Inherits System.Windows.Forms.Form
 

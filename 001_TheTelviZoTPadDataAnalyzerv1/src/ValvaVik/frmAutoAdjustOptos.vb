@@ -1,17 +1,7 @@
-Namespace ValvaVik
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
 Partial Public Class frmAutoAdjustOptos
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents curOpto1 As Label
-    Friend WithEvents curAudioOut2 As Label
-    Friend WithEvents curAudioOut1 As Label
-    Friend WithEvents curAudioIn2 As Label
-    Friend WithEvents curAudioIn1 As Label
-    Friend WithEvents cmdUseYourDefaults As Button
-    Friend WithEvents cmdManualOpto1 As Button
-    Friend WithEvents cmdManualOpto2 As Button
-    Friend WithEvents cmdManualOpto3 As Button
-    Friend WithEvents cmdManualOpto4 As Button
 
     ''' <summary>
     ''' Does nothing, with no message, unless booCOMPortOrJALROTECConnected is True. Callers wrap it

@@ -5,7 +5,7 @@ Imports System.Math
 Imports System.Windows.Forms.MessageBox
 
 
-Namespace ValvaVik
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmLineArranger
     Inherits System.Windows.Forms.Form
@@ -74,12 +74,7 @@ Partial Public Class frmLineArranger
     ''' more than the twenty combo boxes or plots.
     ''' </summary>
     Dim strCurrentLineLabels(20) As String
-    Dim intPlotDataOnset As Integer
-    Dim intPlotDataOffset As Integer
-    Dim intPlotLineMin As Integer
     Dim intCursorXDefault As Integer
-    Dim intPlotLineMax As Integer
-    Dim intXYDataCounter As Integer
 
     ''' <summary>
     ''' Every WithEvents control stays Nothing until InitializeComponent runs, so no control may be

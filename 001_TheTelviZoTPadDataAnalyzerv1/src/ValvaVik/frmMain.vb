@@ -2,21 +2,14 @@ Option Explicit On
 Imports System.IO
 Imports System.IO.Ports
 
-Namespace ValvaVik
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents DigitalStimulusCaptureDSCToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EventGenerationPulseTrainEGPTToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EliteDigitalStimulusCaptureAndResponseDSCARToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EliteEventGenerationEGToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DigitalStimulusResponseEchoDSREToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EliteInputLineCheckToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EliteOutputLineCheckToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
-    Private Sub MDIParent1_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MDIParent1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Loads settings first; strBBTKMode, read further down, comes from here.
+        ' Loads settings first; strJALROTECMode, read further down, comes from here.
         LoadConfigSettings()
 
         ' Displays whatever intPCDate holds at this point, before the assignment below.
@@ -35,8 +28,8 @@ Partial Public Class frmMain
         frmScopeNEW.MdiParent = Me
         frmNotes.MdiParent = Me
         ' The extra mBBTKv2 settings load after the child forms are attached to this parent.
-        If strBBTKMode = "mBBTKv2" Then
-            LoadConfigSettings_mBBTK()
+        If strJALROTECMode = "mBBTKv2" Then
+            LoadConfigSettings_mJALROTEC()
         End If
 
         'show the submenus
@@ -60,7 +53,7 @@ Partial Public Class frmMain
 
         ' The Elite menu items are enabled only in BBTKv2ELITE mode; in other modes they keep
         ' their designer state.
-        If strBBTKMode = "BBTKv2ELITE" Then
+        If strJALROTECMode = "BBTKv2ELITE" Then
             DigitalStimulusCaptureDSCToolStripMenuItem1.Enabled = True
             EliteEventGenerationEGToolStripMenuItem.Enabled = True
             EliteDigitalStimulusCaptureAndResponseDSCARToolStripMenuItem.Enabled = True
@@ -88,10 +81,10 @@ Partial Public Class frmMain
         ' The port is opened only for this request: "ABOU" plus a line feed is sent and the port
         ' is closed at once, so no reply is read here. Open throws if the port is already open or
         ' in use.
-        If booCOMPortOrBBTKConnected = True Then
+        If booCOMPortOrJALROTECConnected = True Then
             comPort.PortName = strCOMPort
             comPort.Open()
-            comPort.Write("ABOU" & ControlChars.LineFeed)
+            comPort.Write("ABOU" & ControlChars.Lf)
             comPort.Close()
         End If
     End Sub
@@ -226,7 +219,7 @@ Partial Public Class frmMain
                 ' it ends the value line.
                 sw.Write("" & intPCDate)
                 sw.WriteLine()
-                sw.WriteLine("[" & strBBTKMode & " ARM Firmware Version]")
+                sw.WriteLine("[" & strJALROTECMode & " ARM Firmware Version]")
                 sw.Write("" & intARMDate)
                 sw.WriteLine()
 
@@ -392,7 +385,7 @@ Partial Public Class frmMain
                 If intRTLARMDate = 20120901 Then
                     sw.WriteLine("[ARM Firmware Version]")
                 Else
-                    sw.WriteLine("[" & strBBTKMode & " ARM Firmware Version]")
+                    sw.WriteLine("[" & strJALROTECMode & " ARM Firmware Version]")
                 End If
                 sw.Write("" & intRTLARMDate)
                 sw.WriteLine()

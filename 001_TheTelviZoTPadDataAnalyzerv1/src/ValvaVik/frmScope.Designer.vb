@@ -1,4 +1,4 @@
-Namespace ValvaVik
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
 Partial Class frmScope
     Inherits System.Windows.Forms.Form
 

@@ -5,47 +5,11 @@ Imports System.Drawing.Printing
 Imports System.Runtime.InteropServices
 
 
-Namespace ValvaVik
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
 Partial Public Class frmScope
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' These fields hold the last highlighted table cells so they can be set back to white before
-    ''' new ones are highlighted.
-    ''' </summary>
-    Private intHighlightedLastRow As Integer
-    Private intHighlightedLastCol As Integer
-    Private intHighlightedLastRowCursorA As Integer
-    Private intHighlightedLastColCursorA As Integer
-    Private intHighlightedLastRowCursorB As Integer
-    Private intHighlightedLastColCursorB As Integer
-    Private intPlotDataOnset As Integer
-    Private intPlotDataOffset As Integer
-    Private intPlotLineMin As Integer
-    Private intPlotLineMax As Integer
-    ''' <summary>
-    ''' This is a single buffer reused for every line that GenerateData builds.
-    ''' </summary>
-    Private data() As Double
-    Private lngOnDivPosition As Long
-    Private lngOffDivPosition As Long
-    Private lngOnsetCheck As Long
-    Private lngOffsetCheck As Long
-    Private dblOnsetCheckA As Double
-    Private dblOffsetCheckA As Double
-    Private intNotJitteringSample As Integer
-    Private intBlockSize As Integer
-    Private intStartTime As Integer
-    Private intStopTime As Integer
 
-    Friend WithEvents sampleWaveformGraph As NationalInstruments.UI.WindowsForms.WaveformGraph
-    Friend WithEvents XYCursor As NationalInstruments.UI.XYCursor
-    Friend WithEvents StartCursor As NationalInstruments.UI.XYCursor
-    Friend WithEvents StopCursor As NationalInstruments.UI.XYCursor
-    Friend WithEvents CursorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MeasureToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents lblMouseStatus As System.Windows.Forms.Label
-    Friend WithEvents ShowTooltipToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
     Public Shared Sub Main()
         Application.EnableVisualStyles()

@@ -1,7 +1,7 @@
 Imports NationalInstruments.UI
 Imports NationalInstruments.UI.WindowsForms
 
-Namespace ValvaVik
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
 Partial Public Class frmScopeNEW
     Inherits System.Windows.Forms.Form
 

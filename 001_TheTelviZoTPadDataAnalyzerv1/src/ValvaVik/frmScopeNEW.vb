@@ -1,4 +1,4 @@
-Namespace ValvaVik
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmScopeNEW
     Inherits System.Windows.Forms.Form
@@ -74,11 +74,7 @@ Partial Public Class frmScopeNEW
 #Region "Module-level Variables"
 
     'Variables to control processing of the logic analyser and XY graph.
-    Dim intPlotDataOnset, intPlotDataOffset As Integer
-    Dim intPlotLineMin As Integer
     Dim intCursorXDefault As Integer
-    Dim intPlotLineMax As Integer
-    Dim intXYDataCounter As Integer
 
     'Variables to handle labelling of highlighted data points in the spreadsheet
     Dim booHighlightedDataFound As Boolean

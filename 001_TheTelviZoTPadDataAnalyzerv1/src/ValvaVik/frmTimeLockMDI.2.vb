@@ -9,11 +9,10 @@ Imports System.Threading
 
 Imports System.Security
 
-Namespace ValvaVik
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
 Partial Public Class frmTimeLockMDI
     Inherits System.Windows.Forms.Form
 
-    Dim file As StreamWriter
 
 #Region "Toolbar Event Procedures"
 

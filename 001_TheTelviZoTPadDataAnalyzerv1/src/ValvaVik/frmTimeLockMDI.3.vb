@@ -1,13 +1,9 @@
 Imports System.IO
 
-Namespace ValvaVik
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
 Partial Public Class frmTimeLockMDI
     Inherits System.Windows.Forms.Form
 
-    Dim filPSLFile As StreamReader
-    Dim strPSLTemp As String
-    Dim intCSVFileLineCounter As Integer
-    Dim strTABFilename As String
 
     Private Sub NEW_ExpGen_Timelockfile()
         Dim strDownsampleVariable, strSTRCurrentLogTime, strLOGTime() As String

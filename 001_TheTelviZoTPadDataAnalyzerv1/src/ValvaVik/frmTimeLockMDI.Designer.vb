@@ -1,4 +1,4 @@
-Namespace ValvaVik
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
 Partial Class frmTimeLockMDI
     Inherits System.Windows.Forms.Form
 
@@ -313,8 +313,5 @@ Partial Class frmTimeLockMDI
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
-    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class
 End Namespace

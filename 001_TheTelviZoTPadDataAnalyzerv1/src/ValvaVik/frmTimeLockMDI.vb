@@ -19,52 +19,10 @@ Imports FarPoint.Excel
 
 #End Region
 
-Namespace ValvaVik
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
 Partial Public Class frmTimeLockMDI
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExportToCSVFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents WindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
-    Friend WithEvents lblStatusBar As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents lblStatusUpdate As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents prgProgressBar As System.Windows.Forms.ToolStripProgressBar
-    Friend WithEvents tmrHideProgressBar As System.Windows.Forms.Timer
-    Friend WithEvents OpenPSURPLFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents tooToolStrip As System.Windows.Forms.ToolStrip
-    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ToolStripButtonTimeLock As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolStripGraph As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CopyExperimentDataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CopyPSURPLogTimelockedDataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CopyGraphToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExportExperimentSpreadsheetToTABToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TimelockExperimentDataToPSURPLogFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ButtonForceActivityPlottedAgainstPSURPLogSampleNumberToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExportToExcelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ExportExperimentSpreadsheetToExcelFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CascadeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TileHorizontalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CloseAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ArrangeIconsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents DefaultPositonsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripButtonOpenPSLFile As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolStripButtonOpenExperimentFile As System.Windows.Forms.ToolStripButton
-    Friend WithEvents TileVerticalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ConvertPSLFileToTABFiletxtToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents lblRAMCPU As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents cmdDebug As System.Windows.Forms.Button
 
 #Region "Delarations"
     'The following variables that are defined as Public are global and can be changed/read from other forms

@@ -1,0 +1,9 @@
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
+Public Class frmDSResponseEchoTTLe
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Elite Digital Stimulus Response Echo (DSRE)"
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,9 @@
+Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
+Public Class frmEGPluseTrainTTLe
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Elite Event Generation Pulse Train (EGPT)"
+    End Sub
+End Class
+End Namespace
