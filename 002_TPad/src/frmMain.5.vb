@@ -749,10 +749,12 @@ Partial Public Class frmMain
             ' WriteCOM that surfaces as the Communication Error dialog.
             comPort.ReadTimeout = 1
             comPort.WriteTimeout = 1
-            comPort.DiscardNull = True
+            ' Mono's SerialPort implements neither DiscardNull nor ReceivedBytesThreshold (setting either throws
+            ' NotImplementedException); the threshold is 1 by default and the T-Pad sends no NUL bytes.
+            If Type.GetType("Mono.Runtime") Is Nothing Then comPort.DiscardNull = True
             comPort.RtsEnable = True
             comPort.DtrEnable = True
-            comPort.ReceivedBytesThreshold = 1
+            If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
 
             'Open selected comport.
             comPort.Open()

@@ -220,9 +220,8 @@ Namespace NationalInstruments.UI.WindowsForms
         End Function
 
         Public Sub ToClipboard()
-            Using bmp As Bitmap = ToBitmap()
-                Clipboard.SetImage(bmp)
-            End Using
+            ' Not disposed: Mono's clipboard keeps the image and reads it when another program asks.
+            Clipboard.SetImage(ToBitmap())
         End Sub
 
         Public Sub ToFile(ByVal fileName As String, ByVal imageType As ImageType)

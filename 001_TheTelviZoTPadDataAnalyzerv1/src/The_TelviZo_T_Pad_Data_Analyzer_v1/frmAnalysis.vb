@@ -70,8 +70,7 @@ Public Class frmAnalysis
             If intDataPointCounter(intLine) > intTotalNoOfAnalysisLines Then intTotalNoOfAnalysisLines = intDataPointCounter(intLine)
         Next
 
-        ' One spare empty row, so every line, the longest too, ends in an empty cell
-        fpLineByLine.Sheets(0).RowCount = intTotalNoOfAnalysisLines + 1
+        fpLineByLine.Sheets(0).RowCount = intTotalNoOfAnalysisLines
         For intLine = 0 To 35
             For j = 0 To intDataPointCounter(intLine) - 1
                 Write_Event(intLine, j, lstOnset(intLine)(j), lstOffset(intLine)(j))
@@ -104,7 +103,7 @@ Public Class frmAnalysis
         For intLine = 0 To 35
             If intDataPointCounter(intLine) > intTotalNoOfAnalysisLines Then intTotalNoOfAnalysisLines = intDataPointCounter(intLine)
         Next
-        fpLineByLine.Sheets(0).RowCount = intTotalNoOfAnalysisLines + 1
+        fpLineByLine.Sheets(0).RowCount = intTotalNoOfAnalysisLines
     End Sub
 
     Private Sub Correct_Line(ByVal intLine As Integer, ByVal intWindow As Integer)

@@ -22,7 +22,7 @@ Partial Class frmAutoAdjustOptos
             comPort.StopBits = StopBits.One
             comPort.DataBits = 8
 
-            comPort.ReceivedBytesThreshold = 1
+            If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
             comPort.Open()
             'Clear the time taken to initialise the JALROTEC
             comPort.BaseStream.Flush()
@@ -76,7 +76,7 @@ Partial Class frmAutoAdjustOptos
             comPort.StopBits = StopBits.One
             comPort.DataBits = 8
 
-            comPort.ReceivedBytesThreshold = 1
+            If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
             comPort.Open()
             'Clear the time taken to initialise the JALROTEC
             comPort.BaseStream.Flush()
@@ -128,7 +128,7 @@ Partial Class frmAutoAdjustOptos
             comPort.StopBits = StopBits.One
             comPort.DataBits = 8
 
-            comPort.ReceivedBytesThreshold = 1
+            If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
             comPort.Open()
             'Clear the time taken to initialise the JALROTEC
             comPort.BaseStream.Flush()
@@ -179,7 +179,7 @@ Partial Class frmAutoAdjustOptos
             comPort.StopBits = StopBits.One
             comPort.DataBits = 8
 
-            comPort.ReceivedBytesThreshold = 1
+            If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
             comPort.Open()
             'Clear the time taken to initialise the JALROTEC
             comPort.BaseStream.Flush()
@@ -234,7 +234,7 @@ Partial Class frmAutoAdjustOptos
                 comPort.StopBits = StopBits.One
                 comPort.DataBits = 8
 
-                comPort.ReceivedBytesThreshold = 1
+                If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
                 comPort.Open()
                 'Clear the time taken to initialise the JALROTEC
                 comPort.BaseStream.Flush()
@@ -286,7 +286,7 @@ Partial Class frmAutoAdjustOptos
             comPort.StopBits = StopBits.One
             comPort.DataBits = 8
 
-            comPort.ReceivedBytesThreshold = 1
+            If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
             comPort.Open()
             'Clear the time taken to initialise the JALROTEC
             comPort.BaseStream.Flush()

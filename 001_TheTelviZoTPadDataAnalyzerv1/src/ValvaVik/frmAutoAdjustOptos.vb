@@ -16,7 +16,7 @@ Partial Public Class frmAutoAdjustOptos
             comPort.StopBits = IO.Ports.StopBits.One
             comPort.DataBits = 8
             ' Raises DataReceived for every byte that arrives.
-            comPort.ReceivedBytesThreshold = 1
+            If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
             ' Open throws if the port is already open, so every path that opens comPort must close
             ' it before another can open it. Cancel and the normal end both close it here.
             comPort.Open()
@@ -346,7 +346,7 @@ Partial Public Class frmAutoAdjustOptos
                 comPort.Parity = IO.Ports.Parity.None
                 comPort.StopBits = IO.Ports.StopBits.One
                 comPort.DataBits = 8
-                comPort.ReceivedBytesThreshold = 1
+                If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
                 comPort.Open()
                 comPort.BaseStream.Flush()
                 comPort.DiscardInBuffer()
@@ -384,7 +384,7 @@ Partial Public Class frmAutoAdjustOptos
                 comPort.Parity = IO.Ports.Parity.None
                 comPort.StopBits = IO.Ports.StopBits.One
                 comPort.DataBits = 8
-                comPort.ReceivedBytesThreshold = 1
+                If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
                 comPort.Open()
                 comPort.BaseStream.Flush()
                 comPort.DiscardInBuffer()
@@ -418,7 +418,7 @@ Partial Public Class frmAutoAdjustOptos
                 comPort.Parity = IO.Ports.Parity.None
                 comPort.StopBits = IO.Ports.StopBits.One
                 comPort.DataBits = 8
-                comPort.ReceivedBytesThreshold = 1
+                If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
                 comPort.Open()
                 comPort.BaseStream.Flush()
                 comPort.DiscardInBuffer()
@@ -452,7 +452,7 @@ Partial Public Class frmAutoAdjustOptos
                 comPort.Parity = IO.Ports.Parity.None
                 comPort.StopBits = IO.Ports.StopBits.One
                 comPort.DataBits = 8
-                comPort.ReceivedBytesThreshold = 1
+                If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
                 comPort.Open()
                 comPort.BaseStream.Flush()
                 comPort.DiscardInBuffer()
