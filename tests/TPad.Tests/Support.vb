@@ -1,0 +1,115 @@
+Imports System.Collections.Concurrent
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>What the tests share: the programs' start, one UI thread, waiting while the UI runs, the T-Pad stand-in.</summary>
+Public Module Support
+    Private ReadOnly work As New BlockingCollection(Of Action)
+    Private uiThread As Thread
+
+    ''' <summary>Runs the action on the one thread that owns every form of the tests, and waits for it.</summary>
+    Public Sub OnUi(ByVal action As Action)
+        If uiThread Is Nothing Then
+            uiThread = New Thread(Sub()
+                                      For Each a As Action In work.GetConsumingEnumerable()
+                                          a()
+                                      Next
+                                  End Sub)
+            uiThread.IsBackground = True
+            uiThread.SetApartmentState(ApartmentState.STA)
+            uiThread.Start()
+        End If
+        Dim failure As Exception = Nothing
+        Using done As New ManualResetEventSlim()
+            work.Add(Sub()
+                         Try
+                             action()
+                         Catch ex As Exception
+                             failure = ex
+                         End Try
+                         done.Set()
+                     End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>Starts a program the way its application framework does (MyApplication.OnCreateMainForm) and shows its main form.</summary>
+    Public Function MainFormOf(ByVal program As Assembly) As Form
+        Dim appType As Type = program.GetTypes().First(Function(t) t.FullName.EndsWith("My.MyApplication"))
+        Dim app As Object = Activator.CreateInstance(appType, True)
+        appType.GetMethod("OnCreateMainForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(app, Nothing)
+        Dim frm As Form = CType(appType.GetProperty("MainForm", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(app), Form)
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    ''' <summary>Lets the UI run (call on the UI thread) until the condition holds; False after the timeout.</summary>
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal timeoutMs As Integer = 5000) As Boolean
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do
+            Application.DoEvents()
+            If condition() Then Return True
+            Thread.Sleep(5)
+        Loop While sw.ElapsedMilliseconds < timeoutMs
+        Return False
+    End Function
+
+    Public ReadOnly Property BuildFolder As String
+        Get
+            Return Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ".."))
+        End Get
+    End Property
+End Module
+
+''' <summary>The virtual serial cable (socat, program end /dev/ttyUSB0) and the T-Pad stand-in on its device end;
+''' Type sends it an input line as a person would type it.</summary>
+Public Class Device
+    Implements IDisposable
+
+    Private ReadOnly cable As Process
+    Private ReadOnly stand As Process
+    Public ReadOnly Output As New ConcurrentQueue(Of String)
+
+    Public Sub New()
+        cable = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=/dev/ttyUSB0 pty,raw,echo=0,link=/dev/ttyTPAD") With {.UseShellExecute = False})
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do Until (File.Exists("/dev/ttyUSB0") AndAlso File.Exists("/dev/ttyTPAD")) OrElse sw.ElapsedMilliseconds > 5000
+            Thread.Sleep(20)
+        Loop
+        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(BuildFolder, "TPadDevice.exe") & """ /dev/ttyTPAD") With {
+            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True}
+        stand = Process.Start(psi)
+        AddHandler stand.OutputDataReceived, Sub(s, e) If e.Data IsNot Nothing Then Output.Enqueue(e.Data)
+        stand.BeginOutputReadLine()
+        sw.Restart()
+        Do Until Output.Count > 0 OrElse sw.ElapsedMilliseconds > 10000
+            Thread.Sleep(20)
+        Loop
+    End Sub
+
+    Public Sub Type(ByVal line As String)
+        stand.StandardInput.WriteLine(line)
+        stand.StandardInput.Flush()
+        Thread.Sleep(50)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each p As Process In {stand, cable}
+            Try
+                If Not p.HasExited Then p.Kill()
+                p.WaitForExit(2000)
+            Catch
+            End Try
+        Next
+    End Sub
+End Class
+
+<CollectionDefinition("Device")>
+Public Class DeviceCollection
+    Implements ICollectionFixture(Of Device)
+End Class
