@@ -66,7 +66,7 @@ Public Module Support
     End Property
 End Module
 
-''' <summary>The virtual serial cable (socat, program end /dev/ttyUSB0) and the T-Pad stand-in on its device end;
+''' <summary>The virtual serial cable (socat) and the T-Pad stand-in on its device end;
 ''' Type sends it an input line as a person would type it.</summary>
 Public Class Device
     Implements IDisposable
@@ -74,14 +74,17 @@ Public Class Device
     Private ReadOnly cable As Process
     Private ReadOnly stand As Process
     Public ReadOnly Output As New ConcurrentQueue(Of String)
+    ' The program end is /dev/ttyUSB<n> (n from TPAD_PORT_NO, default 0), the device end /dev/ttyTPAD<n>.
+    Public ReadOnly Port As String = "/dev/ttyUSB" & If(Environment.GetEnvironmentVariable("TPAD_PORT_NO"), "0")
+    Private ReadOnly DevicePort As String = Port.Replace("USB", "TPAD")
 
     Public Sub New()
-        cable = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=/dev/ttyUSB0 pty,raw,echo=0,link=/dev/ttyTPAD") With {.UseShellExecute = False})
+        cable = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & Port & " pty,raw,echo=0,link=" & DevicePort) With {.UseShellExecute = False})
         Dim sw As Stopwatch = Stopwatch.StartNew()
-        Do Until (File.Exists("/dev/ttyUSB0") AndAlso File.Exists("/dev/ttyTPAD")) OrElse sw.ElapsedMilliseconds > 5000
+        Do Until (File.Exists(Port) AndAlso File.Exists(DevicePort)) OrElse sw.ElapsedMilliseconds > 5000
             Thread.Sleep(20)
         Loop
-        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(BuildFolder, "TPadDevice.exe") & """ /dev/ttyTPAD") With {
+        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(BuildFolder, "TPadDevice.exe") & """ " & DevicePort) With {
             .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True}
         stand = Process.Start(psi)
         AddHandler stand.OutputDataReceived, Sub(s, e) If e.Data IsNot Nothing Then Output.Enqueue(e.Data)
