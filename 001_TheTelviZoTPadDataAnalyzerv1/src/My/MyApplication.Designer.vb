@@ -17,6 +17,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
+            Global.SerialEvents.Start()
             Me.MainForm = Global.The_TelviZo_T_Pad_Data_Analyzer_v1.frmSplash
         End Sub
     End Class

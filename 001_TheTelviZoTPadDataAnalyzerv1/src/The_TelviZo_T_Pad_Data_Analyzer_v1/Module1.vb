@@ -396,6 +396,8 @@ Module Module1
         strLastIterfaceType = strInterfaceType
         strCOMPort = ConfigurationManager.AppSettings("JALROTECSerialPort")
         strBaudRate = ConfigurationManager.AppSettings("JALROTECBaudRate")
+        ' The device counts as connected when the configured port is one the machine lists.
+        booCOMPortOrJALROTECConnected = Array.IndexOf(IO.Ports.SerialPort.GetPortNames(), strCOMPort) >= 0
         ' These integer fields take string settings through implicit conversion. A missing key
         ' yields Nothing, which converts to 0. Text that isn't a whole number throws and ends the
         ' load at that point.

@@ -654,7 +654,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub AutomaticallySetOptoThresholdsASOTToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AutomaticallySetOptoThresholdsASOTToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutomaticallySetOptoThresholdsASOTToolStripMenuItem.Click
 
         frmAutoAdjustOptos.ShowDialog()
 

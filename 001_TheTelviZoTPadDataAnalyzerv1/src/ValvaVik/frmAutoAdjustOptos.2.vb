@@ -57,6 +57,8 @@ Partial Class frmAutoAdjustOptos
         SaveConfigSettings("STMOpto1", "" & numOpto1Threshold.Value)
         Interface_Enable()
         intSTMOpto1 = numOpto1Threshold.Value
+        ' The saved default this dialog shows the next time it opens (Load reads it).
+        intConfigSTMOpto1 = numOpto1Threshold.Value
         ' The messages pair opto 1, 2, 3 and 4 with the labels B8, B7, B6 and B5.
         MessageBox.Show("Set and saved B8 HH FP sensitivity: " & numOpto1Threshold.Value, "Automatically Set Opto Sensitivity (ASOS)", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
@@ -110,6 +112,7 @@ Partial Class frmAutoAdjustOptos
         SaveConfigSettings("STMOpto2", "" & numOpto2Threshold.Value)
         Interface_Enable()
         intSTMOpto2 = numOpto2Threshold.Value
+        intConfigSTMOpto2 = numOpto2Threshold.Value
         MessageBox.Show("Set and saved B7 HH FP sensitivity: " & numOpto2Threshold.Value, "Automatically Set Opto Sensitivity (ASOS)", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
@@ -161,6 +164,7 @@ Partial Class frmAutoAdjustOptos
         SaveConfigSettings("STMOpto3", "" & numOpto3Threshold.Value)
         Interface_Enable()
         intSTMOpto3 = numOpto3Threshold.Value
+        intConfigSTMOpto3 = numOpto3Threshold.Value
         MessageBox.Show("Set and saved B6 HH FP sensitivity: " & numOpto3Threshold.Value, "Automatically Set Opto Sensitivity (ASOS)", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
@@ -212,6 +216,7 @@ Partial Class frmAutoAdjustOptos
         SaveConfigSettings("STMOpto4", "" & numOpto4Threshold.Value)
         Interface_Enable()
         intSTMOpto4 = numOpto4Threshold.Value
+        intConfigSTMOpto4 = numOpto4Threshold.Value
         MessageBox.Show("Set and saved B5 HH FP sensitivity: " & numOpto4Threshold.Value, "Automatically Set Opto Sensitivity (ASOS)", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
@@ -219,7 +224,7 @@ Partial Class frmAutoAdjustOptos
     ''' This sends the sav label values to the device in SEPV order instead of the cur values. The
     ''' ini file is not written here.
     ''' </summary>
-    Private Sub cmdUseYourDefaults_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cmdUseYourDefaults_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdUseYourDefaults.Click
         Interface_Disable()
         ' This lets the disabled state paint before the modal question blocks the form.
         Application.DoEvents()
@@ -574,7 +579,7 @@ Partial Class frmAutoAdjustOptos
     ''' pumps UI messages during its sweeps, and a click could otherwise start a second run on the
     ''' same port.
     ''' </summary>
-    Private Sub cmdManualOpto1_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cmdManualOpto1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdManualOpto1.Click
         Interface_Disable()
         Manual_Adjust_Opto(1)
         Interface_Enable()
@@ -583,7 +588,7 @@ Partial Class frmAutoAdjustOptos
     ''' <summary>
     ''' This is the same wrapper as cmdManualOpto1_Click, for opto 2.
     ''' </summary>
-    Private Sub cmdManualOpto2_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cmdManualOpto2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdManualOpto2.Click
         Interface_Disable()
         Manual_Adjust_Opto(2)
         Interface_Enable()
@@ -592,7 +597,7 @@ Partial Class frmAutoAdjustOptos
     ''' <summary>
     ''' This is the same wrapper as cmdManualOpto1_Click, for opto 3.
     ''' </summary>
-    Private Sub cmdManualOpto3_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cmdManualOpto3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdManualOpto3.Click
         Interface_Disable()
         Manual_Adjust_Opto(3)
         Interface_Enable()
@@ -601,7 +606,7 @@ Partial Class frmAutoAdjustOptos
     ''' <summary>
     ''' This is the same wrapper as cmdManualOpto1_Click, for opto 4.
     ''' </summary>
-    Private Sub cmdManualOpto4_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cmdManualOpto4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdManualOpto4.Click
         Interface_Disable()
         Manual_Adjust_Opto(4)
         Interface_Enable()
