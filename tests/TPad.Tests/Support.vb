@@ -59,6 +59,13 @@ Public Module Support
         Return False
     End Function
 
+    ''' <summary>A form's default instance (what the program's own code calls frmX), from My.Forms of the program that holds it.</summary>
+    Public Function DefaultOf(Of T As Form)() As T
+        Dim myProject As Type = GetType(T).Assembly.GetTypes().First(Function(x) x.FullName.EndsWith("My.MyProject"))
+        Dim forms As Object = myProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        Return CType(forms.GetType().GetProperty(GetType(T).Name).GetValue(forms), T)
+    End Function
+
     Public ReadOnly Property BuildFolder As String
         Get
             Return Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ".."))
