@@ -136,6 +136,7 @@ Partial Class frmTPadDataMDI
         'fpTPadData
         '
         Me.fpTPadData.AccessibleDescription = "fpTPadData, Sheet1, Row 0, Column 0, "
+        Me.fpTPadData.ContextMenuStrip = Me.ctnFlyOutMenuPSURP
         Me.fpTPadData.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)

@@ -196,7 +196,7 @@ Public Class frmTPadDataMDI
         End Try
     End Sub
 
-    Private Sub fpRawData_CellDoubleClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs)
+    Private Sub fpTPadData_CellDoubleClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles fpTPadData.CellDoubleClick
         'THIS SUBROUTINE HIGHLIGHTS THE CALL TIME CURSORS & CHANGES THE SELECTION CELL COLOUR
         'TO THAT OF THE CURSOR COLOUR USED ON THE GRAPH.
         Dim lngSPRow As Long
@@ -400,7 +400,7 @@ Public Class frmTPadDataMDI
     ''' The menu items only show F5 to F8 and DEL as display text and set no ShortcutKeys, so those
     ''' keys act only through this handler.
     ''' </summary>
-    Private Sub fpRawData_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub fpTPadData_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fpTPadData.KeyDown
         'THIS SUBROUTINE CHECKS FOR OTHER KEY & JUMP TO NEXT / PREVIOUS KEY HITS
 
         Select Case e.KeyCode
@@ -555,7 +555,7 @@ Public Class frmTPadDataMDI
         frmTimeLockMDI.ShowCursor()
     End Sub
 
-    Private Sub fpRawData_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub fpTPadData_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles fpTPadData.MouseUp
         lngActiveRow = fpTPadData.Sheets(0).ActiveRowIndex
     End Sub
 

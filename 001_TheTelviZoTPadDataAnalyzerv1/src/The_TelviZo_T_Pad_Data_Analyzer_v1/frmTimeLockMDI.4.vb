@@ -41,7 +41,7 @@ Partial Public Class frmTimeLockMDI
         ' The timestamp text must have two-digit fields at character positions 12, 15 and 18 and
         ' three digits at 21 (Mid is 1-based). A shorter or non-numeric field makes CDbl or CInt
         ' throw, and nothing here catches it. For example, hour 01, minute 05, second 07 and
-        ' millisecond 123 give 360000 + 300000 + 7000 + 123 = 667123.
+        ' millisecond 123 give 3600000 + 300000 + 7000 + 123 = 3907123.
         Dim lngExpGenTime As Long
         Dim intTPadTimeHour As Integer
         Dim intTPadTimeMin As Integer
@@ -107,7 +107,7 @@ Partial Public Class frmTimeLockMDI
                 strExpGenTime = CStr(frmExpGenDataMDI.fpExpGenData.Sheets(0).Cells(lngExpGenDataLoop, 0).Value)
 
                 'Extract the hours from ExpGenData TIME-KEYDOWN data - and convert it to millisec
-                intExpGenTimeHour = CInt((CDbl(Mid(strExpGenTime, 12, 2))) * 360000)
+                intExpGenTimeHour = CInt((CDbl(Mid(strExpGenTime, 12, 2))) * 3600000)
 
                 'Extract the minutes from ExpGenData TIME-KEYDOWN data - and convert it to millisec
                 intExpGenTimeMin = CInt((CDbl(Mid(strExpGenTime, 15, 2))) * 60000)
@@ -128,7 +128,7 @@ Partial Public Class frmTimeLockMDI
                     strTPadTime = CStr(frmTPadDataMDI.fpTPadData.Sheets(0).Cells(lngTPadDataLoop, 0).Value)
 
                     'Extract the hours from TPAdData TIME-KEYDOWN data
-                    intTPadTimeHour = CInt(CDbl(Mid(strTPadTime, 12, 2)) * 360000)
+                    intTPadTimeHour = CInt(CDbl(Mid(strTPadTime, 12, 2)) * 3600000)
 
                     'Extract the minutes from TPaddata TIME-KEYDOWN data
                     intTPadTimeMin = CInt((CDbl(Mid(strTPadTime, 15, 2))) * 60000)
@@ -162,7 +162,7 @@ Partial Public Class frmTimeLockMDI
                             strTPadTime = CStr(frmTPadDataMDI.fpTPadData.Sheets(0).Cells(lngTPadDataLoop - 1, 0).Value)
 
                             'Extract the hours from TPAdData TIME-KEYDOWN data
-                            intTPadTimeHour = CInt(CDbl(Mid(strTPadTime, 12, 2)) * 360000)
+                            intTPadTimeHour = CInt(CDbl(Mid(strTPadTime, 12, 2)) * 3600000)
 
                             'Extract the minutes from TPaddata TIME-KEYDOWN data
                             intTPadTimeMin = CInt((CDbl(Mid(strTPadTime, 15, 2))) * 60000)
@@ -190,7 +190,7 @@ Partial Public Class frmTimeLockMDI
                             strTPadTime = CStr(frmTPadDataMDI.fpTPadData.Sheets(0).Cells(lngTPadDataLoop + 1, 0).Value)
 
                             'Extract the hours from TPAdData TIME-KEYDOWN data
-                            intTPadTimeHour = CInt(CDbl(Mid(strTPadTime, 12, 2)) * 360000)
+                            intTPadTimeHour = CInt(CDbl(Mid(strTPadTime, 12, 2)) * 3600000)
 
                             'Extract the minutes from TPaddata TIME-KEYDOWN data
                             intTPadTimeMin = CInt((CDbl(Mid(strTPadTime, 15, 2))) * 60000)
@@ -405,7 +405,7 @@ Partial Public Class frmTimeLockMDI
         strTimeLockExpGenData = CStr(frmExpGenDataMDI.fpExpGenData.Sheets(0).Cells(intExpGenLine - 1, intExpGenAllKeysUpExpGenCol).Value)
 
         'Extract the hours from ExpGenData TIME-KEYDOWN data - and convert it to millisec
-        Dim intExpGenTimeHour As Integer = CInt((CDbl(Mid(strTimeLockExpGenData, 12, 2))) * 360000)
+        Dim intExpGenTimeHour As Integer = CInt((CDbl(Mid(strTimeLockExpGenData, 12, 2))) * 3600000)
 
         'Extract the minutes from ExpGenData TIME-KEYDOWN data - and convert it to millisec
         Dim intExpGenTimeMin As Integer = CInt((CDbl(Mid(strTimeLockExpGenData, 15, 2))) * 60000)
@@ -443,7 +443,7 @@ Partial Public Class frmTimeLockMDI
 
                 'Extract the hours from TPAdData TIME-KEYDOWN data
                 'Convert hours to milliseconds
-                intExpGenTimeHour = CInt((CDbl(Mid(strTimeLock, 12, 2))) * 360000)
+                intExpGenTimeHour = CInt((CDbl(Mid(strTimeLock, 12, 2))) * 3600000)
 
                 'Extract the minutes from TPaddata TIME-KEYDOWN data
                 'Convert minutes to milliseconds
@@ -467,7 +467,7 @@ Partial Public Class frmTimeLockMDI
 
                 'Extract the hours from TPAdData TIME-KEYDOWN data
                 'Convert hours to milliseconds
-                intExpGenTimeHour = CInt((CDbl(Mid(strTimeLock, 12, 2))) * 360000)
+                intExpGenTimeHour = CInt((CDbl(Mid(strTimeLock, 12, 2))) * 3600000)
 
                 'Extract the minutes from TPaddata TIME-KEYDOWN data
                 'Convert minutes to milliseconds
@@ -594,7 +594,7 @@ Partial Public Class frmTimeLockMDI
                         strTimeLockExpGenData = CStr(frmExpGenDataMDI.fpExpGenData.Sheets(0).Cells(intExpGenLine - 1, intExpGenAllKeysUpExpGenCol).Value)
 
                         'Extract the hours from ExpGenData TIME-KEYDOWN data - and convert it to millisec
-                        intExpGenTimeHour = CInt((CDbl(Mid(strTimeLockExpGenData, 12, 2))) * 360000)
+                        intExpGenTimeHour = CInt((CDbl(Mid(strTimeLockExpGenData, 12, 2))) * 3600000)
 
                         'Extract the minutes from ExpGenData TIME-KEYDOWN data - and convert it to millisec
                         intExpGenTimeMin = CInt((CDbl(Mid(strTimeLockExpGenData, 15, 2))) * 60000)
@@ -644,7 +644,7 @@ Partial Public Class frmTimeLockMDI
                         strTimeLockExpGenData = CStr(frmExpGenDataMDI.fpExpGenData.Sheets(0).Cells(intExpGenLine - 1, intExpGenAllKeysUpExpGenCol).Value)
 
                         'Extract the hours from ExpGenData TIME-KEYDOWN data - and convert it to millisec
-                        intExpGenTimeHour = CInt((CDbl(Mid(strTimeLockExpGenData, 12, 2))) * 360000)
+                        intExpGenTimeHour = CInt((CDbl(Mid(strTimeLockExpGenData, 12, 2))) * 3600000)
 
                         'Extract the minutes from ExpGenData TIME-KEYDOWN data - and convert it to millisec
                         intExpGenTimeMin = CInt((CDbl(Mid(strTimeLockExpGenData, 15, 2))) * 60000)
@@ -699,7 +699,7 @@ Partial Public Class frmTimeLockMDI
                         strTimeLockExpGenData = CStr(frmExpGenDataMDI.fpExpGenData.Sheets(0).Cells(intExpGenLine - 1, intExpGenAllKeysUpExpGenCol).Value)
 
                         'Extract the hours from ExpGenData TIME-KEYDOWN data - and convert it to millisec
-                        intExpGenTimeHour = CInt((CDbl(Mid(strTimeLockExpGenData, 12, 2))) * 360000)
+                        intExpGenTimeHour = CInt((CDbl(Mid(strTimeLockExpGenData, 12, 2))) * 3600000)
 
                         'Extract the minutes from ExpGenData TIME-KEYDOWN data - and convert it to millisec
                         intExpGenTimeMin = CInt((CDbl(Mid(strTimeLockExpGenData, 15, 2))) * 60000)
@@ -841,6 +841,10 @@ Partial Public Class frmTimeLockMDI
             lblStatusUpdate.Text = "Plotting button forces..."
             lblStatusUpdate.Invalidate()
             Application.DoEvents()
+
+            'Show the graph as the third child window
+            frmTimeLockGraphMDI.MdiParent = Me
+            frmTimeLockGraphMDI.Show()
 
             'Graph details
             '-------------

@@ -176,6 +176,8 @@ Partial Public Class frmTimeLockMDI
             filTemporaryPSLGENFile.WriteLine(strPSLTemp)
             strPSLTemp = filPSLFile.ReadLine()
             filTemporaryPSLGENFile.WriteLine(strPSLTemp)
+            strPSLTemp = filPSLFile.ReadLine()
+            filTemporaryPSLGENFile.WriteLine(strPSLTemp)
             ' This is a two-row window. Index 2 holds the row being decided and index 1 the row
             ' after it, so an event can go to whichever of the two is nearer.
             strSPLFILEARRAY(2) = filPSLFile.ReadLine()
