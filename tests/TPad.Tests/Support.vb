@@ -123,3 +123,44 @@ End Class
 Public Class DeviceCollection
     Implements ICollectionFixture(Of Device)
 End Class
+
+''' <summary>Answers the modal windows that open while it lives: a file dialog gets the next name typed
+''' into its file name box and its Open/Save button pressed; any other modal window (a message, About) is
+''' closed and its title kept in Closed.</summary>
+Public Class ModalAnswers
+    Implements IDisposable
+    Private ReadOnly names As New Queue(Of String)
+    Public ReadOnly Closed As New List(Of String)
+    Private WithEvents tmr As New System.Windows.Forms.Timer With {.Interval = 100}
+
+    Public Sub New(ParamArray fileNames() As String)
+        For Each n As String In fileNames
+            names.Enqueue(n)
+        Next
+        tmr.Start()
+    End Sub
+
+    Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(k) {k}.Concat(All(k)))
+    End Function
+
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmr.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Modal Then Continue For
+            Dim box As ComboBox = All(f).OfType(Of ComboBox)().FirstOrDefault(Function(b) b.GetType() Is GetType(ComboBox) AndAlso b.DropDownStyle = ComboBoxStyle.DropDown)
+            Dim ok As Button = All(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Open" OrElse b.Text = "Save")
+            If box IsNot Nothing AndAlso ok IsNot Nothing AndAlso names.Count > 0 Then
+                box.Text = names.Dequeue()
+                ok.PerformClick()
+            Else
+                Closed.Add(f.Text)
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        tmr.Stop()
+        tmr.Dispose()
+    End Sub
+End Class
