@@ -157,6 +157,17 @@ Module TPadDevice
             Command(rx)
             rx = ""
         End If
+        ' TTL output bytes have no line end and may run straight into the next command: in modes
+        ' 1-5 a line character at the start of a command acts at once, and in mode 6 two hex
+        ' digits followed by anything but the O of AAO were a whole port byte.
+        If pending = "" AndAlso rx = "" AndAlso mode >= 1 AndAlso mode <= 5 AndAlso (TtlOn & TtlOff).IndexOf(c) >= 0 Then
+            Command(c)
+            Exit Sub
+        End If
+        If pending = "" AndAlso mode = 6 AndAlso rx Like "[0-9A-F][0-9A-F]" AndAlso c <> "O"c Then
+            Command(rx)
+            rx = ""
+        End If
         rx = rx & c
         If rx.EndsWith(">>") Then
             rx = rx.Substring(0, rx.Length - 2)
