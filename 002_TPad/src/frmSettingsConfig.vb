@@ -80,20 +80,27 @@ Public Class frmSettingsConfig
         ' whatever it holds once the second wait ends.
         strGetSettings = ""
         booGSETSTOPReceived = False
-        strLastCommandSent = "GETS"
+        ' The reply to X is taken by its own reader, as on connect, so the collected text starts
+        ' at the GETS header and the main window reads the same line order as on connect.
+        strLastCommandSent = "X"
         strBuffer = ""
 
         ' Every command from this form is preceded by "X". The 500 ms waits are the only pacing
         ' before the reply is split.
         WriteCOM("X" & vbCrLf)
         Wait(500)
+        strLastCommandSent = "GETS"
+        ' A send from this form leaves the terminal flag set, which would hand the first lines of
+        ' the reply to the terminal instead.
+        booSerialCommandSent = False
         WriteCOM("GETS" & vbCrLf)
         Wait(500)
 
         Dim intHold As Integer, intCount As Integer = -1
         ' If nothing arrived during the waits, strGetSettings is empty. Split then yields one
-        ' empty string, intCount stays -1 and no field on the form changes.
-        Dim strHold() As String = Split(strGetSettings, vbCrLf)
+        ' empty string, intCount ends at 0 (the X line) and no field on the form changes.
+        ' Line 0 stands for the reply to X, which its own reader takes, so the GETS header is line 1.
+        Dim strHold() As String = Split("X" & vbCrLf & strGetSettings, vbCrLf)
 
         ' Packs the non-empty lines to the front in place, so indices below count only real lines.
         ' Example: "GETS", "", "0" becomes "GETS", "0" with intCount = 1.
@@ -116,7 +123,7 @@ Public Class frmSettingsConfig
 
             If intHold > 0 Then rtbReceive.Text = rtbReceive.Text & strVariable & vbCrLf
 
-            ' Indices count non-empty lines. 0 is the GETS echo and is not shown. 1 only appears
+            ' Indices count non-empty lines. 0 is the X line and is not shown. 1 only appears
             ' in rtbReceive. Anything past 54 is shown but not applied.
             Select Case intHold
 
