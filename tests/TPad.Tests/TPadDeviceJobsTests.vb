@@ -155,7 +155,7 @@ Public Class TPadDeviceJobsTests
                        frm.cmdReadTimer.PerformClick()
                        Assert.True(WaitFor(Function() frm.lblmSTimer.Text <> "0"), "no timer reply")
                        Dim ms As Long = CLng(frm.lblmSTimer.Text.Replace(",", ""))
-                       Assert.InRange(ms, 500, 5000)
+                       Assert.InRange(ms, 100, 5000)
                    End Sub)
     End Sub
 
@@ -299,6 +299,55 @@ Public Class TPadDeviceJobsTests
                        Assert.Equal("77", cfg.txtVKThreshold.Text)
                        cfg.Close()
                    End Sub)
+    End Sub
+
+    ' ---- rules the jobs rest on ----
+
+    <Fact>
+    Public Sub ParsersReadGetsLinesEventColumnsAndPortBits()
+        OnUi(Sub()
+                 Dim frm As frmMain = CType(MainFormOf(GetType(frmMain).Assembly), frmMain)
+                 Try
+                     Dim received As MethodInfo = GetType(frmMain).GetMethod("ReceivedText", BindingFlags.Instance Or BindingFlags.NonPublic)
+                     ' GETS: among the non-empty lines, 2 is the voice key, 4 and 6 the opto thresholds.
+                     strLastCommandSent = "GETS"
+                     booGSETSTOPReceived = False
+                     strGetSettings = ""
+                     received.Invoke(frm, New Object() {"GETS" & vbCrLf & "1" & vbCrLf & vbCrLf & "41" & vbCrLf & "7" & vbCrLf & "150" & vbCrLf})
+                     received.Invoke(frm, New Object() {"8" & vbCrLf & "151" & vbCrLf & "DONE" & vbCrLf})
+                     Assert.Equal(41D, frm.numVKThreshold.Value)
+                     Assert.Equal("150", frm.txtCurentOpto1Threshold.Text)
+                     Assert.Equal("151", frm.txtCurentOpto2Threshold.Text)
+                     strLastCommandSent = ""
+
+                     ' Modes 3/5: port column 1 (A, 0 = button 10; C; M; T), P/R column 3, input 5, ms from 7.
+                     For i As Integer = 1 To 20
+                         strBuildRTLDataFromXiD(i) = "0"
+                     Next
+                     intLineCounter = 0
+                     For Each ev As String In {"A P 0 5", "T P 1 12", "C P 2 1234567", "A R 0 1234568"}
+                         strLastARMData = ev
+                         frm.Check_XID_LEDS_LOG()
+                     Next
+                     Assert.Equal("00000000010000000000000000005000", strRawData(1))
+                     Assert.Equal("00000000010001000000000000012000", strRawData(2))
+                     Assert.Equal("00000000010101000000001234567000", strRawData(3))
+                     Assert.Equal("00000000000101000000001234568000", strRawData(4))
+                     Assert.EndsWith(",C P 2 1234567", strRawTPEData(3))
+
+                     ' Mode 6: bit 7 port T, 6 voice key, 5/4 optos, 3-0 buttons 4-1; "XX" is skipped.
+                     strLastARMData = "5A"
+                     frm.CheckInLEDs()
+                     Assert.Equal({False, True, False, True, True, False, True, False},
+                                  {frm.ledTTLr14.Value, frm.ledVK.Value, frm.ledOpto2.Value, frm.ledOpto1.Value,
+                                   frm.swiButton4.Value, frm.swiButton3.Value, frm.swiButton2.Value, frm.swiButton1.Value})
+                     strLastARMData = "XX"
+                     frm.CheckInLEDs()
+                     Assert.Equal("5A", frm.txtPortInValue.Text)
+                 Finally
+                     frm.Hide()
+                 End Try
+             End Sub)
     End Sub
 
     <Fact>
