@@ -294,10 +294,11 @@ Partial Public Class frmMain
             Application.DoEvents()
 
             strRTLFilename = (OpenFileDialog.FileName)
-            ' InStrRev is 1-based and returns 0 when there is no backslash. In that case
+            ' InStrRev is 1-based and returns 0 when there is no path separator ("\" on Windows, "/"
+            ' under Mono on Linux). In that case
             ' strShortRTLFilename keeps its previous value. For "C:\Data\run1.rtl" the slash is at
             ' 8, so Right takes 16 - 8 = 8 chars, "run1.rtl".
-            Dim intFinalSlashPosition = InStrRev(strRTLFilename, "\")
+            Dim intFinalSlashPosition = InStrRev(strRTLFilename, IO.Path.DirectorySeparatorChar)
             If intFinalSlashPosition <> 0 Then
                 strShortRTLFilename = Microsoft.VisualBasic.Right(strRTLFilename, ((Len(strRTLFilename) - intFinalSlashPosition)))
             End If

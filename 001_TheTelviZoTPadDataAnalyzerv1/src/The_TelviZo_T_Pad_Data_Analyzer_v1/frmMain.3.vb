@@ -450,7 +450,13 @@ Partial Public Class frmMain
 
 
     Private Sub SearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchToolStripMenuItem.Click
-        System.Diagnostics.Process.Start("http://www.vendor.example")
+        ' Mono 6.6 and later no longer pass a URL on to xdg-open (mono/mono#19836), so on Linux
+        ' the URL is given to xdg-open itself.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", "http://www.vendor.example")
+        Else
+            System.Diagnostics.Process.Start("http://www.vendor.example")
+        End If
 
     End Sub
 
@@ -549,7 +555,7 @@ Partial Public Class frmMain
         NewOrClose()
     End Sub
 
-    Private Sub SaveAsToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripButton.Click
+    Private Sub SaveAsToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripButton.Click, SaveAsToolStripMenuItem.Click
         SaveAsRTLFile()
     End Sub
 

@@ -428,7 +428,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub CopyRawTTLeSpreadsheetToClipboardToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CopyRawTTLeSpreadsheetToClipboardToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyRawTTLeSpreadsheetToClipboardToolStripMenuItem.Click
 
         ' Invalidate followed by DoEvents lets the status text paint before the copy ties up the
         ' UI thread.
@@ -450,7 +450,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ExportRawTTLeDayaToTABFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExportRawTTLeDayaToTABFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportRawTTLeDataToTABFileToolStripMenuItem.Click
 
         ExportRawTTLDataToTabFile()
 
@@ -619,7 +619,7 @@ Partial Public Class frmMain
     ''' The progress bar takes whatever width is left after the two status labels and a margin. The
     ''' margin is 30 when maximised and 40 otherwise.
     ''' </summary>
-    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 
         If Me.WindowState = FormWindowState.Maximized Then
 
@@ -648,7 +648,7 @@ Partial Public Class frmMain
 
 #End Region
 
-    Private Sub ExportAllRawDataToTXTFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExportAllRawDataToTXTFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportAllRawDataToTXTFileToolStripMenuItem.Click
 
         frmRawData.Export_Raw_Data_From_Sheets()
 

@@ -16,7 +16,7 @@ Partial Public Class frmMain
 
 #Region "TSIP Forms Buttons"
 
-    Private Sub ToolStripButton1_Click_1(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToolStripButton1_Click_1(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton1.Click
         Dim isRunning As Boolean = False
 
         ' scans for running instance of T-Pad
@@ -26,6 +26,11 @@ Partial Public Class frmMain
             ' this text counts as a running copy.
             If p.ProcessName.StartsWith("JALROTEC T-Pad") Then
                 isRunning = True
+            End If
+            ' Under Mono every program's process is named after mono itself ("mono-sgen"), so there
+            ' T-Pad is known by the T-Pad.exe on its command line.
+            If p.ProcessName.StartsWith("mono") AndAlso IO.File.Exists("/proc/" & p.Id & "/cmdline") Then
+                If IO.File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("T-Pad.exe" & vbNullChar) Then isRunning = True
             End If
         Next
 

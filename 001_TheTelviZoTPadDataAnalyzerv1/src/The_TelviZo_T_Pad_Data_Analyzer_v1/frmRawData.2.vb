@@ -349,10 +349,12 @@ Partial Public Class frmRawData
         ' to "[Data]", becomes the notes.
         Do While strFullLineFromFile <> "[Data]"
             strFullLineFromFile = sr.ReadLine
-            ' Each kept line gets vbCrLf appended, so non-empty notes always end with a line
-            ' break.
+            ' Each kept line gets vbCrLf appended.
             If strFullLineFromFile <> "[Data]" Then strLongFormatDescriptionFromFile = strLongFormatDescriptionFromFile & strFullLineFromFile & vbCrLf
         Loop
+        ' The last line break is the one the save wrote after the notes, so it is taken off again
+        ' and notes come back as they were saved.
+        If strLongFormatDescriptionFromFile.EndsWith(vbCrLf) Then strLongFormatDescriptionFromFile = strLongFormatDescriptionFromFile.Remove(strLongFormatDescriptionFromFile.Length - 2)
 
         'Display the info on the notes form
         frmNotes.txtNotes.Text = strLongFormatDescriptionFromFile

@@ -93,7 +93,7 @@ Partial Public Class frmMain
         frmScopeNEW.Show()
     End Sub
 
-    Private Sub OpenToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripButton.Click
+    Private Sub OpenToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripButton.Click, OpenToolStripMenuItem.Click
         'file stuff
         OpenRTLFile()
 
@@ -187,10 +187,11 @@ Partial Public Class frmMain
             strRTLFilename = MyFileDialog.FileName
 
             Dim intTempLen As Integer
-            ' InStrRev returns 0 when there is no backslash, and an Integer compared with Nothing
+            ' InStrRev returns 0 when there is no path separator ("\" on Windows, "/" under Mono on
+            ' Linux), and an Integer compared with Nothing
             ' compares with 0. In that case strShortRTLFilename keeps its old value. Example:
             ' "C:\caps\run.rtl" gives 8, then Right(15 - 8 = 7) = "run.rtl".
-            intTempLen = InStrRev(strRTLFilename, "\")
+            intTempLen = InStrRev(strRTLFilename, IO.Path.DirectorySeparatorChar)
             If intTempLen <> Nothing Then
                 strShortRTLFilename = Microsoft.VisualBasic.Right$(strRTLFilename, Len(strRTLFilename) - intTempLen)
             End If
