@@ -418,6 +418,12 @@ Namespace NationalInstruments.UI.WindowsForms
             If CursorYAxis(c) IsNot Nothing Then c.YPosition = FromPixel(CursorYAxis(c).Range, py, area.Top, area.Height, True)
         End Sub
 
+        ' The graph takes every character typed on it, so a letter reaches its KeyPress and not a
+        ' menu of the form (Mono opens a menu on its bare mnemonic letter).
+        Protected Overrides Function IsInputChar(ByVal charCode As Char) As Boolean
+            Return True
+        End Function
+
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             Focus()
             If e.Button = MouseButtons.Left Then

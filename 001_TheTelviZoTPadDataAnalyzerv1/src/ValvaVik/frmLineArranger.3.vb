@@ -279,10 +279,10 @@ Partial Class frmLineArranger
         Next
 
         'trash the structure handle hanging around in windows memory
-        Me.DestroyHandle()
-        ' DestroyHandle runs before Close, so the window handle is released even if something
-        ' still holds a reference to this form.
+        ' Close runs before DestroyHandle: a modal window whose handle is gone before Close
+        ' leaves its owner disabled under Mono.
         Me.Close()
+        Me.DestroyHandle()
 
 
     End Sub
@@ -321,9 +321,9 @@ Partial Class frmLineArranger
         frmScopeNEW.ScopePlot()
 
         'trash the structure handle hanging around in windows memory
-        Me.DestroyHandle()
-        ' Same teardown order as in cmdDone_Click: release the handle, then close.
+        ' Same teardown order as in cmdDone_Click: close, then release the handle.
         Me.Close()
+        Me.DestroyHandle()
 
 
     End Sub
