@@ -1,0 +1,79 @@
+Imports System.Drawing
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>Job T15, the Sensor Check Utility, opened from the T-Pad program's Tools menu.</summary>
+Public Class TPadSensorCheckTests
+
+    Private Shared Function OpenSensorCheck() As T_Pad.frmSensorCheck
+        Dim main As T_Pad.frmMain = DefaultOf(Of T_Pad.frmMain)()
+        main.SensorCheckUtilotyToolStripMenuItem.PerformClick()
+        Dim frm As T_Pad.frmSensorCheck = DefaultOf(Of T_Pad.frmSensorCheck)()
+        Assert.True(WaitFor(Function() frm.Visible))
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub FlashingBlockAndBitmapTestsAlternateUntilStopped()
+        OnUi(Sub()
+                 Dim frm As T_Pad.frmSensorCheck = OpenSensorCheck()
+                 Assert.True(frm.KeyPreview)
+                 frm.MSOnOffToolStripMenuItem3.PerformClick()
+                 Dim first As Color = frm.panOpto.BackColor
+                 Assert.True(WaitFor(Function() frm.panOpto.BackColor <> first, 1000), "the block does not flash")
+                 frm.StopToolStripMenuItem.PerformClick()
+                 Assert.Equal(Color.Black, frm.panOpto.BackColor)
+
+                 frm.MSOnOffToolStripMenuItem15.PerformClick()
+                 Assert.True(frm.picStimulus.Visible)
+                 Assert.Same(frm.picImage1.Image, frm.picStimulus.Image)
+                 frm.tmrBitmapTest.Interval = 50
+                 Assert.True(WaitFor(Function() frm.picStimulus.Image Is frm.picImage2.Image, 1000), "the bitmap does not change")
+                 frm.StopAllVisualsToolStripMenuItem.PerformClick()
+                 Assert.False(frm.tmrBitmapTest.Enabled)
+                 frm.Hide()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TonesAndCrossModalPlayEachSideInTurn()
+        OnUi(Sub()
+                 Dim frm As T_Pad.frmSensorCheck = OpenSensorCheck()
+                 frm.PingPongLeftRightChannelsEvey1000mSToolStripMenuItem.PerformClick()
+                 frm.tmrAudioPingPong.Interval = 50
+                 Assert.True(WaitFor(Function() frm.panLeftSpeaker.BackColor = Color.White AndAlso frm.panRightSpeaker.BackColor = Color.Black, 1000))
+                 Assert.True(WaitFor(Function() frm.panRightSpeaker.BackColor = Color.White AndAlso frm.panLeftSpeaker.BackColor = Color.Black, 1000))
+                 frm.StopAllTonesToolStripMenuItem.PerformClick()
+                 Assert.False(frm.tmrAudioPingPong.Enabled)
+
+                 ' Cross-modal: image 1 with the left tone now, image 2 with the right tone on the next tick.
+                 frm.MSToolStripMenuItem1.PerformClick()
+                 Assert.Same(frm.picImage1.Image, frm.picStimulus.Image)
+                 Assert.Equal(Color.White, frm.panLeftSpeaker.BackColor)
+                 frm.tmrCrossModal.Interval = 50
+                 Assert.True(WaitFor(Function() frm.picStimulus.Image Is frm.picImage2.Image, 1000))
+                 Assert.Equal(Color.White, frm.panRightSpeaker.BackColor)
+                 frm.StopToolStripMenuItem2.PerformClick()
+                 Assert.False(frm.tmrCrossModal.Enabled)
+                 frm.Hide()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MousePressesCountOnEveryControlUntilReset()
+        OnUi(Sub()
+                 Dim frm As T_Pad.frmSensorCheck = OpenSensorCheck()
+                 frm.ResetCountersToolStripMenuItem.PerformClick()
+                 Dim press As MethodInfo = GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic)
+                 For Each target As Control In {CType(frm, Control), frm.panOpto, frm.Button2}
+                     press.Invoke(target, {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
+                 Next
+                 Assert.Equal("3", frm.lblMouseCount.Text)
+                 Assert.Equal(Color.White, frm.panMouseActivity.BackColor)
+                 frm.ResetCountersToolStripMenuItem.PerformClick()
+                 Assert.Equal("0", frm.lblMouseCount.Text)
+                 frm.Hide()
+             End Sub)
+    End Sub
+End Class
