@@ -1,5 +1,4 @@
 Imports System.Configuration
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 Imports A = The_TelviZo_T_Pad_Data_Analyzer_v1
@@ -13,16 +12,10 @@ Public Class AnalyzerDeviceToolsTests
         dev = device
     End Sub
 
-    ''' <summary>A default form instance of the Analyzer (My.Forms).</summary>
-    Private Shared Function DefaultForm(ByVal name As String) As Form
-        Dim forms As Object = GetType(A.frmMain).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Return CType(forms.GetType().GetProperty(name).GetValue(forms), Form)
-    End Function
-
     ''' <summary>The Analyzer started its own way, then its device settings pointed at the stand-in's port.</summary>
     Private Function StartAnalyzer() As A.frmMain
         MainFormOf(GetType(A.frmMain).Assembly)
-        Dim main As A.frmMain = CType(DefaultForm("frmMain"), A.frmMain)
+        Dim main As A.frmMain = DefaultOf(Of A.frmMain)()
         Assert.True(WaitFor(Function() main.Visible, 10000), "no main window")
         A.Module1.strCOMPort = dev.Port
         A.Module1.strBaudRate = "115200"
@@ -88,7 +81,7 @@ Public Class AnalyzerDeviceToolsTests
     Public Sub CtrlF9AdjustsOpto1FromTheSensorLevelAndSavesIt()
         OnUi(Sub()
                  Dim main As A.frmMain = StartAnalyzer()
-                 Dim aao As A.frmAutoAdjustOptos = CType(DefaultForm("frmAutoAdjustOptos"), A.frmAutoAdjustOptos)
+                 Dim aao As A.frmAutoAdjustOptos = DefaultOf(Of A.frmAutoAdjustOptos)()
                  dev.Type("level opto1 20")
                  Dim started As Boolean = False
                  Dim white As Boolean = False
@@ -128,7 +121,7 @@ Public Class AnalyzerDeviceToolsTests
     Public Sub ReadingsTooCloseLeaveTheThresholdAndResendTheCurrentValues()
         OnUi(Sub()
                  Dim main As A.frmMain = StartAnalyzer()
-                 Dim aao As A.frmAutoAdjustOptos = CType(DefaultForm("frmAutoAdjustOptos"), A.frmAutoAdjustOptos)
+                 Dim aao As A.frmAutoAdjustOptos = DefaultOf(Of A.frmAutoAdjustOptos)()
                  dev.Type("level opto2 0")
                  Dim answer As Timer = Answerer(Sub()
                                                 End Sub)
@@ -156,7 +149,7 @@ Public Class AnalyzerDeviceToolsTests
         OnUi(Sub()
                  Dim main As A.frmMain = StartAnalyzer()
                  main.SensorCheckUtilityToolStripMenuItem.PerformClick()
-                 Dim scu As Form = DefaultForm("frmSensorCheck")
+                 Dim scu As Form = Application.OpenForms.Cast(Of Form)().First(Function(f) f.Name = "frmSensorCheck" AndAlso f.GetType().Assembly Is GetType(A.frmMain).Assembly)
                  Try
                      Assert.True(WaitFor(Function() scu.Visible))
                  Finally
@@ -173,7 +166,7 @@ Public Class AnalyzerDeviceToolsTests
                                                 End Sub)
                  Try
                      main.FormatJALROTECMemoryToolStripMenuItem.PerformClick()
-                     Assert.True(WaitFor(Function() Not main.tmrFormatCheck.Enabled, 5000), "no DONE; " & String.Join(" | ", dev.Output.Skip(Math.Max(0, dev.Output.Count - 40))))
+                     Assert.True(WaitFor(Function() Not main.tmrFormatCheck.Enabled, 5000), "no DONE; ")
                      Assert.Contains("DONE;", main.rtbReceived.Text)
                      Assert.Equal("Ready", main.lblStatusBarText.Text)
                      Assert.False(main.comPort.IsOpen)
