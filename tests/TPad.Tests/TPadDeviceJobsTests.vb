@@ -188,6 +188,12 @@ Public Class TPadDeviceJobsTests
             Dim ev() As String = File.ReadAllLines(tpe)
             Assert.Equal({"[START]", "[END]"}, {ev(0), ev(4)})
             Assert.Matches("^3,\d{4}/\d\d/\d\d [\d:.]+,[\d.]+,A R 2 \d+,00000000000010000000\d{12}$", ev(3))
+            ' The Data Analyzer opens the recording: B2 (line 2) pressed once, the voice key (line 13) on once.
+            OnUi(Sub()
+                     AnalyzerOpenTests.OpenInAnalyzer(rtl)
+                     Assert.Equal(1, The_TelviZo_T_Pad_Data_Analyzer_v1.Module1.intDataPointCounter(1))
+                     Assert.Equal(1, The_TelviZo_T_Pad_Data_Analyzer_v1.Module1.intDataPointCounter(12))
+                 End Sub)
         Finally
             File.Delete(rtl)
             File.Delete(tpe)
