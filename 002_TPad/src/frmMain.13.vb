@@ -192,6 +192,7 @@ Partial Public Class frmMain
             ' "R" is written without the CR LF that the other commands carry.
             WriteCOM("R")
             lblmSTimer.Text = 0
+            QueryPerformanceCounter(Ctr1)
         Else
             MessageBox.Show("You must select XiD Mode 3 or Mode 5 to record streaming XiD Data to a File", "XiD Mode Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If

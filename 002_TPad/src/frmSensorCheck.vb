@@ -2,6 +2,7 @@ Partial Public Class frmSensorCheck
     Inherits System.Windows.Forms.Form
 
     Dim intMouseActivityCount As Integer = 0
+    Dim intKeyboardActivityCount As Integer = 0
 
     ''' <summary>
     ''' Handles key release. The released key's on-screen button goes back to the default colour,
@@ -15,257 +16,7 @@ Partial Public Class frmSensorCheck
         ' identified.
         lblCurrentKey.Text = CInt(e.KeyCode)
 
-        Select Case e.KeyCode
-
-            Case Keys.Left
-                Button94.BackColor = DefaultBackColor
-
-            Case Keys.Right
-                Button96.BackColor = DefaultBackColor
-
-            Case Keys.Up
-                Button93.BackColor = DefaultBackColor
-
-            Case Keys.Down
-                Button95.BackColor = DefaultBackColor
-
-            Case Keys.Enter
-                Button104.BackColor = DefaultBackColor
-
-            Case Keys.CapsLock
-                Button82.BackColor = DefaultBackColor
-
-            Case Keys.D0
-                Button37.BackColor = DefaultBackColor
-            Case Keys.D1
-                Button28.BackColor = DefaultBackColor
-            Case Keys.D2
-                Button29.BackColor = DefaultBackColor
-            Case Keys.D3
-                Button30.BackColor = DefaultBackColor
-            Case Keys.D4
-                Button31.BackColor = DefaultBackColor
-            Case Keys.D5
-                Button32.BackColor = DefaultBackColor
-            Case Keys.D6
-                Button33.BackColor = DefaultBackColor
-            Case Keys.D7
-                Button34.BackColor = DefaultBackColor
-            Case Keys.D8
-                Button35.BackColor = DefaultBackColor
-            Case Keys.D9
-                Button36.BackColor = DefaultBackColor
-
-            Case Keys.NumPad0
-                Button47.BackColor = DefaultBackColor
-            Case Keys.NumPad1
-                Button44.BackColor = DefaultBackColor
-            Case Keys.NumPad2
-                Button45.BackColor = DefaultBackColor
-            Case Keys.NumPad3
-                Button46.BackColor = DefaultBackColor
-            Case Keys.NumPad4
-                Button41.BackColor = DefaultBackColor
-            Case Keys.NumPad5
-                Button42.BackColor = DefaultBackColor
-            Case Keys.NumPad6
-                Button43.BackColor = DefaultBackColor
-            Case Keys.NumPad7
-                Button38.BackColor = DefaultBackColor
-            Case Keys.NumPad8
-                Button39.BackColor = DefaultBackColor
-            Case Keys.NumPad9
-                Button40.BackColor = DefaultBackColor
-
-            Case Keys.Q
-                Button106.BackColor = DefaultBackColor
-            Case Keys.W
-                Button2.BackColor = DefaultBackColor
-            Case Keys.E
-                Button3.BackColor = DefaultBackColor
-            Case Keys.R
-                Button4.BackColor = DefaultBackColor
-            Case Keys.T
-                Button5.BackColor = DefaultBackColor
-            Case Keys.Y
-                Button6.BackColor = DefaultBackColor
-            Case Keys.U
-                Button7.BackColor = DefaultBackColor
-            Case Keys.I
-                Button8.BackColor = DefaultBackColor
-            Case Keys.O
-                Button9.BackColor = DefaultBackColor
-            Case Keys.P
-                Button10.BackColor = DefaultBackColor
-
-            Case Keys.A
-                Button11.BackColor = DefaultBackColor
-            Case Keys.S
-                Button12.BackColor = DefaultBackColor
-            Case Keys.D
-                Button13.BackColor = DefaultBackColor
-            Case Keys.F
-                Button14.BackColor = DefaultBackColor
-            Case Keys.G
-                Button15.BackColor = DefaultBackColor
-            Case Keys.H
-                Button16.BackColor = DefaultBackColor
-            Case Keys.J
-                Button17.BackColor = DefaultBackColor
-            Case Keys.K
-                Button18.BackColor = DefaultBackColor
-            Case Keys.L
-                Button19.BackColor = DefaultBackColor
-
-            Case Keys.Z
-                Button20.BackColor = DefaultBackColor
-            Case Keys.X
-                Button21.BackColor = DefaultBackColor
-            Case Keys.C
-                Button22.BackColor = DefaultBackColor
-            Case Keys.V
-                Button23.BackColor = DefaultBackColor
-            Case Keys.B
-                Button24.BackColor = DefaultBackColor
-            Case Keys.N
-                Button25.BackColor = DefaultBackColor
-            Case Keys.M
-                Button26.BackColor = DefaultBackColor
-
-
-            Case Keys.Space
-                Button27.BackColor = DefaultBackColor
-
-            Case Keys.OemOpenBrackets
-                Button48.BackColor = DefaultBackColor
-            Case Keys.OemCloseBrackets
-                Button49.BackColor = DefaultBackColor
-            Case Keys.Back
-                Button52.BackColor = DefaultBackColor
-            Case Keys.OemMinus
-                Button50.BackColor = DefaultBackColor
-            Case Keys.Oemplus
-                Button51.BackColor = DefaultBackColor
-            Case Keys.OemSemicolon
-                Button53.BackColor = DefaultBackColor
-            Case Keys.Oemtilde
-                Button54.BackColor = DefaultBackColor
-            Case Keys.OemQuotes
-                Button55.BackColor = DefaultBackColor
-            Case Keys.Oemcomma
-                Button56.BackColor = DefaultBackColor
-            Case Keys.OemPeriod
-                Button57.BackColor = DefaultBackColor
-            Case Keys.OemQuestion
-                Button58.BackColor = DefaultBackColor
-
-            ' KeyCode does not tell left from right for Shift, Ctrl or Alt, so releasing either
-            ' side resets both buttons of the pair.
-            Case Keys.ShiftKey
-                Button59.BackColor = DefaultBackColor
-                Button83.BackColor = DefaultBackColor
-
-
-            Case Keys.Menu
-                Button60.BackColor = DefaultBackColor
-                Button86.BackColor = DefaultBackColor
-
-            Case Keys.RWin
-                Button61.BackColor = DefaultBackColor
-
-            Case Keys.Apps
-                Button62.BackColor = DefaultBackColor
-
-            Case Keys.ControlKey
-                Button63.BackColor = DefaultBackColor
-                Button84.BackColor = DefaultBackColor
-
-            Case Keys.Escape
-                Button65.BackColor = DefaultBackColor
-
-            Case Keys.F1
-                Button66.BackColor = DefaultBackColor
-            Case Keys.F2
-                Button67.BackColor = DefaultBackColor
-            Case Keys.F3
-                Button68.BackColor = DefaultBackColor
-            Case Keys.F4
-                Button69.BackColor = DefaultBackColor
-            Case Keys.F5
-                Button70.BackColor = DefaultBackColor
-            Case Keys.F6
-                Button71.BackColor = DefaultBackColor
-            Case Keys.F7
-                Button72.BackColor = DefaultBackColor
-            Case Keys.F8
-                Button73.BackColor = DefaultBackColor
-            Case Keys.F9
-                Button74.BackColor = DefaultBackColor
-            Case Keys.F10
-                Button75.BackColor = DefaultBackColor
-            Case Keys.F11
-                Button76.BackColor = DefaultBackColor
-            Case Keys.F12
-                Button77.BackColor = DefaultBackColor
-
-            Case Keys.Oem8
-                Button64.BackColor = DefaultBackColor
-
-            Case 999
-                Button81.BackColor = DefaultBackColor
-
-            ' Select Case runs only the first matching Case, and F9 is matched earlier.
-            Case Keys.F9
-                Button82.BackColor = DefaultBackColor
-
-            Case Keys.LWin
-                Button85.BackColor = DefaultBackColor
-
-            Case Keys.Scroll
-                Button79.BackColor = DefaultBackColor
-
-            Case Keys.Pause
-                Button80.BackColor = DefaultBackColor
-
-            Case Keys.Insert
-                Button87.BackColor = DefaultBackColor
-
-            Case Keys.Home
-                Button88.BackColor = DefaultBackColor
-
-            Case Keys.PageUp ' = 33
-                Button89.BackColor = DefaultBackColor
-
-            Case Keys.Decimal
-                Button103.BackColor = DefaultBackColor
-
-            Case Keys.End
-                Button91.BackColor = DefaultBackColor
-
-            Case Keys.PageDown ' = 34
-                Button92.BackColor = DefaultBackColor
-
-            Case Keys.NumLock '= 144
-                Button97.BackColor = DefaultBackColor
-
-            Case Keys.Multiply '= 106
-                Button99.BackColor = DefaultBackColor
-
-            Case Keys.Subtract '= 109
-                Button100.BackColor = DefaultBackColor
-
-            Case Keys.Add ' = 107
-                Button101.BackColor = DefaultBackColor
-
-            Case Keys.Delete '=46
-                Button90.BackColor = DefaultBackColor
-
-
-            Case Keys.OemPipe '=220
-                Button105.BackColor = DefaultBackColor
-
-            Case Else
-        End Select
+        SetKeyButtonColour(e.KeyCode, DefaultBackColor)
 
         ' With KeyPreview on, the form sees the key before the focused control. Handled stops the
         ' control from also acting on the release.
@@ -274,6 +25,276 @@ Partial Public Class frmSensorCheck
         ' Focus is put back on cmdFocus after every key, so key events keep arriving at the same
         ' control whatever was clicked.
         cmdFocus.Focus()
+
+    End Sub
+
+    ''' <summary>
+    ''' Handles key press. The pressed key's on-screen button lights, the keyboard activity panel
+    ''' turns white and the press is counted.
+    ''' </summary>
+    Private Sub frmSensorCheck_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+
+        intKeyboardActivityCount = intKeyboardActivityCount + 1
+
+        lblKeyboardCount.Text = intKeyboardActivityCount
+        panKeyboardActivity.BackColor = Color.White
+        SetKeyButtonColour(e.KeyCode, Color.Lime)
+
+    End Sub
+
+    Private Sub SetKeyButtonColour(ByVal keyCode As Keys, ByVal colButton As Color)
+
+        Select Case keyCode
+
+            Case Keys.Left
+                Button94.BackColor = colButton
+
+            Case Keys.Right
+                Button96.BackColor = colButton
+
+            Case Keys.Up
+                Button93.BackColor = colButton
+
+            Case Keys.Down
+                Button95.BackColor = colButton
+
+            Case Keys.Enter
+                Button104.BackColor = colButton
+
+            Case Keys.CapsLock
+                Button82.BackColor = colButton
+
+            Case Keys.D0
+                Button37.BackColor = colButton
+            Case Keys.D1
+                Button28.BackColor = colButton
+            Case Keys.D2
+                Button29.BackColor = colButton
+            Case Keys.D3
+                Button30.BackColor = colButton
+            Case Keys.D4
+                Button31.BackColor = colButton
+            Case Keys.D5
+                Button32.BackColor = colButton
+            Case Keys.D6
+                Button33.BackColor = colButton
+            Case Keys.D7
+                Button34.BackColor = colButton
+            Case Keys.D8
+                Button35.BackColor = colButton
+            Case Keys.D9
+                Button36.BackColor = colButton
+
+            Case Keys.NumPad0
+                Button47.BackColor = colButton
+            Case Keys.NumPad1
+                Button44.BackColor = colButton
+            Case Keys.NumPad2
+                Button45.BackColor = colButton
+            Case Keys.NumPad3
+                Button46.BackColor = colButton
+            Case Keys.NumPad4
+                Button41.BackColor = colButton
+            Case Keys.NumPad5
+                Button42.BackColor = colButton
+            Case Keys.NumPad6
+                Button43.BackColor = colButton
+            Case Keys.NumPad7
+                Button38.BackColor = colButton
+            Case Keys.NumPad8
+                Button39.BackColor = colButton
+            Case Keys.NumPad9
+                Button40.BackColor = colButton
+
+            Case Keys.Q
+                Button106.BackColor = colButton
+            Case Keys.W
+                Button2.BackColor = colButton
+            Case Keys.E
+                Button3.BackColor = colButton
+            Case Keys.R
+                Button4.BackColor = colButton
+            Case Keys.T
+                Button5.BackColor = colButton
+            Case Keys.Y
+                Button6.BackColor = colButton
+            Case Keys.U
+                Button7.BackColor = colButton
+            Case Keys.I
+                Button8.BackColor = colButton
+            Case Keys.O
+                Button9.BackColor = colButton
+            Case Keys.P
+                Button10.BackColor = colButton
+
+            Case Keys.A
+                Button11.BackColor = colButton
+            Case Keys.S
+                Button12.BackColor = colButton
+            Case Keys.D
+                Button13.BackColor = colButton
+            Case Keys.F
+                Button14.BackColor = colButton
+            Case Keys.G
+                Button15.BackColor = colButton
+            Case Keys.H
+                Button16.BackColor = colButton
+            Case Keys.J
+                Button17.BackColor = colButton
+            Case Keys.K
+                Button18.BackColor = colButton
+            Case Keys.L
+                Button19.BackColor = colButton
+
+            Case Keys.Z
+                Button20.BackColor = colButton
+            Case Keys.X
+                Button21.BackColor = colButton
+            Case Keys.C
+                Button22.BackColor = colButton
+            Case Keys.V
+                Button23.BackColor = colButton
+            Case Keys.B
+                Button24.BackColor = colButton
+            Case Keys.N
+                Button25.BackColor = colButton
+            Case Keys.M
+                Button26.BackColor = colButton
+
+
+            Case Keys.Space
+                Button27.BackColor = colButton
+
+            Case Keys.OemOpenBrackets
+                Button48.BackColor = colButton
+            Case Keys.OemCloseBrackets
+                Button49.BackColor = colButton
+            Case Keys.Back
+                Button52.BackColor = colButton
+            Case Keys.OemMinus
+                Button50.BackColor = colButton
+            Case Keys.Oemplus
+                Button51.BackColor = colButton
+            Case Keys.OemSemicolon
+                Button53.BackColor = colButton
+            Case Keys.Oemtilde
+                Button54.BackColor = colButton
+            Case Keys.OemQuotes
+                Button55.BackColor = colButton
+            Case Keys.Oemcomma
+                Button56.BackColor = colButton
+            Case Keys.OemPeriod
+                Button57.BackColor = colButton
+            Case Keys.OemQuestion
+                Button58.BackColor = colButton
+
+            ' KeyCode does not tell left from right for Shift, Ctrl or Alt, so releasing either
+            ' side resets both buttons of the pair.
+            Case Keys.ShiftKey
+                Button59.BackColor = colButton
+                Button83.BackColor = colButton
+
+
+            Case Keys.Menu
+                Button60.BackColor = colButton
+                Button86.BackColor = colButton
+
+            Case Keys.RWin
+                Button61.BackColor = colButton
+
+            Case Keys.Apps
+                Button62.BackColor = colButton
+
+            Case Keys.ControlKey
+                Button63.BackColor = colButton
+                Button84.BackColor = colButton
+
+            Case Keys.Escape
+                Button65.BackColor = colButton
+
+            Case Keys.F1
+                Button66.BackColor = colButton
+            Case Keys.F2
+                Button67.BackColor = colButton
+            Case Keys.F3
+                Button68.BackColor = colButton
+            Case Keys.F4
+                Button69.BackColor = colButton
+            Case Keys.F5
+                Button70.BackColor = colButton
+            Case Keys.F6
+                Button71.BackColor = colButton
+            Case Keys.F7
+                Button72.BackColor = colButton
+            Case Keys.F8
+                Button73.BackColor = colButton
+            Case Keys.F9
+                Button74.BackColor = colButton
+            Case Keys.F10
+                Button75.BackColor = colButton
+            Case Keys.F11
+                Button76.BackColor = colButton
+            Case Keys.F12
+                Button77.BackColor = colButton
+
+            Case Keys.Oem8
+                Button64.BackColor = colButton
+
+            Case 999
+                Button81.BackColor = colButton
+
+            ' Select Case runs only the first matching Case, and F9 is matched earlier.
+            Case Keys.F9
+                Button82.BackColor = colButton
+
+            Case Keys.LWin
+                Button85.BackColor = colButton
+
+            Case Keys.Scroll
+                Button79.BackColor = colButton
+
+            Case Keys.Pause
+                Button80.BackColor = colButton
+
+            Case Keys.Insert
+                Button87.BackColor = colButton
+
+            Case Keys.Home
+                Button88.BackColor = colButton
+
+            Case Keys.PageUp ' = 33
+                Button89.BackColor = colButton
+
+            Case Keys.Decimal
+                Button103.BackColor = colButton
+
+            Case Keys.End
+                Button91.BackColor = colButton
+
+            Case Keys.PageDown ' = 34
+                Button92.BackColor = colButton
+
+            Case Keys.NumLock '= 144
+                Button97.BackColor = colButton
+
+            Case Keys.Multiply '= 106
+                Button99.BackColor = colButton
+
+            Case Keys.Subtract '= 109
+                Button100.BackColor = colButton
+
+            Case Keys.Add ' = 107
+                Button101.BackColor = colButton
+
+            Case Keys.Delete '=46
+                Button90.BackColor = colButton
+
+
+            Case Keys.OemPipe '=220
+                Button105.BackColor = colButton
+
+            Case Else
+        End Select
 
     End Sub
 
@@ -677,6 +698,8 @@ Partial Public Class frmSensorCheck
 
     Private Sub ResetCountersToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles ResetCountersToolStripMenuItem.Click
 
+        intKeyboardActivityCount = 0
+        intMouseActivityCount = 0
         lblKeyboardCount.Text = "0"
         lblMouseCount.Text = "0"
 

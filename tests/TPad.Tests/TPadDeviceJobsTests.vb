@@ -147,6 +147,24 @@ Public Class TPadDeviceJobsTests
     End Sub
 
     <Fact>
+    Public Sub InputsFromTheSerialThreadAreShownOnTheUiThread()
+        WithDevice(Sub(frm)
+                       Mode(frm.chkMode3, 3)
+                       Dim ui As Threading.Thread = Threading.Thread.CurrentThread, shownOn As Threading.Thread = Nothing
+                       Dim seen As EventHandler = Sub() shownOn = Threading.Thread.CurrentThread
+                       AddHandler frm.swiButton3.StateChanged, seen
+                       Try
+                           dev.Type("press b3")
+                           Assert.True(WaitFor(Function() frm.swiButton3.Value), "no preview")
+                           Assert.Same(ui, shownOn)
+                       Finally
+                           RemoveHandler frm.swiButton3.StateChanged, seen
+                           dev.Type("release b3")
+                       End Try
+                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TimerIsResetAndRead()
         WithDevice(Sub(frm)
                        Mode(frm.chkMode3, 3)
@@ -194,6 +212,30 @@ Public Class TPadDeviceJobsTests
                      Assert.Equal(1, The_TelviZo_T_Pad_Data_Analyzer_v1.Module1.intDataPointCounter(1))
                      Assert.Equal(1, The_TelviZo_T_Pad_Data_Analyzer_v1.Module1.intDataPointCounter(12))
                  End Sub)
+        Finally
+            File.Delete(rtl)
+            File.Delete(tpe)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FileMenuRecordingTimesTheTpeFromItsStart()
+        Dim rtl As String = TempFile("menu.rtl"), tpe As String = TempFile("menu.tpe")
+        Try
+            WithDevice(Sub(frm)
+                           Mode(frm.chkMode3, 3)
+                           strRecordRTLFilename = rtl
+                           strRecordTPEFilename = tpe
+                           frm.StartRecordingToXiDDataFileToolStripMenuItem.Enabled = True
+                           frm.StartRecordingToXiDDataFileToolStripMenuItem.PerformClick()
+                           WaitFor(Function() False, 300)
+                           dev.Type("press b2")
+                           Assert.True(WaitFor(Function() intLineCounter = 1), "rows: " & intLineCounter)
+                           frm.StopRecordingToXiDDataFileToolStripMenuItem.PerformClick()
+                           dev.Type("release b2")
+                       End Sub)
+            Dim elapsed As Double = Double.Parse(File.ReadAllLines(tpe)(1).Split(","c)(2), Globalization.CultureInfo.InvariantCulture)
+            Assert.InRange(elapsed, 0, 5000)
         Finally
             File.Delete(rtl)
             File.Delete(tpe)

@@ -76,4 +76,24 @@ Public Class TPadSensorCheckTests
                  frm.Hide()
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub KeyPressesLightTheirButtonsAndCount()
+        OnUi(Sub()
+                 Dim frm As T_Pad.frmSensorCheck = OpenSensorCheck()
+                 frm.ResetCountersToolStripMenuItem.PerformClick()
+                 Dim key As Func(Of String, MethodInfo) = Function(n) GetType(Control).GetMethod(n, BindingFlags.Instance Or BindingFlags.NonPublic)
+                 key("OnKeyDown").Invoke(frm, {New KeyEventArgs(Keys.A)})
+                 Assert.Equal(Color.Lime, frm.Button11.BackColor)
+                 Assert.Equal(Color.White, frm.panKeyboardActivity.BackColor)
+                 key("OnKeyUp").Invoke(frm, {New KeyEventArgs(Keys.A)})
+                 key("OnKeyDown").Invoke(frm, {New KeyEventArgs(Keys.Delete)})
+                 Assert.Equal(Color.Lime, frm.Button90.BackColor)
+                 Assert.NotEqual(Color.Lime, frm.Button11.BackColor)
+                 Assert.Equal("2", frm.lblKeyboardCount.Text)
+                 key("OnKeyUp").Invoke(frm, {New KeyEventArgs(Keys.Delete)})
+                 Assert.Equal(Color.Black, frm.panKeyboardActivity.BackColor)
+                 frm.Hide()
+             End Sub)
+    End Sub
 End Class
