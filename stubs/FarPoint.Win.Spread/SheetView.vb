@@ -185,7 +185,7 @@ Namespace FarPoint.Win.Spread
         End Sub
 
         ''' <summary>Copies the last selected range as text: cells split by tabs, each row ended by CRLF.
-        ''' ClipboardCopyOptions.All adds the column header row and the row header column.</summary>
+        ''' ClipboardCopyOptions.All adds the column header row (line breaks as spaces) and the row header column.</summary>
         Public Sub ClipboardCopy()
             ClipboardCopy(ClipboardCopyOptions.None)
         End Sub
@@ -197,7 +197,7 @@ Namespace FarPoint.Win.Spread
             Dim text As New StringBuilder
             If headers Then
                 For c = range.Column To range.Column + range.ColumnCount - 1
-                    text.Append(vbTab).Append(ColumnHeader.Cells(0, c).Text)
+                    text.Append(vbTab).Append(ColumnHeader.Cells(0, c).Text.Replace(vbCrLf, " "))
                 Next
                 text.Append(vbCrLf)
             End If

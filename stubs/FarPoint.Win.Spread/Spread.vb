@@ -337,6 +337,13 @@ Namespace FarPoint.Win.Spread
             MyBase.OnMouseWheel(e)
         End Sub
 
+        ''' <summary>Ctrl+C copies the selection, as the grid's own key does.</summary>
+        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+            If keyData <> (Keys.Control Or Keys.C) OrElse ActiveSheet Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
+            ActiveSheet.ClipboardCopy()
+            Return True
+        End Function
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 

@@ -424,6 +424,17 @@ Namespace NationalInstruments.UI.WindowsForms
             Return True
         End Function
 
+        ' A shortcut key of the graph's context menu clicks its item while the graph has the focus, as
+        ' Windows Forms does there (Mono's looks for it among the window's menus alone).
+        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+            If ContextMenuStrip IsNot Nothing Then
+                For Each item As ToolStripMenuItem In ContextMenuStrip.Items.OfType(Of ToolStripMenuItem)()
+                    If item.ShortcutKeys = keyData AndAlso item.Enabled Then item.PerformClick() : Return True
+                Next
+            End If
+            Return MyBase.ProcessCmdKey(msg, keyData)
+        End Function
+
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             Focus()
             If e.Button = MouseButtons.Left Then

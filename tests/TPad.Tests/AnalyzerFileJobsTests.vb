@@ -176,7 +176,7 @@ Public Class AnalyzerFileJobsTests
                  Assert.Equal("2000", ttleLines(1).Split(vbTab)(16))
                  Dim analysis As String() = File.ReadAllLines(lines)
                  Assert.Equal(108, analysis(0).Split(vbTab).Length)
-                 Assert.Equal({"1500", "4000", "2500"}, analysis(1).Split(vbTab).Take(3).ToArray())
+                 Assert.Equal({"1.5", "4", "2.5"}, analysis(1).Split(vbTab).Take(3).ToArray())
                  Assert.Equal({"00000000000000000000000000000000", "10000000000000000000000000001500", "TTLE0000000010000000000000002000",
                                "11000000000000000000000000002500", "TTLE0000000000000000000000003000", "01000000000000000000000000004000",
                                "00000000000000000000000000005000"}, File.ReadAllLines(all))
@@ -209,7 +209,7 @@ Public Class AnalyzerFileJobsTests
                  frm.CopyRawTTLeSpreadsheetToClipboardToolStripMenuItem.PerformClick()
                  Assert.StartsWith(vbTab & "TTLe In 8", Clipboard.GetText())
                  frm.CopyLineByLineAnalysisToClipboardToolStripMenuItem.PerformClick()
-                 Assert.Contains("1500" & vbTab & "4000" & vbTab & "2500", Clipboard.GetText())
+                 Assert.Contains("1.5" & vbTab & "4" & vbTab & "2.5", Clipboard.GetText())
                  frm.CopyNotesToClipboardToolStripMenuItem.PerformClick()
                  Assert.Equal("Session 7" & vbCrLf & "second line", Clipboard.GetText())
                  ' The raw-data context menus copy the selected cells.

@@ -93,6 +93,17 @@ Public Class AnalyzerScopeTests
         GetType(Control).GetMethod("OnMouseMove", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Scope.ScatterGraph, {New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0)})
     End Sub
 
+    ''' <summary>A window message as the window system sends it to a control.</summary>
+    Private Shared Sub Send(ByVal c As Control, ByVal msg As Integer, Optional ByVal wParam As Integer = 0)
+        GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {Message.Create(c.Handle, msg, New IntPtr(wParam), New IntPtr(&H50005))})
+    End Sub
+
+    ''' <summary>A left click on the scope graph; with twice, the second press comes as a double-click.</summary>
+    Private Shared Sub Click(Optional ByVal twice As Boolean = False)
+        Send(Scope.ScatterGraph, &H201, 1) : Send(Scope.ScatterGraph, &H202)
+        If twice Then Send(Scope.ScatterGraph, &H203, 1) : Send(Scope.ScatterGraph, &H202)
+    End Sub
+
     Private Shared Sub HideCursors()
         If booGraphCursor Then Key("c"c)
         If booCursorMeasure Then Key("m"c)
@@ -150,8 +161,57 @@ Public Class AnalyzerScopeTests
              End Sub)
     End Sub
 
-    ''' <summary>Shows the arranger without ShowDialog: on the test thread Mono's modal loop outlives the closed
-    ''' window, so its buttons are driven on the shown window.</summary>
+    <Fact>
+    Public Sub LineByLineAndCursorAreInMillisecondsAndBlockingMergesWithin20ms()
+        OnUi(Sub()
+                 OpenFile(Path.Combine(DataFolder, "pro.rtl"))
+                 Dim sheet As FarPoint.Win.Spread.SheetView = Forms.frmAnalysis.fpLineByLine.Sheets(0)
+                 ' Line 1 on at stamp 500000 us, off at 700500 us
+                 Assert.Equal({500.0, 700.5, 200.5}, {sheet.Cells(0, 0).Value, sheet.Cells(0, 1).Value, sheet.Cells(0, 2).Value})
+                 ' B8 (refreshes blocked): the repeat 12 ms after an offset merges, the one 30 ms after stays
+                 Assert.Equal(2, intDataPointCounter(7))
+                 Assert.Equal({1000.0, 1022.0, 1052.0}, {sheet.Cells(0, 21).Value, sheet.Cells(0, 22).Value, sheet.Cells(1, 21).Value})
+                 Try
+                     ' The cursor comes at the middle of the plot's 0 to 4500 ms
+                     Key("c"c)
+                     Scope.ScatterGraph.Cursors(0).YPosition = 1.5
+                     MouseMove()
+                     Assert.Equal("Cursor A: 00:00:02.250 (B1 HH FP)", Forms.frmMain.lblCursorA.Text)
+                 Finally
+                     HideCursors()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LineArrangerOpenedAndClosedEachWayLeavesScopeAndMainWindowUsable()
+        OnUi(Sub()
+                 OpenFile(Path.Combine(DataFolder, "scope.rtl"))
+                 Dim opens As Action() = {Sub() Click(True), Sub() Key("a"c), Sub() Scope.LineArrangerToolStripMenuItem.PerformClick()}
+                 Dim closes As Action(Of Form)() = {
+                     Sub(f) CType(f, frmLineArranger).cmdDone.PerformClick(),
+                     Sub(f) CType(f, frmLineArranger).cmdCancel.PerformClick(),
+                     Sub(f) f.PreProcessMessage(Message.Create(f.Handle, &H100, New IntPtr(Keys.Escape), IntPtr.Zero)),
+                     Sub(f) Send(f, &H10)}
+                 For Each open As Action In opens
+                     For Each close As Action(Of Form) In closes
+                         Using answer As New WhenModal(close)
+                             open()
+                             Assert.True(answer.AllAnswered)
+                         End Using
+                         ' A single click on the scope opens nothing; File Open in the main window works
+                         Using answer As New WhenModal(Sub(f) f.Close())
+                             Click()
+                             Application.DoEvents()
+                             Assert.False(answer.AllAnswered)
+                         End Using
+                         OpenFile(Path.Combine(DataFolder, "scope.rtl"))
+                     Next
+                 Next
+             End Sub)
+    End Sub
+
+    ''' <summary>Shows the arranger without ShowDialog, so its buttons are driven on the shown window.</summary>
     Private Shared Function ShownArranger() As frmLineArranger
         Dim f As frmLineArranger = Forms.frmLineArranger
         f.Show()

@@ -29,7 +29,8 @@ Public Class frmAnalysis
 
     ''' <summary>
     ''' Turns the raw lines (strRawData, strRawDataTTLe) into each line's onsets (0 to 1) and
-    ''' offsets (1 to 0) at the line's stamp. A line still on at the end is closed at the last stamp.
+    ''' offsets (1 to 0) at the line's stamp, written in ms (the stamp is in us). A line still on
+    ''' at the end is closed at the last stamp.
     ''' </summary>
     Public Sub Analyze()
         Dim i As Long, j As Integer, intLine As Integer
@@ -73,7 +74,7 @@ Public Class frmAnalysis
         fpLineByLine.Sheets(0).RowCount = intTotalNoOfAnalysisLines
         For intLine = 0 To 35
             For j = 0 To intDataPointCounter(intLine) - 1
-                Write_Event(intLine, j, lstOnset(intLine)(j), lstOffset(intLine)(j))
+                Write_Event(intLine, j, lstOnset(intLine)(j) / 1000, lstOffset(intLine)(j) / 1000)
             Next j
         Next
     End Sub
@@ -108,27 +109,27 @@ Public Class frmAnalysis
 
     Private Sub Correct_Line(ByVal intLine As Integer, ByVal intWindow As Integer)
         Dim i As Integer, intKept As Integer = 0
-        Dim lngOnset As Long, lngOffset As Long
+        Dim dblOnset As Double, dblOffset As Double
 
         If intDataPointCounter(intLine) = 0 Then Exit Sub
         For i = 1 To intDataPointCounter(intLine) - 1
-            lngOnset = CLng(fpLineByLine.Sheets(0).Cells(i, intLine * 3).Value)
-            lngOffset = CLng(fpLineByLine.Sheets(0).Cells(i, intLine * 3 + 1).Value)
-            If lngOnset - CLng(fpLineByLine.Sheets(0).Cells(intKept, intLine * 3 + 1).Value) <= intWindow Then
-                Write_Event(intLine, intKept, CLng(fpLineByLine.Sheets(0).Cells(intKept, intLine * 3).Value), lngOffset)
+            dblOnset = CDbl(fpLineByLine.Sheets(0).Cells(i, intLine * 3).Value)
+            dblOffset = CDbl(fpLineByLine.Sheets(0).Cells(i, intLine * 3 + 1).Value)
+            If dblOnset - CDbl(fpLineByLine.Sheets(0).Cells(intKept, intLine * 3 + 1).Value) <= intWindow Then
+                Write_Event(intLine, intKept, CDbl(fpLineByLine.Sheets(0).Cells(intKept, intLine * 3).Value), dblOffset)
             Else
                 intKept = intKept + 1
-                Write_Event(intLine, intKept, lngOnset, lngOffset)
+                Write_Event(intLine, intKept, dblOnset, dblOffset)
             End If
         Next
         fpLineByLine.Sheets(0).ClearRange(intKept + 1, intLine * 3, intDataPointCounter(intLine) - intKept - 1, 3, True)
         intDataPointCounter(intLine) = intKept + 1
     End Sub
 
-    Private Sub Write_Event(ByVal intLine As Integer, ByVal intRow As Integer, ByVal lngOnset As Long, ByVal lngOffset As Long)
-        fpLineByLine.Sheets(0).Cells(intRow, intLine * 3).Value = lngOnset
-        fpLineByLine.Sheets(0).Cells(intRow, intLine * 3 + 1).Value = lngOffset
-        fpLineByLine.Sheets(0).Cells(intRow, intLine * 3 + 2).Value = lngOffset - lngOnset
+    Private Sub Write_Event(ByVal intLine As Integer, ByVal intRow As Integer, ByVal dblOnset As Double, ByVal dblOffset As Double)
+        fpLineByLine.Sheets(0).Cells(intRow, intLine * 3).Value = dblOnset
+        fpLineByLine.Sheets(0).Cells(intRow, intLine * 3 + 1).Value = dblOffset
+        fpLineByLine.Sheets(0).Cells(intRow, intLine * 3 + 2).Value = Math.Round(dblOffset - dblOnset, 3)
     End Sub
 
 End Class

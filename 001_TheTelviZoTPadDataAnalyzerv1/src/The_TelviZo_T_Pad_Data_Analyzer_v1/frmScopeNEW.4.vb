@@ -272,8 +272,10 @@ Partial Public Class frmScopeNEW
 
     Private Sub ScatterGraph_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ScatterGraph.DoubleClick
 
-        ' ShowDialog blocks until frmLineArranger closes; key "a" opens the same dialog.
+        ' ShowDialog blocks until frmLineArranger closes; key "a" opens the same dialog. Disposed
+        ' then, the next opening loads a fresh one.
         frmLineArranger.ShowDialog()
+        frmLineArranger.Dispose()
 
     End Sub
 
@@ -312,6 +314,7 @@ Partial Public Class frmScopeNEW
                 End If
             Case "a"
                 frmLineArranger.ShowDialog()
+                frmLineArranger.Dispose()
 
         End Select
 

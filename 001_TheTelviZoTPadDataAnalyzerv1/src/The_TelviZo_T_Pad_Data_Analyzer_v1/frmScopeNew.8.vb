@@ -196,6 +196,7 @@ Partial Public Class frmScopeNEW
     Private Sub LineArrangerToolStripMenuItem_Click(ByVal sender As System.Object,
         ByVal e As System.EventArgs) Handles LineArrangerToolStripMenuItem.Click
         frmLineArranger.ShowDialog()
+        frmLineArranger.Dispose()
     End Sub
 
     Private Sub LabelJALROTECInputOutputLinesToolStripMenuItem_Click(ByVal sender As _

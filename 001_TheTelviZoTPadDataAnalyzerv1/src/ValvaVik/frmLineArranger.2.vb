@@ -7,9 +7,6 @@ Partial Public Class frmLineArranger
     ''' </summary>
     Private Sub frmLineArranger_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' After this call the window has no native handle, so the form's controls must not be used
-        ' again.
-        Me.DestroyHandle()
         Me.Close()
 
     End Sub

@@ -278,11 +278,7 @@ Partial Class frmLineArranger
             End If
         Next
 
-        'trash the structure handle hanging around in windows memory
-        ' Close runs before DestroyHandle: a modal window whose handle is gone before Close
-        ' leaves its owner disabled under Mono.
         Me.Close()
-        Me.DestroyHandle()
 
 
     End Sub
@@ -320,10 +316,7 @@ Partial Class frmLineArranger
         frmScopeNEW.CheckLineLabelColour()
         frmScopeNEW.ScopePlot()
 
-        'trash the structure handle hanging around in windows memory
-        ' Same teardown order as in cmdDone_Click: close, then release the handle.
         Me.Close()
-        Me.DestroyHandle()
 
 
     End Sub
