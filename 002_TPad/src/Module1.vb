@@ -745,6 +745,16 @@ Module Module1
     Public Sub LoadConfigSettings_mJALROTEC()
     End Sub
 
+    ' Opens a document or web address with the machine's viewer. Mono hands neither to the desktop's
+    ' opener, so on Linux xdg-open gets it, with the path's backslashes made /.
+    Public Sub OpenDocument(ByVal strFile As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & strFile.Replace("\", "/") & """")
+        Else
+            Process.Start(strFile)
+        End If
+    End Sub
+
     ' Before and after data collection wait function
     Public Sub Wait(ByVal interval As Integer)
         ' The wait is measured with a Stopwatch in milliseconds. A zero or negative interval

@@ -804,7 +804,7 @@ Partial Public Class frmMain
             If booDriverLatencyMsgResponse = DialogResult.Yes Then
                 Dim strFile As String
                 strFile = Application.StartupPath & "\Documentation\User Guide.pdf"
-                Process.Start(strFile)
+                OpenDocument(strFile)
             End If
         End If
 
@@ -821,7 +821,7 @@ Partial Public Class frmMain
             If booDriverLatencyMsgResponse = DialogResult.Yes Then
                 Dim strFile As String
                 strFile = Application.StartupPath & "\Documentation\User Guide.pdf"
-                Process.Start(strFile)
+                OpenDocument(strFile)
             End If
             Exit Sub
         End If

@@ -233,20 +233,18 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub InstallationGuideToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InstallationGuideToolStripMenuItem.Click
-        ' Process.Start on a file path opens it with the associated viewer. It throws if the file
-        ' is missing or no viewer is registered.
         Dim strFile As String = Application.StartupPath & "\Documentation\Installation Guide.pdf"
-        Process.Start(strFile)
+        OpenDocument(strFile)
     End Sub
 
     Private Sub QuickStartGuideToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles QuickStartGuideToolStripMenuItem.Click
         Dim strFile As String = Application.StartupPath & "\Documentation\Quick Start Guide.pdf"
-        Process.Start(strFile)
+        OpenDocument(strFile)
     End Sub
 
     Private Sub UserGudieToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UserGuideToolStripMenuItem.Click
         Dim strFile As String = Application.StartupPath & "\Documentation\User Guide.pdf"
-        Process.Start(strFile)
+        OpenDocument(strFile)
     End Sub
 
     ''' <summary>

@@ -791,6 +791,17 @@ Module Module1
         ConfigurationManager.RefreshSection("appSettings")
     End Sub
     ''' <summary>
+    ''' Opens a document or web address with the machine's viewer. Mono hands neither to the
+    ''' desktop's opener, so on Linux xdg-open gets it, with the path's backslashes made /.
+    ''' </summary>
+    Public Sub OpenDocument(ByVal strFile As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & strFile.Replace("\", "/") & """")
+        Else
+            Process.Start(strFile)
+        End If
+    End Sub
+    ''' <summary>
     ''' Busy-waits for interval milliseconds while pumping window messages, so the form stays
     ''' responsive but the loop keeps a CPU core busy. Zero or a negative interval returns at once.
     ''' Events handled during the wait can re-enter the calling code.

@@ -450,19 +450,13 @@ Partial Public Class frmMain
 
 
     Private Sub SearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchToolStripMenuItem.Click
-        ' Mono 6.6 and later no longer pass a URL on to xdg-open (mono/mono#19836), so on Linux
-        ' the URL is given to xdg-open itself.
-        If Environment.OSVersion.Platform = PlatformID.Unix Then
-            System.Diagnostics.Process.Start("xdg-open", "http://www.vendor.example")
-        Else
-            System.Diagnostics.Process.Start("http://www.vendor.example")
-        End If
+        OpenDocument("http://www.vendor.example")
 
     End Sub
 
     Private Sub IndexToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IndexToolStripMenuItem.Click
         ' The guide path is relative to the folder holding the executable.
-        System.Diagnostics.Process.Start(Application.StartupPath & "\Documentation\userguide.pdf")
+        OpenDocument(Application.StartupPath & "\Documentation\userguide.pdf")
     End Sub
 
     Private Sub InputLineCheckToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InputLineCheckToolStripMenuItem.Click
