@@ -952,10 +952,10 @@ Module Module1
                 ' that did not fit.
                 fmtDefaultFormat = New StringFormat(StringFormatFlags.LineLimit)
                 'print as many lines as possible
-                ev.Graphics.MeasureString(Mid(strText, UpgradeZeros(intCurrentChar)), Font, _
+                ev.Graphics.MeasureString(Mid(strText, intCurrentChar + 1), Font, _
                 New System.Drawing.SizeF(lngPrintWidth, lngPrintHeight), fmtDefaultFormat, _
                                        lngCharsFit, lngLinesFit)
-                ev.Graphics.DrawString(Mid(strText, UpgradeZeros(intCurrentChar)), Font, Brushes.Black, _
+                ev.Graphics.DrawString(Mid(strText, intCurrentChar + 1), Font, Brushes.Black, _
                 PrintArea, fmtDefaultFormat)
                 ' intCurrentChar counts the characters printed so far across all pages.
                 intCurrentChar = intCurrentChar + lngCharsFit
