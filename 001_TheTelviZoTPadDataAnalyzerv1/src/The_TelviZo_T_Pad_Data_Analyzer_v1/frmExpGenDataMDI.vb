@@ -107,8 +107,8 @@ Public Class frmExpGenDataMDI
         Dim strCSVFilename As String
         Dim lngTotalRows As Long
         Dim saveFileDialog As SaveFileDialog
-        Dim streamWriter As StreamWriter
-        Dim fsStream As FileStream
+        Dim streamWriter As StreamWriter = Nothing
+        Dim fsStream As FileStream = Nothing
 
         Try
 
@@ -196,6 +196,13 @@ Public Class frmExpGenDataMDI
             End If
 
         Catch ex As Exception
+
+            ' Closing the writer also closes its stream; if only the stream was opened, close it alone.
+            If streamWriter IsNot Nothing Then
+                streamWriter.Close()
+            ElseIf fsStream IsNot Nothing Then
+                fsStream.Close()
+            End If
 
             MessageBox.Show("Cannot export. File may be be locked, corrupt or not the correct version for this software. Please try another file." _
             & vbCrLf & vbCrLf & "Error message:" & vbCrLf & vbCrLf _
