@@ -196,7 +196,7 @@ Partial Public Class frmLineArranger
             intXYDataCounter = 0
 
             If (intXYDataCounter = 0) And (intDataPointCounter(intDataPointCount) <> 0) Then
-                dblXData(0) = frmAnalysis.fpLineByLine.Sheets(0).Cells(0, intPlotDataOnset).Value
+                dblXData(0) = frmAnalysis.fpLineByLine.Sheets(0).Cells(0, (intPlotDataOnset - 1)).Value
                 dblYData(0) = intPlotLineMin
             End If
 
