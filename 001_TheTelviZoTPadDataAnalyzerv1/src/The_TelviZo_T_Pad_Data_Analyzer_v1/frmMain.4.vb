@@ -371,6 +371,8 @@ Partial Public Class frmMain
         intPCDate = txtPCVer.Text
 
         booAutomaticUpdateCheck = False
+        wwwUpdateCheck.Navigate("http://" & strJALROTECUpdateServer & "/jalrotec_update_check/update.php?pc=" & intPCDate & "&arm=" & intARMDate & "&serial=" & strJALROTECSerial)
+        tmrUpdateCheck.Enabled = True
         comPort.Close()
     End Sub
 
@@ -400,7 +402,7 @@ Partial Public Class frmMain
             End If
             If booAutomaticUpdateCheck = False Then
                 intARMServerVersion = strTempArr(1)
-                If intARMServerVersion = 99999999 Then
+                If intARMDate = 99999999 Then
                     strUpdateMessage = strUpdateMessage & "Cannot determine your current version of the JALROTEC firmware." & vbCrLf & vbCrLf
                 Else
                     If intARMDate = intARMServerVersion Then
@@ -416,9 +418,6 @@ Partial Public Class frmMain
                     End If
                 End If
             End If
-        Else
-            intUpdateServerWaitCount += 1
-        End If
         strUpdateMessage = strUpdateMessage & strServerPushMessage & vbCrLf & vbCrLf
         If intUpdateCount > 0 Then
             Dim y As DialogResult = MessageBox.Show("Updates are available for your TelviZo." & vbCrLf & vbCrLf & strUpdateMessage & "Would you like to update?", "JALROTEC Automatic Update Service", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
@@ -432,6 +431,9 @@ Partial Public Class frmMain
                     Call OpenUpdateURL("" & strServerUpdateURL)
                 End If
             End If
+        End If
+        Else
+            intUpdateServerWaitCount += 1
         End If
         If InStrRev(strHTML, "ERROR") <> 0 Then
             tmrUpdateCheck.Enabled = False
