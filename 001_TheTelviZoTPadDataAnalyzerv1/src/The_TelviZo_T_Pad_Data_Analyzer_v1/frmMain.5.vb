@@ -482,7 +482,9 @@ Partial Public Class frmMain
             Dim strDataCopy As String
             strDataCopy = frmRawData.txtRawData.Text
             Application.DoEvents()
-            Clipboard.SetText(strDataCopy, TextDataFormat.Text)
+            If strDataCopy.Length > 0 Then
+                Clipboard.SetText(strDataCopy, TextDataFormat.Text)
+            End If
 
             Application.DoEvents()
             lblStatusBarText.Text = "Ready"
@@ -662,12 +664,17 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' This only runs when booCOMPortOrJALROTECConnected is set. SerialPort.Open throws if the port
-    ''' is already open, and the port is closed only in the tick handler after a reply, so a second
-    ''' check must not start before the first one finishes.
+    ''' is already open, so a check still waiting for a reply is stopped and its port closed before
+    ''' a new one opens it.
     ''' </summary>
     Private Sub CheckSerialSpeedToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
 
         If booCOMPortOrJALROTECConnected Then
+
+            If comPort.IsOpen Then
+                tmrVCOMLatencyCheck.Enabled = False
+                comPort.Close()
+            End If
 
             comPort.PortName = strCOMPort
             ' Open the COM port and try a connection...
@@ -710,7 +717,8 @@ Partial Public Class frmMain
             Wait(500)
 
             ' After the reply is shown, "X" is written with a pause either side before the port is
-            ' closed. The port stays open until a reply of two or more characters arrives.
+            ' closed. The port stays open until a reply of two or more characters arrives or a new
+            ' check starts.
             comPort.Write("X")
 
             Wait(500)
