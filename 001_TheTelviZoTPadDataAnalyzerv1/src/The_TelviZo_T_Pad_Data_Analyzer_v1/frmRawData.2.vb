@@ -16,6 +16,7 @@ Partial Public Class frmRawData
         strLongFormatDescriptionFromFile = ""
         Dim strTempNotes As String
 		strTempNotes = ""
+		Try
 
 		Dim intTempArray(20) As Integer
 
@@ -347,7 +348,7 @@ Partial Public Class frmRawData
         ' The line read just before this loop is only tested against "[Data]" and never added to
         ' the notes, so the first line after the labels is always dropped. Everything after it, up
         ' to "[Data]", becomes the notes.
-        Do While strFullLineFromFile <> "[Data]"
+        Do While strFullLineFromFile IsNot Nothing AndAlso strFullLineFromFile <> "[Data]"
             strFullLineFromFile = sr.ReadLine
             ' Each kept line gets vbCrLf appended.
             If strFullLineFromFile <> "[Data]" Then strLongFormatDescriptionFromFile = strLongFormatDescriptionFromFile & strFullLineFromFile & vbCrLf
@@ -393,8 +394,10 @@ Partial Public Class frmRawData
 		
 		' The pending final line is already in memory, so the stream can be closed before it is
 		' sorted.
+		Finally
 		sr.Close()
 		sr.Dispose()
+		End Try
 		
 		'Store the final line, which the loop above leaves unprocessed
 		
