@@ -471,6 +471,7 @@ Partial Public Class frmRawData
 
         frmMain.Disable_Main_Interface()
 
+        Try
         ' Starts the dialog in the folder of the last loaded file by cutting the short name off
         ' the full path: "C:\data\run1.rtl" minus "run1.rtl" leaves "C:\data\". With no file
         ' loaded, My Documents is used.
@@ -493,6 +494,7 @@ Partial Public Class frmRawData
             fs = New FileStream(strWriteFileName, FileMode.Create, FileAccess.Write)
 
             objRawWriter = New StreamWriter(fs)
+            Try
 
             intRawRowCount = fpRawData.Sheets(0).RowCount
             intRawTTLeRowCount = fpRawDataTTL.Sheets(0).RowCount
@@ -655,15 +657,18 @@ Partial Public Class frmRawData
                 Loop
             End If
 
+            Finally
             ' The writer is closed before the stream it wraps, so buffered text is flushed first.
             objRawWriter.Close()
             fs.Close()
+            End Try
 
             frmMain.lblStatusBarText.Text = "Ready"
             frmMain.lblStatusBarText.Invalidate()
             Application.DoEvents()
         End If
 
+        Finally
         ' Cursors and the main interface are restored whether or not the dialog was cancelled.
         Me.Cursor = System.Windows.Forms.Cursors.Default
         frmMain.Cursor = System.Windows.Forms.Cursors.Default
@@ -671,6 +676,7 @@ Partial Public Class frmRawData
         frmScopeNEW.Cursor = System.Windows.Forms.Cursors.Default
 
         frmMain.Enable_Main_Interface()
+        End Try
     End Sub
 
 
