@@ -225,6 +225,7 @@ Partial Public Class frmRawData
         ' From Farpoint Spread help: http://www.gcpowertools.net.au/Forums/tabid/54/afv/topic/aff/2/aft/300/afvp/topic/Default.aspx
         Dim xlCell As FarPoint.Win.Spread.Model.CellRange ' declare the range variable
         xlCell = fpRawData.ActiveSheet.GetSelection(0) ' set the range to the first active selection
+        If xlCell Is Nothing Then Exit Sub
         ' DoEvents lets the status label repaint before the copy holds the UI thread. Without it
         ' the "Copying" text may never show.
         frmMain.lblStatusBarText.Text = "Copying to clipboard..."
@@ -249,6 +250,7 @@ Partial Public Class frmRawData
 
         Dim xlCell As FarPoint.Win.Spread.Model.CellRange ' declare the range variable
         xlCell = fpRawDataTTL.ActiveSheet.GetSelection(0) ' set the range to the first active selection
+        If xlCell Is Nothing Then Exit Sub
         frmMain.lblStatusBarText.Text = "Copying to clipboard..."
         frmMain.lblStatusBarText.Invalidate()
         Application.DoEvents()
