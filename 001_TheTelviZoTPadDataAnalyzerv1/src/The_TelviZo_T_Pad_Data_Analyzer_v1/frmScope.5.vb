@@ -92,9 +92,9 @@ Partial Public Class frmScope
             ' Unchecking it does not clear or hide lblMouseStatus here.
             If ShowTooltipToolStripMenuItem.Checked = True Then
                 lblMouseStatus.Text = "A = " & Format(sampleWaveformGraph.Cursors(0).XPosition, "#,0")
-                ' MousePosition is in screen coordinates, so the tooltip sits 10 pixels right of
-                ' the pointer's screen X.
-                lblMouseStatus.Left = Windows.Forms.Control.MousePosition.X + 10
+                ' MousePosition is in screen coordinates, so Me.Left is subtracted and the tooltip
+                ' sits 10 pixels right of the pointer.
+                lblMouseStatus.Left = Windows.Forms.Control.MousePosition.X - Me.Left + 10
                 ' Subtracting Me.Top shifts the pointer's screen Y toward the form, and the fixed
                 ' 115 is then taken off as well. For example, a pointer at screen Y 600 on a form
                 ' whose Top is 100 gives Top = 385.
@@ -259,9 +259,9 @@ Partial Public Class frmScope
                 lblMouseStatus.Text = "A = " & Format(sampleWaveformGraph.Cursors(1).XPosition, "#,0") & vbNewLine & "B = " & Format(sampleWaveformGraph.Cursors(2).XPosition, "#,0") & vbNewLine & "M = " & Format(sampleWaveformGraph.Cursors(2).XPosition - _
                     sampleWaveformGraph.Cursors(1).XPosition, "#,0")
                 ' Placement is the same as for the single-cursor tooltip: 10 pixels right of the
-                ' pointer's screen X, with Top taken from the pointer's screen Y minus Me.Top
-                ' minus 115.
-                lblMouseStatus.Left = Windows.Forms.Control.MousePosition.X + 10
+                ' pointer's screen X minus Me.Left, with Top taken from the pointer's screen Y
+                ' minus Me.Top minus 115.
+                lblMouseStatus.Left = Windows.Forms.Control.MousePosition.X - Me.Left + 10
                 lblMouseStatus.Top = Windows.Forms.Control.MousePosition.Y - Me.Top - 115
             End If
         End If
