@@ -113,11 +113,12 @@ Partial Public Class frmScope
 
     Private Sub CalcNoOfPagesAtCurrentView()
         ' Runtime times 1000 gives milliseconds, e.g. 3600 at 5 minutes is 3,600,000 / 300,000 =
-        ' 12 pages. CInt rounds, so 150 at 1 minute gives 2.5, which rounds to 2.
-        intNoOfPages = CInt(((lngLastCaptureRuntime * 1000) / intBlockSize))
+        ' 12 pages. A part page counts as a page, so 150 at 1 minute gives 2.5, which becomes 3.
+        intNoOfPages = CInt(Math.Ceiling((lngLastCaptureRuntime * 1000) / intBlockSize))
+        intCurrentPage = 1
         ' Blocks are fixed at 30,000 ms each, whatever the page length.
         intNoOfBlocks = CInt(((lngLastCaptureRuntime * 1000) / 30000))
-        ' A runtime under half a page rounds to 0 pages, and the text falls back to "Page 1 of 1".
+        ' A runtime of 0 gives 0 pages, and the text falls back to "Page 1 of 1".
         If intNoOfPages > 0 Then
             txtNavigationFeedback.Text = "Page 1 of " & intNoOfPages & " / " & "Block 1"
             txtNavigationFeedback.Refresh()
