@@ -226,8 +226,7 @@ Partial Public Class frmScopeNEW
     ''' <summary>
     ''' Same search for cursor B, with these differences: it reads cursor index 2 and addresses
     ''' cells through fpLineByLine.Sheets(0). It sets and shows the active cell instead of
-    ''' FirstDisplayedCell. It has no end-point step, so a cursor later than the last onset leaves
-    ''' nothing highlighted.
+    ''' FirstDisplayedCell.
     ''' </summary>
     Public Sub HighlightDataCursorB()
 
@@ -347,7 +346,7 @@ Partial Public Class frmScopeNEW
         'Deselect the latest highlighted cell in spreadsheet to prevent it being locked for original colour
         frmAnalysis.fpLineByLine.Sheets(0).Cells(Me.intHighlightedLastRowCursorB, Me.intHighlightedLastColCursorB).BackColor = Color.White
 
-        ' intRow is not used after this loop, since there is no end-point step.
+        ' After the loop, intRow is the row where the scan stopped. The end-point step below relies on it.
         For intRow = 0 To Module1.intTotalNoOfAnalysisLines - 1
 
             ' Cells takes row first, then column.
@@ -421,6 +420,16 @@ Partial Public Class frmScopeNEW
             ' Kept so the next row can form its midpoint.
             Me.intHighlightedDataLastValueInSpreadsheet = intHighlightDataFromSpreadsheet
         Next
+        'necessary to deal with end points, i.e. at the end of all data (just check last point)
+        If intRow > 0 Then 'to deal with no data in spreadsheet at all
+            If intHighlightDataElapsed >= intHighlightDataFromSpreadsheet And Me.booHighlightedDataFound = False Then
+                frmAnalysis.fpLineByLine.Sheets(0).Cells(intRow - 1, intHighlightDataOnsetCol).BackColor = colHighlightedLineColor
+                frmAnalysis.fpLineByLine.Sheets(0).SetActiveCell(intRow - 1, Me.intHighlightDataOnsetCol)
+                frmAnalysis.fpLineByLine.ShowActiveCell(intRow - 1, Me.intHighlightDataOnsetCol)
+                intHighlightedLastColCursorB = Me.intHighlightDataOnsetCol
+                intHighlightedLastRowCursorB = intRow - 1
+            End If
+        End If
 
     End Sub
 #End Region
