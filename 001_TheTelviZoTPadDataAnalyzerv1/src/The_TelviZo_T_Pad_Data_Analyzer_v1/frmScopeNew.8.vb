@@ -38,6 +38,7 @@ Partial Public Class frmScopeNEW
 
             ScatterGraph.Cursors.Item(1).Visible = False
             ScatterGraph.Cursors.Item(2).Visible = False
+            booCursorMeasure = False
 
             frmMain.lblCursorA.Visible = True
             frmMain.lblKey.Visible = True
@@ -113,6 +114,7 @@ Partial Public Class frmScopeNEW
             CursorToolStripMenuItem.Checked = False
 
             ScatterGraph.Cursors.Item(0).Visible = False
+            booGraphCursor = False
 
             Dim m2 As Integer = CInt(XAxis2.Range.Maximum)
             Dim j2 As Integer = CInt(XAxis2.Range.Minimum)
