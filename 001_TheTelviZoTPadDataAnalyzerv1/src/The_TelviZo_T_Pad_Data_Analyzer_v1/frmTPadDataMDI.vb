@@ -9,8 +9,8 @@ Namespace The_TelviZo_T_Pad_Data_Analyzer_v1
 Public Class frmTPadDataMDI
     ''' <summary>
     ''' Start row for the next jump search. It is shared by the column 11 and column 13 searches, so
-    ''' a jump in one moves the starting point of the other. Forward jumps leave it one past the
-    ''' match, and backward jumps leave it on the match.
+    ''' a jump in one moves the starting point of the other. Forward and backward jumps both leave
+    ''' it one past the match.
     ''' </summary>
     Dim lngActiveRow As Long
 
@@ -357,11 +357,11 @@ Public Class frmTPadDataMDI
         frmTimeLockMDI.lblStatusUpdate.Invalidate()
         Application.DoEvents()
 
-        lngStartRange = intFirstKeyDownSearchPointer - 1
+        lngStartRange = intFirstKeyDownSearchPointer
         If lngActiveRow < 0 Then lngActiveRow = 0
 
-        ' The start is capped just above the last found row and then moved up one more. Example:
-        ' pointer 10 and lngActiveRow 20 give a scan starting at row 8.
+        ' The start is capped at the last found row and then moved up one. Example:
+        ' pointer 10 and lngActiveRow 20 give a scan starting at row 9.
         If lngActiveRow > lngStartRange Then lngActiveRow = lngStartRange
 
 
@@ -381,9 +381,8 @@ Public Class frmTPadDataMDI
                 Exit For
             End If
         Next lngLoop
-        ' With no match the Step -1 loop ends at -1, and the < 0 check turns that back into 0 on
-        ' the next search.
-        lngActiveRow = lngLoop
+        ' With no match the Step -1 loop ends at -1, so this becomes 0.
+        lngActiveRow = lngLoop + 1
 
         frmTimeLockMDI.prgProgressBar.Value = 100
         frmTimeLockMDI.prgProgressBar.Invalidate()
@@ -428,11 +427,11 @@ Public Class frmTPadDataMDI
         frmTimeLockMDI.lblStatusUpdate.Invalidate()
         Application.DoEvents()
 
-        lngStartRange = intAllKeysUpSearchPointer - 1
+        lngStartRange = intAllKeysUpSearchPointer
         If lngActiveRow < 0 Then lngActiveRow = 0
 
         ' Same capping as the key down search. Example: pointer 10 and lngActiveRow 20 give a scan
-        ' starting at row 8.
+        ' starting at row 9.
         If lngActiveRow > lngStartRange Then lngActiveRow = lngStartRange
 
         lngActiveRow = lngActiveRow - 1
@@ -452,8 +451,8 @@ Public Class frmTPadDataMDI
                 Exit For
             End If
         Next lngLoop
-        ' With no match this leaves -1, which the next search clamps to 0.
-        lngActiveRow = lngLoop
+        ' With no match the loop ends at -1, so this becomes 0.
+        lngActiveRow = lngLoop + 1
 
         frmTimeLockMDI.prgProgressBar.Value = 100
         frmTimeLockMDI.prgProgressBar.Invalidate()
