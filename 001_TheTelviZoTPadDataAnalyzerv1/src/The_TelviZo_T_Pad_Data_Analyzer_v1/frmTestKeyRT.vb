@@ -18,6 +18,7 @@ Public Class frmTestKeyRT
     Dim dblStartRT As Double
     Dim dblEndRT As Double
     Dim dblRT As Double
+    Dim booStimulusShown As Boolean = False
 
     ''' <summary>
     ''' An empty port list gives UBound of -1 and the loop is skipped. Any failure here leaves the
@@ -61,6 +62,7 @@ Public Class frmTestKeyRT
         'reset RT timer counter
         intMSCounter = 0
         intRTCounter = 0
+        booStimulusShown = False
         'set flag to let subroutine know that key has not been pressed and to start RT sampling.
         booKeyPressed = False
         lblLastRT.Text = "RT = 0 mS"        'show last RT value
@@ -68,8 +70,8 @@ Public Class frmTestKeyRT
         'Read the starting time from high resolution timer.
         QueryPerformanceCounter(Ctr1)
 
-        ' Only a key press ends this loop, because KeyDown sets booKeyPressed; the 5000 to 5005
-        ' case does nothing. A key pressed before onset also ends it.
+        ' A key press ends this loop, because KeyDown sets booKeyPressed; reaching 5000 mS
+        ' also ends it. A key pressed before onset also ends it.
         Do While booKeyPressed = False
             QueryPerformanceCounter(Ctr2)
             ' Freq must already hold the counter frequency read in Load. For example, a count
@@ -77,9 +79,11 @@ Public Class frmTestKeyRT
             dblElapsedTime = ((Ctr2 - Ctr1) / Freq) * 1000  'Elapsed time in msecs.
             dblTemp = dblElapsedTime
             Select Case dblTemp
-                ' Every pass that lands in this 5 mS window repeats the block, so dblStartRT keeps
-                ' the last sample taken inside it.
-                Case 500 To 505
+                ' Only the first pass at or after 500 mS runs the block, so dblStartRT keeps
+                ' the first sample taken at or after onset.
+                Case 500 To 1000
+                    If booStimulusShown = False Then
+                    booStimulusShown = True
                     panStimulus.BackColor = Color.White ' start ON at 500 mS.
 
                     dblStartRT = dblElapsedTime
@@ -91,11 +95,13 @@ Public Class frmTestKeyRT
                         'get back into message system
                     End If
                     Application.DoEvents()
+                    End If
 
                 Case 1000 To 1005
                     panStimulus.BackColor = Color.Black  'turn off stimulus at 1000 mS from start of sequence
 
-                Case 5000 To 5005
+                Case Is >= 5000
+                    booKeyPressed = True
 
                 Case Else
 
@@ -144,9 +150,11 @@ Public Class frmTestKeyRT
                 comPort.Write("00")
             End If
             ' For example, a start of 500.2 and an end of 812.7 give RT = 312.5 mS.
-            dblRT = dblEndRT - dblStartRT
-            lblLastRT.Text = "RT = " & dblRT & " mS"
-            lblLastRT.Refresh()
+            If booStimulusShown = True Then
+                dblRT = dblEndRT - dblStartRT
+                lblLastRT.Text = "RT = " & dblRT & " mS"
+                lblLastRT.Refresh()
+            End If
 
             Application.DoEvents()
         End If
@@ -190,6 +198,7 @@ Public Class frmTestKeyRT
 
     Private Sub cmdOpenCOM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOpenCOM.Click
         Try
+            If comPort.IsOpen Then comPort.Close()
             comPort.PortName = cboCOMPort.Text               'set port to selected port
             ' This overrides the designer's 19200 baud.
             comPort.BaudRate = "115200"
