@@ -57,8 +57,8 @@ Partial Public Class frmTimeLockMDI
         frmTPadDataMDI.fpTPadData.Sheets(0).ColumnHeader.Cells(0, 11).Border = cellBorder
         frmTPadDataMDI.fpTPadData.Sheets(0).ColumnHeader.Cells(0, 12).Border = cellBorder
         frmTPadDataMDI.fpTPadData.Sheets(0).ColumnHeader.Cells(0, 13).Border = cellBorder
-        frmTPadDataMDI.fpTPadData.Sheets(0).ColumnHeader.Cells(0, 12).Border = cellBorder
-        frmTPadDataMDI.fpTPadData.Sheets(0).ColumnHeader.Cells(0, 13).Border = cellBorder
+        frmTPadDataMDI.fpTPadData.Sheets(0).ColumnHeader.Cells(0, 19).Border = cellBorder
+        frmTPadDataMDI.fpTPadData.Sheets(0).ColumnHeader.Cells(0, 20).Border = cellBorder
         frmTPadDataMDI.fpTPadData.Sheets(0).ColumnHeader.Cells(0, 14).Border = cellBorder
         frmTPadDataMDI.fpTPadData.Sheets(0).ColumnHeader.Cells(0, 15).Border = cellBorder
         frmTPadDataMDI.fpTPadData.Sheets(0).ColumnHeader.Cells(0, 16).Border = cellBorder
