@@ -132,6 +132,7 @@ Partial Public Class frmTimeLockMDI
         lngPSLFileRecs = (lngPSLFileLength - 7) / lngPSLFileRecLength
 
         filPSLFile = My.Computer.FileSystem.OpenTextFileReader(frmTPadDataMDI.txtPSLFilename.Text)
+        Try
         ' The first line is consumed as a header and never shown.
         strPSLTemp = filPSLFile.ReadLine()
         lngPSLFileLineCounter = 0
@@ -149,6 +150,7 @@ Partial Public Class frmTimeLockMDI
             End If
 
             strPSLTemp = filPSLFile.ReadLine
+            If strPSLTemp Is Nothing Then Exit Do
 
             If strPSLTemp = "[END]" Then
                 'Do Nothing
@@ -214,8 +216,13 @@ Partial Public Class frmTimeLockMDI
         ' The pass that read [END] raised the counter without loading a row; after this it equals
         ' rows loaded, 1,500,000 when truncated.
         lngPSLFileLineCounter = lngPSLFileLineCounter - 1
-        filPSLFile.Close()
-        filPSLFile.Dispose()
+        Catch ex As Exception
+            ShowCursor()
+            Throw
+        Finally
+            filPSLFile.Close()
+            filPSLFile.Dispose()
+        End Try
         ' Removes the spare rows: the pre-sized total minus the rows loaded.
         frmTPadDataMDI.fpTPadData.Sheets(0).RemoveRows(lngPSLFileLineCounter, (lngPSLFileRecs + 1000) - lngPSLFileLineCounter)
         lblStatusUpdate.Text = "Loaded " & lngPSLFileLineCounter & " samples"
