@@ -17,7 +17,7 @@ Partial Public Class frmTimeLockMDI
 
         Dim OPENFile As New SaveFileDialog
         Dim intPositionOfLastBackSlash, intRowOfRecordFromExperimentData As Integer
-        Dim booExitStartTabeFileAndOutputStart As Boolean
+        Dim booExitStartTabeFileAndOutputStart, booPSLFileSelected As Boolean
         Dim intBinaryMultiway1, intBinaryMultiway2 As Integer
         Dim arrReadFromPSLFile(), arrButtonsInstalled() As String
         Dim strReadAsString, strReadFromPSLFile, strExperimentFileHeaderLine1Value As String
@@ -49,13 +49,13 @@ Partial Public Class frmTimeLockMDI
         OpenFileDialog.Filter = "Pressure Sensitive Logs (*.psl)|*.psl|All files (*.*)|*.*"
 
 
-        ' If this dialog is cancelled, the save step below still runs against the log path chosen
-        ' earlier, and the row estimate stays 0.
+        ' If this dialog is cancelled, the save step below is skipped and no file is converted.
         If OpenFileDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
             lblStatusUpdate.Text = "Loading..."
             lblStatusUpdate.Invalidate()
 
             strRecordPSLFilename = OpenFileDialog.FileName
+            booPSLFileSelected = True
 
             intPositionOfLastBackSlash = InStrRev(strRecordPSLFilename, "\")
             ' With no backslash InStrRev returns 0, and the short name keeps its earlier value.
@@ -81,7 +81,7 @@ Partial Public Class frmTimeLockMDI
         'Save txt file to
         OPENFile.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
         OPENFile.Filter = "Tab Delimited Files (*.txt)|*.txt|All Files (*.*)|*.*"
-        If OPENFile.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+        If booPSLFileSelected AndAlso OPENFile.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
             strTABFilename = OPENFile.FileName
             Text = "Timelock Experiment Data to PSURP Log File - " & strShortPSLFilename & " --> " & strTABFilename
@@ -98,6 +98,7 @@ Partial Public Class frmTimeLockMDI
 
                 Dim swTabDelimitedExperimentDataStreamWriter As New System.IO.StreamWriter(fsTabDelimitedExperimentDataFileStream)
                 Dim srPSURPPressureSensitiveLogFileStreamReader As New System.IO.StreamReader(strRecordPSLFilename)
+                Try
 
                 ' The header is read by fixed position. Each setting is a label line, which is
                 ' discarded, followed by its value line. Inserting, removing or reordering a
@@ -255,16 +256,15 @@ Partial Public Class frmTimeLockMDI
                 ' at the bottom of the loop and written only if it is not "[END]".
                 strReadAsString = srPSURPPressureSensitiveLogFileStreamReader.ReadLine()
 
-                ' Only a literal "[END]" line stops the loop. ReadLine at end of stream does not
-                ' return that marker.
-                While strReadAsString <> "[END]"
+                ' A literal "[END]" line or the end of the stream stops the loop.
+                While strReadAsString IsNot Nothing AndAlso strReadAsString <> "[END]"
                     ' The counter goes up once per read inside the loop, including the read that
                     ' returns "[END]".
                     lngPSLFileLineCounter = lngPSLFileLineCounter + 1
 
                     strReadAsString = srPSURPPressureSensitiveLogFileStreamReader.ReadLine()
                     'Convert 71base to binary weight
-                    If strReadAsString <> "[END]" Then
+                    If strReadAsString IsNot Nothing AndAlso strReadAsString <> "[END]" Then
                         ' Field 3 must hold at least 11 characters: five 2-character pairs for
                         ' buttons 1 to 5, then one digit for the two TTL inputs. Fields 1 and 2
                         ' are copied through unchanged, so every data line needs at least four
@@ -324,16 +324,18 @@ Partial Public Class frmTimeLockMDI
                 'Write the last line [END]
                 swTabDelimitedExperimentDataStreamWriter.WriteLine("[END]")
 
+                Finally
                 'Clean everything up
                 srPSURPPressureSensitiveLogFileStreamReader.Close()
                 srPSURPPressureSensitiveLogFileStreamReader.Dispose()
                 ' Closing the writer flushes buffered rows before the underlying stream is closed.
                 swTabDelimitedExperimentDataStreamWriter.Close()
                 fsTabDelimitedExperimentDataFileStream.Close()
+                End Try
 
                 '********** Whooohoo done. We converted *****************
 
-                lblStatusUpdate.Text = "Converted " & (lngPSLFileLineCounter - 2) & " samples"
+                lblStatusUpdate.Text = "Converted " & (lngPSLFileLineCounter - 1) & " samples"
                 prgProgressBar.Value = 100
                 prgProgressBar.Invalidate()
                 System.Windows.Forms.Application.DoEvents()
