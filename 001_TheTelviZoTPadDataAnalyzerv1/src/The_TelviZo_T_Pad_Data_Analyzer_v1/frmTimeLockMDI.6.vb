@@ -13,6 +13,8 @@ Partial Public Class frmTimeLockMDI
     ''' time is nearest that event.
     ''' </summary>
     Private Sub NEW_ExpGen_Timelockfile_Pass2()
+        Dim fs As IO.FileStream = Nothing
+        Dim file As System.IO.StreamWriter = Nothing
         Try
 
             Dim strPSURPfile(2) As String
@@ -24,6 +26,7 @@ Partial Public Class frmTimeLockMDI
             Dim strPSLTemp2(2) As String
             Dim lngTimeLessTimeDifference(2) As Long
             Dim blnLine3Line1Condition As Boolean = False
+            Dim blnLine2Written As Boolean = False
             Dim sngPrevTimestampOnScreen2Less3Mean As Double
             Dim strTABfileTemp As String = strTABFilename
             Dim strTimeTemp As String
@@ -41,10 +44,10 @@ Partial Public Class frmTimeLockMDI
             filPSLFile2 = My.Computer.FileSystem.OpenTextFileReader(Mid(strTABFilename, 1, Len(strTABFilename) - 4) & ".tmp")
 
             ' FileMode.Create empties any existing file at strTABFilename before writing.
-            Dim fs As New IO.FileStream(strTABfileTemp, IO.FileMode.Create, IO.FileAccess.Write)
+            fs = New IO.FileStream(strTABfileTemp, IO.FileMode.Create, IO.FileAccess.Write)
             ' This local writer shadows the form-level field of the same name, and that field is
             ' not used here.
-            Dim file As New System.IO.StreamWriter(fs)
+            file = New System.IO.StreamWriter(fs)
 
             ' The header is copied line by line unchanged. The number of ReadLine calls must match
             ' the header layout, or data lines would be treated as header and header lines as
@@ -200,7 +203,7 @@ Partial Public Class frmTimeLockMDI
             lngTimeLessTimeDifference(2) = 0
             ' The loop ends as soon as either window line is the "[END]" marker. The lines still
             ' in the window are written after the loop.
-            Do While strPSLTemp2(1) <> "[END]" And strPSLTemp2(2) <> "[END]"
+            Do While strPSLTemp2(1) IsNot Nothing And strPSLTemp2(1) <> "[END]" And strPSLTemp2(2) <> "[END]"
                 If strPSLTemp2(1) <> "[END]" And strPSLTemp2(2) <> "[END]" Then
                     ' Matching only runs while events remain. After the last event, lines are only
                     ' copied with empty columns.
@@ -260,6 +263,7 @@ Partial Public Class frmTimeLockMDI
 
                     End If
 
+                    blnLine2Written = blnLine3Line1Condition
                     If blnLine3Line1Condition = True Then
 
 
@@ -272,7 +276,9 @@ Partial Public Class frmTimeLockMDI
                         If blnDataPointAdded_1_to_2 = True Then
                             ' A tagged row carries the event number x and the event's on-screen
                             ' time text, after the original data.
-                            file.WriteLine(strPSLTemp2(2) & vbTab & x & vbTab & strPrevTimestampOnScreen2) 'ensure this value is in the same place on each screen
+                            If blnLine2Written = False Then
+                                file.WriteLine(strPSLTemp2(2) & vbTab & x & vbTab & strPrevTimestampOnScreen2) 'ensure this value is in the same place on each screen
+                            End If
                             'ensure this value is in the same place on each screen
                             ' 87  88  89  90    91  92    93  94   95  96  97   98    99
                             '1718171717.701	2013/03/12	09:30:41.442	TMP0	6e-007	V	9.46956e-006	V	9.47796e-006	V	0	
@@ -301,7 +307,9 @@ Partial Public Class frmTimeLockMDI
 
 
                         If blnDataPointCut3 = True Then
-                            file.WriteLine(strPSLTemp2(2) & vbTab & x & vbTab & strPrevTimestampOnScreen2) 'ensure this value is in the same place on each screen
+                            If blnLine2Written = False Then
+                                file.WriteLine(strPSLTemp2(2) & vbTab & x & vbTab & strPrevTimestampOnScreen2) 'ensure this value is in the same place on each screen
+                            End If
                             'ensure this value is in the same place on each screen
                             ' 87  88  89  90    91  92    93  94   95  96  97   98    99
                             '1718171717.701	2013/03/12	09:30:41.442	TMP0	6e-007	V	9.46956e-006	V	9.47796e-006	V	0	
@@ -325,7 +333,9 @@ Partial Public Class frmTimeLockMDI
                         ' The current line is written untagged first and then the next line
                         ' tagged, keeping the output in log order.
                         If blnDataPointAdd2 = True Then
-                            file.WriteLine(strPSLTemp2(2) & vbTab & vbTab)
+                            If blnLine2Written = False Then
+                                file.WriteLine(strPSLTemp2(2) & vbTab & vbTab)
+                            End If
                             file.WriteLine(strPSLTemp2(1) & vbTab & x & vbTab & strPrevTimestampOnScreen2)
                             'because the next data point does not pass the cut we check to see if the data point after it does and copy that instead
                             ' 87  88  89  90    91  92    93  94   95  96  97   98    99
@@ -364,7 +374,7 @@ Partial Public Class frmTimeLockMDI
             If strPSLTemp2(2) = "[END]" Then
                 file.WriteLine(strPSLTemp2(2))
 
-            Else
+            ElseIf blnLine3Line1Condition = False Then
                 file.WriteLine(strPSLTemp2(2) & vbTab & vbTab)
 
             End If
@@ -373,7 +383,7 @@ Partial Public Class frmTimeLockMDI
             If strPSLTemp2(1) = "[END]" Then
                 file.WriteLine(strPSLTemp2(1))
 
-            Else
+            ElseIf strPSLTemp2(1) IsNot Nothing Then
                 file.WriteLine(strPSLTemp2(1) & vbTab & vbTab)
 
             End If
@@ -397,6 +407,10 @@ Partial Public Class frmTimeLockMDI
             ' Any failure, such as a missing file, a short line or an unparsable time, ends up
             ' here. The status bar is then reset to Ready.
             MessageBox.Show("Cannot timelock PSL file. File may be be corrupt, not the correct version for this software or locked. Please try another file." & vbCrLf & vbCrLf & "Error message:" & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf & ex.StackTrace & "", "Timelock Experiment Data to PSURP Log File", MessageBoxButtons.OKCancel, MessageBoxIcon.Error)
+
+            If filPSLFile2 IsNot Nothing Then filPSLFile2.Close()
+            If file IsNot Nothing Then file.Close()
+            If fs IsNot Nothing Then fs.Close()
 
             ShowCursor()
             lblStatusUpdate.Text = "Ready"
