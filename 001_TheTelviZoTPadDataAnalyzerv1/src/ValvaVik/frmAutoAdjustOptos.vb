@@ -20,6 +20,7 @@ Partial Public Class frmAutoAdjustOptos
             ' Open throws if the port is already open, so every path that opens comPort must close
             ' it before another can open it. Cancel and the normal end both close it here.
             comPort.Open()
+            Try
             ' Drops bytes left over from earlier traffic so the first reply read belongs to this
             ' run's commands.
             comPort.BaseStream.Flush()
@@ -128,6 +129,7 @@ Partial Public Class frmAutoAdjustOptos
 
                 intLoop = intLoop - 1
             Loop Until intLoop < 0
+            Dim booBlackMatched As Boolean = intLoop >= 0
             ' The LED lit by a match stays on through this pause and is cleared straight after.
             Wait(2000)
             Select Case intOpto
@@ -219,6 +221,7 @@ Partial Public Class frmAutoAdjustOptos
 
                 intLoop = intLoop + 1
             Loop Until intLoop > 127
+            Dim booMatched As Boolean = booBlackMatched AndAlso intLoop <= 127
             Wait(2000)
 
             Select Case intOpto
@@ -246,9 +249,8 @@ Partial Public Class frmAutoAdjustOptos
                 Case 1
                     ' Both labels were written during this run's sweeps, so they hold numbers
                     ' here. A gap of 10 or less is rejected. A sweep that never matched leaves
-                    ' black at 0 and white at 127, a gap of 127, which still passes and yields 0 -
-                    ' (-12.7) = 12.7, stored as 13.
-                    If Math.Abs(txtOpto1Black.Text - txtOpto1White.Text) > 10 Then
+                    ' black at 0 and white at 127 and is rejected as well.
+                    If booMatched AndAlso Math.Abs(txtOpto1Black.Text - txtOpto1White.Text) > 10 Then
                         ' Threshold sits a tenth of the way from the black reading toward the
                         ' white one. The labels hold text, so the subtraction and division run in
                         ' Double and the result is rounded to the nearest Integer, halves to even:
@@ -269,7 +271,7 @@ Partial Public Class frmAutoAdjustOptos
                                         "Check the opto is plugged into the correct socket and position the opto in the opto 1 box and click on Auto Adjust.", "Automatically Set Opto Sensitivity (ASOS)", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
                 Case 2
-                    If Math.Abs(txtOpto2Black.Text - txtOpto2White.Text) > 10 Then
+                    If booMatched AndAlso Math.Abs(txtOpto2Black.Text - txtOpto2White.Text) > 10 Then
                         intLoop = txtOpto2Black.Text - ((txtOpto2Black.Text - txtOpto2White.Text) / 10)
                         numOpto2Threshold.Value = intLoop
                         MessageBox.Show("Your opro sensitivity has now been set." & vbNewLine & vbNewLine & _
@@ -281,7 +283,7 @@ Partial Public Class frmAutoAdjustOptos
                                         "Check the opto is plugged into the correct socket and position the opto in the opto 2 box and click on Auto Adjust.", "Automatically Set Opto Sensitivity (ASOS)", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
                 Case 3
-                    If Math.Abs(txtOpto3Black.Text - txtOpto3White.Text) > 10 Then
+                    If booMatched AndAlso Math.Abs(txtOpto3Black.Text - txtOpto3White.Text) > 10 Then
                         intLoop = txtOpto3Black.Text - ((txtOpto3Black.Text - txtOpto3White.Text) / 10)
                         numOpto3Threshold.Value = intLoop
                         MessageBox.Show("Your opro sensitivity has now been set." & vbNewLine & vbNewLine & _
@@ -293,7 +295,7 @@ Partial Public Class frmAutoAdjustOptos
                                         "Check the opto is plugged into the correct socket and position the opto in the opto 3 box and click on Auto Adjust.", "Automatically Set Opto Sensitivity (ASOS)", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
                 Case 4
-                    If Math.Abs(txtOpto4Black.Text - txtOpto4White.Text) > 10 Then
+                    If booMatched AndAlso Math.Abs(txtOpto4Black.Text - txtOpto4White.Text) > 10 Then
                         intLoop = txtOpto4Black.Text - ((txtOpto4Black.Text - txtOpto4White.Text) / 10)
                         numOpto4Threshold.Value = intLoop
                         MessageBox.Show("Your opro sensitivity has now been set." & vbNewLine & vbNewLine & _
@@ -305,7 +307,9 @@ Partial Public Class frmAutoAdjustOptos
                                         "Check the opto is plugged into the correct socket and position the opto in the opto 4 box and click on Auto Adjust.", "Automatically Set Opto Sensitivity (ASOS)", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
             End Select
-            comPort.Close()
+            Finally
+                comPort.Close()
+            End Try
         End If
     End Sub
 
