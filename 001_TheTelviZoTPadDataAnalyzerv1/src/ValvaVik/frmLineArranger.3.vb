@@ -16,6 +16,7 @@ Partial Class frmLineArranger
         TextBounds = e.Bounds
         ' The colour is chosen by exact, case-sensitive text comparison. Renaming a label in the
         ' list without updating it here leaves that item blank.
+        If e.Index < 0 Then Return
         TextPresent = cboCustomDiv0.GetItemText(cboCustomDiv0.Items(e.Index))
 
         'Build fonts
