@@ -12,12 +12,12 @@ Partial Public Class frmMain
         ' Loads settings first; strJALROTECMode, read further down, comes from here.
         LoadConfigSettings()
 
-        ' Displays whatever intPCDate holds at this point, before the assignment below.
-        txtPCVer.Text = intPCDate
-        txtPCVer.Invalidate()
-
         ' This value is shown in the title bar and written as the PC version in saved files.
         intPCDate = 20250509
+
+        ' Displays the value intPCDate holds at this point, after the assignment above.
+        txtPCVer.Text = intPCDate
+        txtPCVer.Invalidate()
 
         'Show the selected version on the title bar:
         Me.Text = "T-Pad Data Analyzer (" & intPCDate & ")"
