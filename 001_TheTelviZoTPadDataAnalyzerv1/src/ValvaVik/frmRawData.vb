@@ -140,16 +140,15 @@ Partial Public Class frmRawData
         For i = 1 To intLineCounterTTLe
             Call MainProgressBar(i, intLineCounterTTLe)
 
-            ' All 20 characters are parsed and must be digits, but only the first 16 are added to
-            ' the row.
-            For j = 1 To 20
+            ' Characters 5 to 20 are parsed and must be digits, and they fill the 16 inputs of the
+            ' row.
+            For j = 5 To 20
                 strStringValue = Mid$(strRawDataTTLe(i), j, 1)
-                intIntegerValues(j) = CInt(strStringValue)
+                intIntegerValues(j - 4) = CInt(strStringValue)
             Next j
 
-            ' Here the TTLe stamp is taken from character 17, while the other two methods take it
-            ' from character 21.
-            sprRawDataTTL.Rows.Add(Str$(intIntegerValues(1)), Str$(intIntegerValues(2)), Str$(intIntegerValues(3)), Str$(intIntegerValues(4)), Str$(intIntegerValues(5)), Str$(intIntegerValues(6)), Str$(intIntegerValues(7)), Str$(intIntegerValues(8)), Str$(intIntegerValues(9)), Str$(intIntegerValues(10)), Str$(intIntegerValues(11)), Str$(intIntegerValues(12)), Str$(intIntegerValues(13)), Str$(intIntegerValues(14)), Str$(intIntegerValues(15)), Str$(intIntegerValues(16)), Mid$(strRawDataTTLe(i), 17, 12))
+            ' The TTLe stamp is taken from character 21, as in the other two methods.
+            sprRawDataTTL.Rows.Add(Str$(intIntegerValues(1)), Str$(intIntegerValues(2)), Str$(intIntegerValues(3)), Str$(intIntegerValues(4)), Str$(intIntegerValues(5)), Str$(intIntegerValues(6)), Str$(intIntegerValues(7)), Str$(intIntegerValues(8)), Str$(intIntegerValues(9)), Str$(intIntegerValues(10)), Str$(intIntegerValues(11)), Str$(intIntegerValues(12)), Str$(intIntegerValues(13)), Str$(intIntegerValues(14)), Str$(intIntegerValues(15)), Str$(intIntegerValues(16)), Mid$(strRawDataTTLe(i), 21, 12))
 
             lngTotalRunTime = CLng(sprRawDataTTL.Item(16, i - 1).Value / 1000)
             dblDecimalSeconds = CDbl(sprRawDataTTL.Item(16, i - 1).Value / 1000)
