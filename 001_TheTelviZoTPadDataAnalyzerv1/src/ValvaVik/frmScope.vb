@@ -26,10 +26,10 @@ Partial Public Class frmScope
         'This function plots each line at a time by reading the onset
         'and offset sprreadsheet values for a particular line number (scopeplot 0-19) , irrespective of what plot label it is ie (0-107 if JALROTEC2(e) or 0-49 if mJALROTEC2).
 
-        Dim lngOnset(intMaxChangesPerScopeLine) As Long   'is the "line-specific" onset counter
+        Dim lngOnset(intMaxChangesPerScopeLine + 1) As Long   'is the "line-specific" onset counter
         ' Both arrays are filled from index 1, and index 0 is never used. So at most
         ' intMaxChangesPerScopeLine kept events fit in one window, and later entries stay 0.
-        Dim lngOffset(intMaxChangesPerScopeLine) As Long  'is the line-specific offset counter
+        Dim lngOffset(intMaxChangesPerScopeLine + 1) As Long  'is the line-specific offset counter
 
         ' The per-line state is reset here because these are fields shared across calls.
         lngOnDivPosition = 0          'divider used to count through "intMaxChangesPerScopeLine" 
@@ -69,10 +69,10 @@ Partial Public Class frmScope
                 If dblOnsetCheckA < 1 Then
                     dblOnsetCheckA = 1
                 End If
-                lngOnset(intNotJitteringSample) = dblOnsetCheckA
+                If intNotJitteringSample <= intMaxChangesPerScopeLine Then lngOnset(intNotJitteringSample) = dblOnsetCheckA
                 ' The stored offset is one sample before the recorded offset. For example, onset
                 ' 100 and offset 150 give a high level on samples 100 to 149, which is 50 samples.
-                lngOffset(intNotJitteringSample) = CLng(dblOffsetCheckA - 1)
+                If intNotJitteringSample <= intMaxChangesPerScopeLine Then lngOffset(intNotJitteringSample) = CLng(dblOffsetCheckA - 1)
             End If
 
             ' This relies on rows being in time order. Once an offset passes the stop time, no
@@ -172,10 +172,11 @@ Partial Public Class frmScope
                     frmMain.lblCursorB.Visible = True
                     frmMain.lblMeasure.Visible = True
                     booCursorMeasure = True
+                    booGraphCursor = False
 
                     If ShowTooltipToolStripMenuItem.Checked = True Then
                         lblMouseStatus.Text = "A = " & Format((sampleWaveformGraph.Cursors(1).XPosition), "#,0") & vbCrLf & "B = " & Format((sampleWaveformGraph.Cursors(2).XPosition), "#,0") & vbCrLf & "M = " & Format((sampleWaveformGraph.Cursors(2).XPosition - sampleWaveformGraph.Cursors(1).XPosition), "#,0")
-                        lblMouseStatus.Left = (Control.MousePosition.X + 10)
+                        lblMouseStatus.Left = (Control.MousePosition.X - Me.Left + 10)
                         ' The label is placed relative to the form's top edge, because
                         ' MousePosition is in screen coordinates.
                         lblMouseStatus.Top = (Control.MousePosition.Y - Me.Top - 115)
@@ -219,10 +220,11 @@ Partial Public Class frmScope
                     sampleWaveformGraph.Cursors(0).XPosition = lngTotalRunTime / 2
                     sampleWaveformGraph.Cursors(0).Visible = True
                     booGraphCursor = True
+                    booCursorMeasure = False
 
                     If ShowTooltipToolStripMenuItem.Checked = True Then
                         lblMouseStatus.Text = "A = " & Format((sampleWaveformGraph.Cursors(0).XPosition), "#,0")
-                        lblMouseStatus.Left = (Control.MousePosition.X + 10)
+                        lblMouseStatus.Left = (Control.MousePosition.X - Me.Left + 10)
                         lblMouseStatus.Top = (Control.MousePosition.Y - Me.Top - 115)
                         lblMouseStatus.Visible = True
                     End If
