@@ -133,6 +133,19 @@ Partial Public Class frmTimeLockMDI
 
             Exit Sub
 
+        ElseIf intExpGenFirstKeyDownExpGenCol < 0 Then
+
+            'Ensure Response Key Down column has been highlighted
+            Dim message3 As String = "Please select 'Response Key Down' column before you try to timelock the data." + vbCrLf + vbCrLf + _
+                                       "Each column should have timestamp data which is in the format shown below:" + vbCrLf + vbCrLf + _
+                                       "2021/09/23 09:17:40.854" + vbCrLf + vbCrLf + _
+                                       "yyyy/MM/dd HH/mm/ss.SSS"
+            Dim caption3 As String = "Timelock Experiment Data to PSURP Log File"
+            Dim buttons3 As MessageBoxButtons = MessageBoxButtons.OKCancel
+            Dim result3 As DialogResult = MessageBox.Show(message3, caption3, buttons3, MessageBoxIcon.Information)
+
+            Exit Sub
+
         Else
 
             'Timelock the data (convert timestamps to PSURP sample numbers)
@@ -183,11 +196,13 @@ Partial Public Class frmTimeLockMDI
                 ' overwritten.
                 mystream = saveFileDialog1.OpenFile
 
-                ' UseOOXMLFormat gives the .xlsx layout promised by the dialog filter. The other
-                ' flags shape the export to the sheet's current view and filter.
-                frmTPadDataMDI.fpTPadData.SaveExcel(mystream, ExcelSaveFlags.SaveAsFiltered Or ExcelSaveFlags.SaveAsViewed Or ExcelSaveFlags.UseOOXMLFormat Or ExcelSaveFlags.DocumentCaching)
-
-                mystream.Close()
+                Try
+                    ' UseOOXMLFormat gives the .xlsx layout promised by the dialog filter. The other
+                    ' flags shape the export to the sheet's current view and filter.
+                    frmTPadDataMDI.fpTPadData.SaveExcel(mystream, ExcelSaveFlags.SaveAsFiltered Or ExcelSaveFlags.SaveAsViewed Or ExcelSaveFlags.UseOOXMLFormat Or ExcelSaveFlags.DocumentCaching)
+                Finally
+                    mystream.Close()
+                End Try
 
             End If
 
@@ -242,9 +257,11 @@ Partial Public Class frmTimeLockMDI
                 Dim mystream As System.IO.Stream
                 mystream = saveFileDialog1.OpenFile
 
-                frmExpGenDataMDI.fpExpGenData.SaveExcel(mystream, ExcelSaveFlags.SaveAsFiltered Or ExcelSaveFlags.SaveAsViewed Or ExcelSaveFlags.UseOOXMLFormat Or ExcelSaveFlags.DocumentCaching)
-
-                mystream.Close()
+                Try
+                    frmExpGenDataMDI.fpExpGenData.SaveExcel(mystream, ExcelSaveFlags.SaveAsFiltered Or ExcelSaveFlags.SaveAsViewed Or ExcelSaveFlags.UseOOXMLFormat Or ExcelSaveFlags.DocumentCaching)
+                Finally
+                    mystream.Close()
+                End Try
 
             End If
 
