@@ -28,6 +28,7 @@ Partial Public Class frmTimeLockMDI
         Dim strLineBeforeBeginString As String
         Dim strLineAfterENDString As String
         Dim strfileReadLine As String
+        Dim filFileStreamA As FileStream = Nothing
         Dim filFileStreamB As FileStream
         Dim intCSVMaxInterval As Integer
         Dim strFilename As String
@@ -66,6 +67,7 @@ Partial Public Class frmTimeLockMDI
         Dim blnTimeLockDataFindFoundCurrently As Boolean
         Dim blnTimeLockDataFindFoundNextly As Boolean
         Dim blnResetTimeButInTimeLockRange As Boolean
+        Dim blnRowWrittenAhead As Boolean
         Dim strPSLTABFilename As String
         Dim strOutputLine As String
         Dim strSENSORLogtimeExtract2 As String
@@ -97,7 +99,7 @@ Partial Public Class frmTimeLockMDI
             'Open CSV file and input into CSV array.
             filPSLFile = My.Computer.FileSystem.OpenTextFileReader(strTABFilename)
             'Open temporary .pslgen file.
-            Dim filFileStreamA As New System.IO.FileStream(strPSLTABFilename, System.IO.FileMode.Create, System.IO.FileAccess.Write)
+            filFileStreamA = New System.IO.FileStream(strPSLTABFilename, System.IO.FileMode.Create, System.IO.FileAccess.Write)
             Dim filTemporaryPSLGENFile As StreamWriter
             filTemporaryPSLGENFile = New StreamWriter(filFileStreamA)
             'Read PSL source file line.
@@ -201,9 +203,9 @@ Partial Public Class frmTimeLockMDI
             MainProgressBar(intCurrentExpGenLogLine, intCSVFileLineCounter)
             lngCSVDataTimeCount(1) = 0
             lngCSVDataTimeCount(2) = 0
-            ' The log must contain a line reading exactly [END], since that is the only stop
-            ' condition. The pair still held when it appears is flushed after the loop.
-            Do While strSPLFILEARRAY(1) <> "[END]" And strSPLFILEARRAY(2) <> "[END]"
+            ' The log should contain a line reading exactly [END]; the loop also stops when the
+            ' log runs out. The pair still held when it appears is flushed after the loop.
+            Do While strSPLFILEARRAY(1) IsNot Nothing And strSPLFILEARRAY(1) <> "[END]" And strSPLFILEARRAY(2) <> "[END]"
                 If strSPLFILEARRAY(1) <> "[END]" And strSPLFILEARRAY(2) <> "[END]" Then
                     ' Matching runs only while intCounter is below intCSVFileLineCounter.
                     ' intCurrentExpGenLogLine stays one ahead of intCounter, so grid rows 1 to
@@ -258,6 +260,7 @@ Partial Public Class frmTimeLockMDI
 
                     ' The flag is cleared after one pass because only the single row written ahead
                     ' needs holding back.
+                    blnRowWrittenAhead = blnResetTimeButInTimeLockRange
                     If blnResetTimeButInTimeLockRange = True Then
                         blnResetTimeButInTimeLockRange = False
                     End If
@@ -267,7 +270,7 @@ Partial Public Class frmTimeLockMDI
                             ' A tagged row is written as the row, a tab, the grid line number
                             ' (intCurrentExpGenLogLine, which starts at 2), a tab, and the event's
                             ' timestamp text as read from the grid.
-                            filTemporaryPSLGENFile.WriteLine(strSPLFILEARRAY(2) & vbTab & intCurrentExpGenLogLine & vbTab & strEXPGENLOGTimelockTemporary)
+                            If Not blnRowWrittenAhead Then filTemporaryPSLGENFile.WriteLine(strSPLFILEARRAY(2) & vbTab & intCurrentExpGenLogLine & vbTab & strEXPGENLOGTimelockTemporary)
                             blnTimeLockFoundCurrently = False
                             intCounter = (intCounter + 1)
                             ' Once the last grid line is used, the event is not reloaded.
@@ -283,7 +286,7 @@ Partial Public Class frmTimeLockMDI
                             End If
                         End If
                         If blnTimeLockDataFindFoundCurrently Then
-                            filTemporaryPSLGENFile.WriteLine(strSPLFILEARRAY(2) & vbTab & intCurrentExpGenLogLine & vbTab & strEXPGENLOGTimelockTemporary)
+                            If Not blnRowWrittenAhead Then filTemporaryPSLGENFile.WriteLine(strSPLFILEARRAY(2) & vbTab & intCurrentExpGenLogLine & vbTab & strEXPGENLOGTimelockTemporary)
                             blnTimeLockDataFindFoundCurrently = False
                             intCounter = (intCounter + 1)
                             If intCurrentExpGenLogLine < intCSVFileLineCounter Then
@@ -300,7 +303,7 @@ Partial Public Class frmTimeLockMDI
                             ' The current row goes out untagged, and the next row is written now
                             ' with the tag, ahead of its turn. The reset flag stops it being
                             ' written again when it moves into index 2.
-                            filTemporaryPSLGENFile.WriteLine(strSPLFILEARRAY(2) & vbTab & vbTab)
+                            If Not blnRowWrittenAhead Then filTemporaryPSLGENFile.WriteLine(strSPLFILEARRAY(2) & vbTab & vbTab)
                             filTemporaryPSLGENFile.WriteLine(strSPLFILEARRAY(1) & vbTab & intCurrentExpGenLogLine & vbTab & strEXPGENLOGTimelockTemporary)
                             blnTimeLockFoundNextly = False
                             blnResetTimeButInTimeLockRange = True
@@ -324,16 +327,16 @@ Partial Public Class frmTimeLockMDI
                 End If
             Loop
             ' These lines flush the two rows still buffered when the loop stops. The [END] marker
-            ' is copied bare, and a data row gets the two empty columns without being tested
-            ' against events.
+            ' is copied bare, and a data row not already written gets the two empty columns
+            ' without being tested against events.
             If strSPLFILEARRAY(2) = "[END]" Then
                 filTemporaryPSLGENFile.WriteLine(strSPLFILEARRAY(2))
-            Else
+            ElseIf blnResetTimeButInTimeLockRange = False Then
                 filTemporaryPSLGENFile.WriteLine(strSPLFILEARRAY(2) & vbTab & vbTab)
             End If
             If strSPLFILEARRAY(1) = "[END]" Then
                 filTemporaryPSLGENFile.WriteLine(strSPLFILEARRAY(1))
-            Else
+            ElseIf strSPLFILEARRAY(1) IsNot Nothing Then
                 filTemporaryPSLGENFile.WriteLine(strSPLFILEARRAY(1) & vbTab & vbTab)
             End If
 
@@ -361,6 +364,8 @@ Partial Public Class frmTimeLockMDI
         Catch ex As Exception
             ' Any failure ends here, including a missing file or a timestamp that will not
             ' convert. The label and bar are reset so the form returns to Ready.
+            If filPSLFile IsNot Nothing Then filPSLFile.Close()
+            If filFileStreamA IsNot Nothing Then filFileStreamA.Close()
             MessageBox.Show("Cannot timelock PSL file. File may be be corrupt, not the correct version for this software or locked. Please try another file." & vbNewLine & vbNewLine & "Error message:" & vbNewLine & vbNewLine & ex.Message & vbNewLine & vbNewLine & ex.StackTrace & "", "Timelock Experiment Data to PSURP Log File", MessageBoxButtons.OKCancel, MessageBoxIcon.Error)
             ShowCursor()
             lblStatusUpdate.Text = "Ready"
