@@ -693,6 +693,7 @@ Module Module1
         ' so intFileLineCount ends one higher than the real line count. A 3-line file gives a
         ' count of 4, and entry 4 is Nothing.
         Dim objReader As New System.IO.StreamReader(strFileName)
+        Try
         intFileLineCount = 0
         Dim strLine As String = objReader.ReadLine()
         intFileLineCount += 1
@@ -705,10 +706,11 @@ Module Module1
             intFileLineCount += 1
             strFileCache(intFileLineCount) = strLine
         Loop
-        ' The reader is closed only when reading finishes normally. An exception while reading
-        ' skips these lines.
+        ' The reader is closed whether reading finishes normally or raises an exception.
+        Finally
         objReader.Close()
         objReader.Dispose()
+        End Try
     End Sub
 
     ' Gets and sets the description values for a label - RTL mode
@@ -919,14 +921,14 @@ Module Module1
             intLinesPerPage = CInt(intHeight / Font.Height)
             rectPrintingArea = New RectangleF(intXPos, intYPos, intWidth, intHeight)
             myStringFormat = New StringFormat(StringFormatFlags.LineLimit)
-            ' Mid is 1-based and throws when its start is 0, so UpgradeZeros turns the 0 of the
-            ' first page into 1. With StringFormatFlags.LineLimit, intchars counts only the
+            ' Mid is 1-based, so the first unprinted character is at intPrintPosition + 1.
+            ' With StringFormatFlags.LineLimit, intchars counts only the
             ' characters on lines that fit whole in the area, so a line cut off at the bottom
             ' starts the next page.
-            ev.Graphics.MeasureString(Mid(strText, UpgradeZeros(intPrintPosition)), Font, New SizeF(intWidth, intHeight), myStringFormat, intchars, intLinesFilled)
+            ev.Graphics.MeasureString(Mid(strText, intPrintPosition + 1), Font, New SizeF(intWidth, intHeight), myStringFormat, intchars, intLinesFilled)
             ' This draws the same substring with the same font, area and format that were just
             ' measured, so it renders the characters counted in intchars.
-            ev.Graphics.DrawString(Mid(strText, UpgradeZeros(intPrintPosition)), Font, Brushes.Black, rectPrintingArea, myStringFormat)
+            ev.Graphics.DrawString(Mid(strText, intPrintPosition + 1), Font, Brushes.Black, rectPrintingArea, myStringFormat)
             ' The position grows by the characters that fit on this page. For example, 1800
             ' characters at about 700 per page gives positions 700, 1400 and 2100, so three pages
             ' are printed.
