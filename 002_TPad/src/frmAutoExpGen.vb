@@ -77,6 +77,7 @@ Public Class frmAutoExpGen
             strFolderToStoreAutoTPEFilesIn = FolderBrowserDialog.SelectedPath
             If txtUserID.TextLength > 0 And strFolderToStoreAutoTPEFilesIn.Length > 0 Then
                 Me.Text = "Auto Collect Exp Gen Data - " & strFolderToStoreAutoTPEFilesIn & "\" & txtUserID.Text
+                strExpGenParticpantID = txtUserID.Text
                 cmdStart.Enabled = True
             End If
         End If
