@@ -28,7 +28,7 @@ Partial Public Class frmMain
         ledOpto2.Value = False
         ' booAutoSettingOptos stays True until the final threshold has been sent.
         ' numOpto1Threshold_MouseUp sends nothing while it is set.
-        booAutoSettingOptos = True
+        booAutoSettingOptos = booCOMPortOrJALROTECConnected
 
         'Set opto threshold parameters
         If booCOMPortOrJALROTECConnected = True Then
@@ -235,7 +235,7 @@ Partial Public Class frmMain
 
         ledOpto1.Value = False
         ledOpto2.Value = False
-        booAutoSettingOptos = True
+        booAutoSettingOptos = booCOMPortOrJALROTECConnected
 
         'Set opto threshold parameters
         If booCOMPortOrJALROTECConnected = True Then
@@ -257,6 +257,7 @@ Partial Public Class frmMain
 
             'set black threshold. Turn OPTO on to white 0
             For intCount = 0 To 255 Step 2
+                intThresholdOLT = intCount
 
                 If intOpto = 1 Then
                     sliOpto1Sensitivity.Value = intCount
@@ -375,6 +376,7 @@ Partial Public Class frmMain
             Else
                 ' This is reached when the two readings are 10 or fewer apart. The sub ends here
                 ' without sending a threshold.
+                booAutoSettingOptos = False
                 MessageBox.Show("Cannot automatically set sensitivity." & vbCrLf & vbCrLf & "Please ensure that brightness and contrast are set correctly on your display device." & vbCrLf & vbCrLf & "Check the opto is plugged into the correct socket and position the opto in the opto patch and click on Auto Adjust.", "Automatically Set Opto Sensitivity (ASOS)", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
@@ -423,7 +425,7 @@ Partial Public Class frmMain
 
         ledOpto1.Value = False
         ledOpto2.Value = False
-        booAutoSettingOptos = True
+        booAutoSettingOptos = booCOMPortOrJALROTECConnected
 
         'Set opto threshold parameters
         If booCOMPortOrJALROTECConnected = True Then
@@ -447,6 +449,7 @@ Partial Public Class frmMain
 
             ' Cancel at this point leaves before anything is sent or the patch colour is changed.
             If intResponse = DialogResult.Cancel Then
+                booAutoSettingOptos = False
                 Exit Sub
             Else
 
@@ -542,6 +545,7 @@ Partial Public Class frmMain
             ' Cancel at this point leaves after the black phase has run, so no final threshold is
             ' sent.
             If intResponse = DialogResult.Cancel Then
+                booAutoSettingOptos = False
                 Exit Sub
             Else
 
@@ -617,6 +621,7 @@ Partial Public Class frmMain
             ' trip point of 245 give 5 + 245 + 10 = 260. This check stops such a value from
             ' reaching the slider, the numeric box and the test box.
             If intFinalThreshold > 255 Then
+                booAutoSettingOptos = False
                 MessageBox.Show("Cannot automatically set sensitivity for opto." & vbCrLf & vbCrLf & "Please ensure that brightness and contrast are set correctly on your display device/tablet/phone." & vbCrLf & vbCrLf & "Check the opto is plugged into the correct socket and position the opto in the opto 1 box and click on Auto Adjust.", "Automatically Set Opto Sensitivity (ASOS)", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
