@@ -261,7 +261,7 @@ Partial Public Class frmMain
                 grpMode6PortValues.Visible = False
                 Call Enable_Mode6_LEDs()
 
-                strBuffer = "" & strOldBuffer = ""
+                strBuffer = "" : strOldBuffer = ""
 
                 chkMode1.Checked = False
                 chkMode2.Checked = False
@@ -502,7 +502,7 @@ Partial Public Class frmMain
                 grpMode6PortValues.Visible = False
                 Call Enable_Mode6_LEDs()
 
-                strBuffer = "" & strOldBuffer = ""
+                strBuffer = "" : strOldBuffer = ""
 
                 chkMode1.Checked = False
                 chkMode2.Checked = False
