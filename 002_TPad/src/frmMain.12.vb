@@ -29,7 +29,8 @@ Partial Public Class frmMain
                 End If
                 grpMode6PortValues.Visible = False
                 Enable_Mode6_LEDs()
-                strBuffer = ("" & strOldBuffer = "")
+                strBuffer = ""
+                strOldBuffer = ""
                 chkMode1.Checked = False
                 chkMode2.Checked = False
                 chkMode3.Checked = False
@@ -149,12 +150,13 @@ Partial Public Class frmMain
     Public Sub SaveRTLFile()
         Dim objFSo, objTSo As FileStream
         Dim objSWo As StreamWriter
-        ' FileMode.Create replaces any existing file of this name. Both output files are opened
-        ' before anything is written, so a stop with no new rows still rewrites them.
-        objFSo = New FileStream(strRecordRTLFilename, FileMode.Create, FileAccess.Write)
-        objSWo = New StreamWriter(objFSo)
         Dim objFSe, objTSe As FileStream
         Dim objSWe As StreamWriter
+        ' FileMode.Create replaces any existing file of this name. Both output files are opened
+        ' before anything is written, so a stop with no new rows still rewrites them.
+        Try
+        objFSo = New FileStream(strRecordRTLFilename, FileMode.Create, FileAccess.Write)
+        objSWo = New StreamWriter(objFSo)
         objFSe = New FileStream(strRecordTPEFilename, FileMode.Create, FileAccess.Write)
         objSWe = New StreamWriter(objFSe)
         ToolStripButtonRunner.BackColor = Red
@@ -330,6 +332,12 @@ Partial Public Class frmMain
         objSWe.WriteLine("[END]")
         objSWe.Close()
         objFSe.Close()
+        Finally
+            If objSWo IsNot Nothing Then objSWo.Close()
+            If objFSo IsNot Nothing Then objFSo.Close()
+            If objSWe IsNot Nothing Then objSWe.Close()
+            If objFSe IsNot Nothing Then objFSe.Close()
+        End Try
 
     End Sub
 
@@ -380,6 +388,7 @@ Partial Public Class frmMain
         Dim intPosn As Integer
 
         If booCOMPortOrJALROTECConnected = True Then
+            strRecordTPEFilename = Mid(strRecordRTLFilename, 1, strRecordRTLFilename.Length - 4) & ".tpe"
             intPosn = InStrRev(strRecordRTLFilename, "\", , CompareMethod.Binary)
             If intPosn <> 0 Then
                 strShortRTLFilename = Microsoft.VisualBasic.Right(strRecordRTLFilename, Len(strRecordRTLFilename) - intPosn)
@@ -491,7 +500,8 @@ Partial Public Class frmMain
                     Me.Text = "T-Pad Configuration & Test (" & intPCDate & ")"
                 End If
                 grpMode6PortValues.Visible = False
-                strBuffer = ("" & strOldBuffer = "")
+                strBuffer = ""
+                strOldBuffer = ""
                 chkMode1.Checked = False
                 chkMode2.Checked = False
                 chkMode3.Checked = False
@@ -566,11 +576,11 @@ Partial Public Class frmMain
     Private Sub ToolStripButtonDataAnalyzer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonDataAnalyzer.Click
         Dim booExists As Boolean = False
         Dim p As Process
-        ' The launch is skipped when any running process name begins with this prefix.
+        ' The launch is skipped when any running process name begins with either prefix.
         Dim ps() As Process = Process.GetProcesses()
         Dim Dir As String
         For Each p In ps
-            If p.ProcessName.StartsWith("JALROTEC T-Pad Data Analyzer") Then booExists = True
+            If p.ProcessName.StartsWith("JALROTEC T-Pad Data Analyzer") OrElse p.ProcessName.StartsWith("T-Pad Data Analyzer") Then booExists = True
         Next
         If booExists = False Then
             ' The analyzer executable is expected in the application's startup folder.
