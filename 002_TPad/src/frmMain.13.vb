@@ -136,10 +136,10 @@ Partial Public Class frmMain
 
         Dim Running As Boolean = False
 
-        ' The analyser is started only when no running process name begins with this prefix.
+        ' The analyser is started only when no running process name begins with either prefix.
         ' ProcessName has no ".exe" suffix.
         For Each prog As Process In Process.GetProcesses()
-            If prog.ProcessName.StartsWith("JALROTEC T-Pad Data Analyzer") Then
+            If prog.ProcessName.StartsWith("JALROTEC T-Pad Data Analyzer") OrElse prog.ProcessName.StartsWith("T-Pad Data Analyzer") Then
                 Running = True
             End If
         Next
