@@ -109,6 +109,7 @@ Partial Public Class frmMain
 
         'Open a file.
         Dim File As FileStream = New FileStream(strRecordRTLFilename, FileMode.Create, FileAccess.Write)
+        Try
         'Write file. 
         Writer = New StreamWriter(File)
         ToolStripButtonRunner.BackColor = Color.Red
@@ -275,10 +276,12 @@ Partial Public Class frmMain
             Writer.WriteLine(strRawData(i))
             File.Flush()
         Next
+        Finally
         ' StreamWriter.Close also closes the FileStream, so the File.Close that follows has
         ' nothing left to do.
-        Writer.Close()
+        If Writer IsNot Nothing Then Writer.Close()
         File.Close()
+        End Try
     End Sub
 
     ''' <summary>
