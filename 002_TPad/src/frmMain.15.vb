@@ -33,7 +33,7 @@ Partial Public Class frmMain
                 ' In mode 6 the serial terminal timer is stopped and the LED flash timer runs
                 ' instead.
                 tmrSerialMonitorTerminal.Enabled = False
-                Module1.strBuffer = "" & strOldBuffer = ""
+                Module1.strBuffer = "" : strOldBuffer = ""
                 chkMode0.Checked = False
                 chkMode1.Checked = False
                 chkMode2.Checked = False
@@ -346,6 +346,7 @@ Partial Public Class frmMain
             e.Graphics.RotateTransform(Me._rotationAngle)
 
             e.Graphics.DrawString(Me.Text, Me.Font, objBrush, 0, 0)
+            objBrush.Dispose()
 
             ' The Graphics comes from the paint event, so the transform is cleared to keep it from
             ' carrying over to later drawing.
