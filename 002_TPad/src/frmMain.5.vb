@@ -580,7 +580,7 @@ Partial Public Class frmMain
 #Region "COM Port Related"
     ''' <summary>
     ''' Sets no timeouts and no RTS/DTR, so those keep whatever values comPort already holds. On
-    ''' failure, booCOMPortOrJALROTECConnected keeps its previous value.
+    ''' failure, a warning is shown and booCOMPortOrJALROTECConnected follows comPort.IsOpen.
     ''' </summary>
     Public Sub OpenCOMPort()
         Try
@@ -588,7 +588,7 @@ Partial Public Class frmMain
             'Open the COM port once the COM port has been selected.
             comPort.PortName = strCOMPort
             ' strBaudRate is a String assigned to an Integer property, so "9600" becomes 9600.
-            ' Non-numeric text throws, and the empty Catch swallows it.
+            ' Non-numeric text throws, and the Catch below reports it.
             comPort.BaudRate = strBaudRate
             comPort.Parity = Parity.None
             comPort.StopBits = StopBits.One
@@ -609,6 +609,12 @@ Partial Public Class frmMain
             booCOMPortOrJALROTECConnected = True
 
         Catch ex As Exception
+
+            'Keep the connected control flag in step with the port state.
+            booCOMPortOrJALROTECConnected = comPort.IsOpen
+
+            'Display message.
+            MessageBox.Show("Can't open COM port: " & strCOMPort & vbNewLine & vbNewLine & ex.Message, "Communications Status", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
         End Try
     End Sub
