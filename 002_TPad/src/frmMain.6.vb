@@ -29,9 +29,8 @@ Partial Public Class frmMain
                 intBufferLength = strBuffer.Length
                 If intOldBufferLength <> intBufferLength Then
                     intDifferenceInInputLength = (intBufferLength - intOldBufferLength)
-                    ' Buffers of two characters or fewer are not decoded, but strOldBuffer still
-                    ' advances below.
-                    If intBufferLength > 2 Then
+                    ' Empty buffers are not decoded, but strOldBuffer still advances below.
+                    If intBufferLength > 0 Then
                         ' Mid is 1-based. Decoding restarts at the last character already seen.
                         ' With an old length of 5 and a new length of 8, positions 5 to 8 are
                         ' decoded. Every code sets an absolute state, so replaying position 5
