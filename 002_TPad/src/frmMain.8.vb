@@ -612,7 +612,8 @@ Partial Public Class frmMain
                 Enable_Mode6_LEDs()
                 booKeyboardHIDPreview = True
                 tmrSerialMonitorTerminal.Enabled = False
-                strBuffer = CStr(strOldBuffer = "")
+                strOldBuffer = ""
+                strBuffer = ""
                 ' Setting Checked in code does not raise Click, so the other mode handlers do not
                 ' run.
                 chkMode0.Checked = False
