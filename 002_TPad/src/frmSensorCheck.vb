@@ -724,9 +724,9 @@ Partial Public Class frmSensorCheck
 
         Dim Ans As Integer
 
-        ' InputBox returns text, and converting it to Integer throws on empty input (which Cancel
-        ' gives) or on non-numeric input, before any timer is touched.
-        Ans = InputBox("Enter duty cycle in milliseconds.", "Delay")
+        ' InputBox returns text. Empty input (which Cancel gives), non-numeric input or a value
+        ' below 1 leaves without touching any timer.
+        If Not Integer.TryParse(InputBox("Enter duty cycle in milliseconds.", "Delay"), Ans) OrElse Ans < 1 Then Exit Sub
 
         panLeftSpeaker.Tag = "L"
 
@@ -740,9 +740,8 @@ Partial Public Class frmSensorCheck
 
         Dim Ans As Integer
 
-        ' The text-to-Integer conversion throws on empty or non-numeric input, the same as the
-        ' other custom-timing prompts.
-        Ans = InputBox("Enter duty cycle in milliseconds.", "Delay")
+        ' Empty or non-numeric input leaves Ans at 0, which takes the fallback below.
+        Integer.TryParse(InputBox("Enter duty cycle in milliseconds.", "Delay"), Ans)
 
         panLeftSpeaker.Tag = "On"
 
@@ -807,9 +806,9 @@ Partial Public Class frmSensorCheck
 
         Dim Ans As Integer
 
-        ' The entered value goes straight to Interval. Empty or non-numeric text fails the Integer
-        ' conversion first.
-        Ans = InputBox("Enter duty cycle in milliseconds.", "Delay")
+        ' The entered value goes straight to Interval. Empty or non-numeric text, or a value below
+        ' 1, leaves without starting anything.
+        If Not Integer.TryParse(InputBox("Enter duty cycle in milliseconds.", "Delay"), Ans) OrElse Ans < 1 Then Exit Sub
 
         tmrCrossModal.Interval = Ans
 
