@@ -133,6 +133,7 @@ Public Class frmSettingsConfig
                     ' txtDefaultMode is sent back by Build New, so a reported mode outside 0 to 6
                     ' is sent unchanged even though no box gets checked.
                     txtDefaultMode.Text = strVariable
+                    Call chkModesClear()
                     If strVariable = "0" Then chkMode0.Checked = True
                     If strVariable = "1" Then chkMode1.Checked = True
                     If strVariable = "2" Then chkMode2.Checked = True
