@@ -468,7 +468,9 @@ Partial Public Class frmMain
             Dim strDataCopy As String
             strDataCopy = txtSourceRawData.Text
             Application.DoEvents()
-            Clipboard.SetText(strDataCopy, TextDataFormat.Text)
+            If strDataCopy.Length > 0 Then
+                Clipboard.SetText(strDataCopy, TextDataFormat.Text)
+            End If
 
             Application.DoEvents()
             lblStatusBarText.Text = "Ready"
