@@ -462,6 +462,7 @@ Partial Public Class frmMain
 
             booAutomaticUpdateCheck = True
             wwwUpdateCheck.Navigate("http://" & strJALROTECUpdateServer & "/jalrotec_update_check/update.php?pc=" & intPCDate & "&arm=" & intARMDate & "&serial=" & strJALROTECSerial)
+            tmrUpdateCheck.Enabled = True
 
         Catch ex As Exception
 
