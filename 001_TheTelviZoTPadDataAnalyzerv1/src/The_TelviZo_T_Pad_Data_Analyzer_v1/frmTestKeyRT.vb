@@ -97,7 +97,7 @@ Public Class frmTestKeyRT
                     Application.DoEvents()
                     End If
 
-                Case 1000 To 1005
+                Case 1000 To 5000
                     panStimulus.BackColor = Color.Black  'turn off stimulus at 1000 mS from start of sequence
 
                 Case Is >= 5000
