@@ -144,6 +144,48 @@ Public Class AnalyzerDeviceToolsTests
              End Sub)
     End Sub
 
+    ''' <summary>A black sweep that never reads 0 (light 255) leaves no black reading: however far the white one lies from
+    ''' the label's 0, no threshold is set and the form shows the saved one.</summary>
+    <Fact>
+    Public Sub BlackSweepWithoutAReadingSetsNoThreshold()
+        OnUi(Sub()
+                 Dim main As A.frmMain = StartAnalyzer()
+                 Dim aao As A.frmAutoAdjustOptos = DefaultOf(Of A.frmAutoAdjustOptos)()
+                 dev.Type("level opto3 255")
+                 Dim started As Boolean = False
+                 Dim top As Boolean = False
+                 Dim white As Boolean = False
+                 Dim bottom As DateTime = DateTime.MinValue
+                 ' The light changes in the pause after the black sweep's last step (0), before the patch turns white.
+                 Dim answer As Timer = Answerer(Sub()
+                                                    If Not started OrElse white Then Exit Sub
+                                                    If aao.txtOpto3Black.Text = "127" Then top = True
+                                                    If top AndAlso aao.txtOpto3Black.Text = "0" Then
+                                                        If bottom = DateTime.MinValue Then bottom = DateTime.Now
+                                                        If (DateTime.Now - bottom).TotalMilliseconds > 600 Then
+                                                            white = True
+                                                            dev.Type("level opto3 200")
+                                                        End If
+                                                    End If
+                                                End Sub)
+                 Try
+                     InTheDialog(main, aao, Sub()
+                                                started = True
+                                                aao.numOpto3Threshold.Value = 90
+                                                aao.cmdAdjustOpto3.PerformClick()
+                                            End Sub)
+                     ' Light 255: 2v + 255 >= 255 for every v, so the black sweep ends on 0 unmatched; white: 2v + 200 >= 255 first at v = 28.
+                     Assert.True(white, "the light was not changed for the white patch")
+                     Assert.Equal("0", aao.txtOpto3Black.Text)
+                     Assert.Equal("28", aao.txtOpto3White.Text)
+                     Assert.Equal(CDec(Val(aao.savOpto3.Text)), aao.numOpto3Threshold.Value)
+                     Assert.Equal(aao.savOpto3.Text, aao.txtCurentOpto3Threshold.Text)
+                 Finally
+                     answer.Dispose()
+                 End Try
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub F9OpensTheSensorCheckUtility()
         OnUi(Sub()

@@ -322,4 +322,36 @@ Public Class AnalyzerTimeLockTests
                  End Try
              End Sub)
     End Sub
+
+    ''' <summary>A log cut off before its [END] line loads the rows it has; on it the jumps stop on neighbouring key rows:
+    ''' first key down on rows 1 and 2, all keys up on rows 3 and 4.</summary>
+    <Fact>
+    Public Sub LogWithoutEndLoadsAndJumpsReachNeighbouringKeyRows()
+        OnUi(Sub()
+                 Dim tl As frmTimeLockMDI = OpenWindow()
+                 Try
+                     Dim tpe As String = OutFile("noend.tpe")
+                     Dim digits() As String = {"00000000000000000000000000000000", "00000001000000000000000000000000", "00000001000000000000000000000000", "00000000010000000000000000000000", "00000000010000000000000000000000"}
+                     File.WriteAllLines(tpe, {"[START]"}.Concat(Enumerable.Range(0, 5).Select(Function(i) (i + 1) & ",2021/09/23 10:00:00." & (i + 1) & "00," & (1000 + 50 * i) & ",A P 8 0," & digits(i))).ToArray())
+                     Forms.frmTPadDataMDI.txtPSLFilename.Text = tpe
+                     tl.Load_Data()
+                     Assert.Equal("Loaded 5 samples", tl.lblStatusUpdate.Text)
+                     ' The log is closed again: it can be opened for writing.
+                     File.Open(tpe, FileMode.Open, FileAccess.ReadWrite).Dispose()
+
+                     Dim grid As FarPoint.Win.Spread.FpSpread = Forms.frmTPadDataMDI.fpTPadData
+                     Dim press = Sub(k As Keys) GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New KeyEventArgs(k)})
+                     grid.Sheets(0).SetActiveCell(0, 0)
+                     GetType(Control).GetMethod("OnMouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+                     Dim rows As New List(Of Integer)
+                     For Each k As Keys In {Keys.F6, Keys.F6, Keys.F5, Keys.F6, Keys.F8, Keys.F8, Keys.F7, Keys.F8}
+                         press(k)
+                         rows.Add(grid.Sheets(0).ActiveRowIndex)
+                     Next
+                     Assert.Equal({1, 2, 1, 2, 3, 4, 3, 4}, rows.ToArray())
+                 Finally
+                     tl.Close()
+                 End Try
+             End Sub)
+    End Sub
 End Class
