@@ -60,9 +60,9 @@ Partial Public Class frmScopeNEW
                 ' "#,0" shows the position with thousands separators and no decimals, e.g.
                 ' "2,500".
                 lblMouseStatus.Text = lblMouseStatus.Text & "A = " & Format(ScatterGraph.Cursors.Item(0).XPosition, "#,0")
-                lblMouseStatus.Left = MousePosition.X + 10
-                ' Top subtracts the form's Top from the screen Y, while Left uses the screen X
-                ' unchanged.
+                lblMouseStatus.Left = MousePosition.X - Me.Left + 10
+                ' MousePosition is in screen coordinates, so the form's Left and Top are taken
+                ' off the screen X and Y.
                 lblMouseStatus.Top = MousePosition.Y - Me.Top - 115
                 lblMouseStatus.Visible = True
             End If
@@ -140,7 +140,7 @@ Partial Public Class frmScopeNEW
                 ' M is B minus A, 833 in the example above. It goes negative if B is moved left of
                 ' A.
                 lblMouseStatus.Text = lblMouseStatus.Text & "A = " & Format(ScatterGraph.Cursors.Item(1).XPosition, "#,0") & vbNewLine & "B = " & Format(ScatterGraph.Cursors.Item(2).XPosition, "#,0") & vbNewLine & "M = " & Format((ScatterGraph.Cursors.Item(2).XPosition - ScatterGraph.Cursors.Item(1).XPosition), "#,0")
-                lblMouseStatus.Left = MousePosition.X + 10
+                lblMouseStatus.Left = MousePosition.X - Me.Left + 10
                 lblMouseStatus.Top = MousePosition.Y - Me.Top - 115
                 lblMouseStatus.Visible = True
             End If
