@@ -102,10 +102,10 @@ Partial Public Class frmScopeNEW
                 ' under the new text.
                 lblMouseStatus.Text = "HH:MM:SS.mS" & vbCrLf
                 lblMouseStatus.Text = lblMouseStatus.Text & "A = " & mSecToHMS(ScatterGraph.Cursors(0).XPosition)
-                lblMouseStatus.Left = MousePosition.X + 10
-                ' MousePosition is in screen coordinates. Only the vertical position has the
-                ' form's Top subtracted, then 115 more. With the mouse at (400, 600) and the
-                ' form's Top at 100, the label lands at Left 410, Top 385.
+                lblMouseStatus.Left = MousePosition.X - Left + 10
+                ' MousePosition is in screen coordinates. The form's Left is subtracted from X,
+                ' and its Top, then 115 more, from Y. With the mouse at (400, 600) and the
+                ' form at Left 0, Top 100, the label lands at Left 410, Top 385.
                 lblMouseStatus.Top = MousePosition.Y - Top - 115
 
             End If
@@ -261,7 +261,7 @@ Partial Public Class frmScopeNEW
                 ' The tooltip lists A and B, then M for the span, each in the HH:MM:SS.mS form
                 ' named on its first line.
                 lblMouseStatus.Text = lblMouseStatus.Text & "A = " & mSecToHMS(ScatterGraph.Cursors(1).XPosition) & vbCrLf & "B = " & mSecToHMS(ScatterGraph.Cursors(2).XPosition) & vbCrLf & "M = " & mSecToHMS(intmSCursorDiff)
-                lblMouseStatus.Left = MousePosition.X + 10
+                lblMouseStatus.Left = MousePosition.X - Left + 10
                 lblMouseStatus.Top = MousePosition.Y - Top - 115
             End If
         End If
