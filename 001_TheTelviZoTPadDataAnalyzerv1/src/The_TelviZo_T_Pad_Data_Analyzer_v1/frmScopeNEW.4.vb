@@ -328,6 +328,7 @@ Partial Public Class frmScopeNEW
     Public Sub HighlightDataCursorA()
 
         Dim intElapsedTimeCursorA As Double
+        Dim i As Integer
         ' This holds cursor A's Y position, which chooses the trace; the X position below supplies
         ' the value searched for.
         intElapsedTimeCursorA = ScatterGraph.Cursors.Item(1).YPosition
@@ -432,8 +433,8 @@ Partial Public Class frmScopeNEW
 
         ' Walks the onset column from the top and stops at the first row whose onset equals or
         ' exceeds the cursor time, so the column must be in ascending order for the nearest row to
-        ' be found. If every onset is below the cursor, or the first cell is empty, nothing is
-        ' highlighted and booHighlightedDataFound stays False.
+        ' be found. If every onset is below the cursor, the end-point step after the loop marks
+        ' the last row; if the first cell is empty, nothing is highlighted.
         For i = 0 To intTotalNoOfAnalysisLines - 1
 
             strHighlightDataFromSpreadsheet = frmAnalysis.fpLineByLine.Sheets(0).Cells(i, intHighlightDataOnsetCol).Value
@@ -520,6 +521,16 @@ Partial Public Class frmScopeNEW
             intHighlightedDataLastValueInSpreadsheet = intHighlightDataFromSpreadsheet
 
         Next
+        'necessary to deal with end points, i.e. at the end of all data (just check last point)
+        If i > 0 Then 'to deal with no data in spreadsheet at all
+            If intHighlightDataElapsed >= intHighlightDataFromSpreadsheet And booHighlightedDataFound = False Then
+                frmAnalysis.fpLineByLine.Sheets(0).Cells(i - 1, intHighlightDataOnsetCol).BackColor = colHighlightedLineColor
+                frmAnalysis.fpLineByLine.Sheets(0).SetActiveCell(i - 1, intHighlightDataOnsetCol)
+                frmAnalysis.fpLineByLine.ShowActiveCell(i - 1, intHighlightDataOnsetCol)
+                intHighlightedLastColCursorA = intHighlightDataOnsetCol
+                intHighlightedLastRowCursorA = i - 1
+            End If
+        End If
 
     End Sub
 
