@@ -27,8 +27,7 @@ Partial Public Class frmScopeNEW
     ''' Finds the onset time nearest to cursor 0 on the line the cursor sits on, then highlights
     ''' that cell in the line-by-line sheet, selects it and scrolls it into view.
     ''' booHighlightedDataFound reports whether a cell was marked. It stays False when the cursor
-    ''' lies after the last onset time, and in that case the previously highlighted cell is left
-    ''' white.
+    ''' lies after the last onset time, and in that case the last onset row is marked.
     ''' </summary>
     Public Sub HighlightData()
         Dim i As Integer
@@ -193,13 +192,22 @@ Partial Public Class frmScopeNEW
             ' no value carries across calls.
             intHighlightedDataLastValueInSpreadsheet = intHighlightDataFromSpreadsheet
         Next i
+        'necessary to deal with end points, i.e. at the end of all data (just check last point)
+        If i > 0 Then 'to deal with no data in spreadsheet at all
+            If intHighlightDataElapsed >= intHighlightDataFromSpreadsheet And booHighlightedDataFound = False Then
+                frmAnalysis.fpLineByLine.Sheets(0).Cells(i - 1, intHighlightDataOnsetCol).BackColor = colHighlightedLineColor
+                frmAnalysis.fpLineByLine.Sheets(0).SetActiveCell(i - 1, intHighlightDataOnsetCol)
+                frmAnalysis.fpLineByLine.ShowActiveCell(i - 1, intHighlightDataOnsetCol)
+                intHighlightedLastCol = intHighlightDataOnsetCol
+                intHighlightedLastRow = i - 1
+            End If
+        End If
 
     End Sub
     ''' <summary>
     ''' Runs the same search against sprLineByLine, whose Item takes the column first and then the
-    ''' row, the reverse of fpLineByLine.Cells. Unlike HighlightData, it also marks the last row
-    ''' when the cursor lies after every onset time, and it sets FirstDisplayedCell instead of an
-    ''' active cell.
+    ''' row, the reverse of fpLineByLine.Cells. Unlike HighlightData, it sets FirstDisplayedCell
+    ''' instead of an active cell.
     ''' </summary>
     Public Sub HighlightData_ORIGINAL()
         Dim i As Integer
