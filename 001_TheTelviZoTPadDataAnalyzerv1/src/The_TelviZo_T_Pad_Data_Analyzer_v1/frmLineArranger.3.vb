@@ -171,7 +171,7 @@ Partial Public Class frmLineArranger
 
             For i = 0 To intDataPointCounter(intDataPointCount) - 1
 
-                intXData = frmAnalysis.fpLineByLine.Sheets(0).Cells(i, intPlotDataOnset).Value
+                intXData = frmAnalysis.fpLineByLine.Sheets(0).Cells(i, (intPlotDataOnset - 1)).Value
                 ' The range is half-open: onsets from 0 up to but not including 30001 are counted.
                 ' Counting stops at the first onset outside it, so later rows are not counted even
                 ' if they are in range.
