@@ -162,6 +162,58 @@ Public Class AnalyzerScopeTests
     End Sub
 
     <Fact>
+    Public Sub CursorAndMeasureEachShowOnTheFirstPressAfterTheOther()
+        OnUi(Sub()
+                 OpenFile(Path.Combine(DataFolder, "scope.rtl"))
+                 Dim g As NationalInstruments.UI.WindowsForms.ScatterGraph = Scope.ScatterGraph
+                 Try
+                     Key("c"c)
+                     Key("m"c)
+                     Key("c"c)
+                     Assert.True(g.Cursors(0).Visible)
+                     Assert.False(g.Cursors(1).Visible)
+                     Assert.True(Scope.CursorToolStripMenuItem.Checked)
+                     Key("m"c)
+                     Assert.False(g.Cursors(0).Visible)
+                     Assert.True(g.Cursors(1).Visible)
+                     Assert.True(Scope.MeasureToolStripMenuItem.Checked)
+                 Finally
+                     HideCursors()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HighlightWithCursorsAfterTheLastOnsetMarksTheLastRow()
+        OnUi(Sub()
+                 OpenFile(Path.Combine(DataFolder, "scope.rtl"))
+                 Dim g As NationalInstruments.UI.WindowsForms.ScatterGraph = Scope.ScatterGraph
+                 Dim sheet As FarPoint.Win.Spread.SheetView = Forms.frmAnalysis.fpLineByLine.Sheets(0)
+                 Try
+                     ' B1's last onset is 3000 (row 1, column 0), B2's is 2000 (row 0, column 3)
+                     Key("c"c)
+                     g.Cursors(0).XPosition = 4000
+                     g.Cursors(0).YPosition = 1.5
+                     sheet.Cells(1, 0).BackColor = System.Drawing.Color.White
+                     Key("h"c)
+                     Assert.Equal(Scope.ScatterPlot1.LineColor, sheet.Cells(1, 0).BackColor)
+                     Key("m"c)
+                     g.Cursors(1).XPosition = 4500
+                     g.Cursors(1).YPosition = 4.5
+                     g.Cursors(2).XPosition = 4500
+                     g.Cursors(2).YPosition = 1.5
+                     sheet.Cells(0, 3).BackColor = System.Drawing.Color.White
+                     sheet.Cells(1, 0).BackColor = System.Drawing.Color.White
+                     Key("h"c)
+                     Assert.Equal(Scope.ScatterPlot2.LineColor, sheet.Cells(0, 3).BackColor)
+                     Assert.Equal(Scope.ScatterPlot1.LineColor, sheet.Cells(1, 0).BackColor)
+                 Finally
+                     HideCursors()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub LineByLineAndCursorAreInMillisecondsAndBlockingMergesWithin20ms()
         OnUi(Sub()
                  OpenFile(Path.Combine(DataFolder, "pro.rtl"))
