@@ -51,7 +51,7 @@ Partial Public Class frmMain
             Enable_Mode6_LEDs()
 
             booKeyboardHIDPreview = False
-            strBuffer = "" & strOldBuffer = ""
+            strBuffer = "" : strOldBuffer = ""
             rtbReceive.Text = ""
             txtSend.Text = ""
 
@@ -218,7 +218,7 @@ Partial Public Class frmMain
             booKeyboardHIDPreview = True
             ' The terminal timer stays off in mode 3 and after leaving it.
             tmrSerialMonitorTerminal.Enabled = False
-            strBuffer = "" & strOldBuffer = ""
+            strBuffer = "" : strOldBuffer = ""
 
             '-- Update the GUI menu status, GUI buttons and LEDs
             chkMode0.Checked = False
@@ -382,7 +382,7 @@ Partial Public Class frmMain
             txtSend.Text = ""
             booKeyboardHIDPreview = True
             tmrSerialMonitorTerminal.Enabled = False
-            strBuffer = "" & strOldBuffer = ""
+            strBuffer = "" : strOldBuffer = ""
 
             '-- Update the GUI menu status, GUI buttons and LEDs
             chkMode0.Checked = False
@@ -531,7 +531,7 @@ Partial Public Class frmMain
         '-- Set auto setting detection to true so that we never overload the serial port
         '-- As the process of getting multiple TTLs back at the same time from the Opto
         '-- ARM can cause buffer overflow
-        booAutoSettingOptos = True
+        booAutoSettingOptos = booCOMPortOrJALROTECConnected
 
         '-- Only process if we have a COM or Bluetooth Link                
         If booCOMPortOrJALROTECConnected = False Then Exit Sub
@@ -727,6 +727,7 @@ Partial Public Class frmMain
             ' Reached when the two switch points lie 10 or fewer apart, for example 130 and 125.
             ' No threshold is sent, the slider keeps the last swept level and the threshold boxes
             ' are left unchanged.
+            booAutoSettingOptos = False
             ClearCOMPort()
             strLastARMData = ""
             strBuffer = ""
