@@ -292,6 +292,62 @@ Public Class TPadDeviceJobsTests
     End Sub
 
     <Fact>
+    Public Sub TestOptoSweepProbesEachBlackLevel()
+        WithDevice(Sub(frm)
+                       ' Light 250 switches at 6 over black; light 0 over white at 253: (6 - 253) / 2 + 253 = 129.5, so 130.
+                       ' A reply read one step late gives 8 and 251 or 253, which also makes 130.
+                       dev.Type("level opto1 250")
+                       Forget()
+                       Dim whiteLater As New Threading.Thread(Sub()
+                                                                  Dim sw As Stopwatch = Stopwatch.StartNew()
+                                                                  Do Until dev.Output.Any(Function(l) l = "dev> 1") OrElse sw.ElapsedMilliseconds > 20000
+                                                                      Threading.Thread.Sleep(20)
+                                                                  Loop
+                                                                  dev.Type("level opto1 0")
+                                                              End Sub)
+                       whiteLater.Start()
+                       OnNextModal()
+                       Press(frm.cmdAdjustOptoTEST)
+                       Assert.InRange(CInt(frm.txtOpto1Black.Text), 6, 8)
+                       Assert.Equal("130", frm.txtCurentOpto1Threshold.Text)
+                       Assert.True(DeviceSaid("PC>  AAO1 130"))
+                       T_Pad.My.MyProject.Forms.frmOptoCalibration.Hide()
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ThresholdEditIsSentAfterAnOptoAdjustmentThatSetNone()
+        WithDevice(Sub(frm)
+                       ' Adjustments started without a connection do nothing.
+                       Dim value As Integer = 120
+                       For Each b As Button In {frm.cmdAdjustOptoBBTKv3, frm.cmdAdjustOptoTEST, frm.cmdNewManualOpto1, frm.cmdNewOptoProbe1}
+                           frm.cmdDisconnect.PerformClick()
+                           Press(b)
+                           TPadDeviceLinkTests.Connect(dev)
+                           value += 1
+                           ThresholdIsSent(frm, value)
+                       Next
+                       ' Cancel at the black patch prompt of the manual adjustment.
+                       OnNextModal(Sub(f) OnNextModal(Nothing, DialogResult.Cancel))
+                       Press(frm.cmdNewManualOpto1)
+                       ThresholdIsSent(frm, 130)
+                   End Sub)
+    End Sub
+
+    ''' <summary>A click on a button as a person gives it, wherever the button sits.</summary>
+    Private Shared Sub Press(ByVal b As Button)
+        GetType(Button).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(b, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Sets opto 1's threshold box and releases the mouse on it, as after using its arrows.</summary>
+    Private Sub ThresholdIsSent(ByVal frm As frmMain, ByVal value As Integer)
+        Forget()
+        frm.numOpto1Threshold.Value = value
+        GetType(Control).GetMethod("OnMouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm.numOpto1Threshold, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Assert.True(DeviceSaid("PC>  AAO1 " & value), "threshold " & value & " not sent")
+    End Sub
+
+    <Fact>
     Public Sub VoiceKeyLedFollowsTheSoundLevel()
         WithDevice(Sub(frm)
                        dev.Type("level vk 100")
