@@ -96,4 +96,25 @@ Public Class TPadSensorCheckTests
                  frm.Hide()
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub CancelledCustomTimingsStartNoTimerOrTheToneFallback()
+        OnUi(Sub()
+                 Dim frm As T_Pad.frmSensorCheck = OpenSensorCheck()
+                 ' Cancel on the duty-cycle prompt gives an empty answer.
+                 Using answers As New ModalAnswers()
+                     frm.CustomTimingToolStripMenuItem3.PerformClick()
+                     Assert.False(frm.tmrAudioPingPong.Enabled)
+                     frm.CustomTimingToolStripMenuItem4.PerformClick()
+                     Assert.False(frm.tmrCrossModal.Enabled)
+                     frm.tmrAudio.Interval = 50
+                     frm.CustomTimingToolStripMenuItem2.PerformClick()
+                     Assert.Equal(1000, frm.tmrAudio.Interval)
+                     Assert.True(frm.tmrAudio.Enabled)
+                     Assert.Equal(3, answers.Closed.Count)
+                 End Using
+                 frm.StopAllTonesToolStripMenuItem.PerformClick()
+                 frm.Hide()
+             End Sub)
+    End Sub
 End Class
