@@ -40,4 +40,27 @@ Public Class TPadDeviceLinkTests
                  End Try
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub SettingsDialogChecksOnlyTheModeTheDeviceReports()
+        OnUi(Sub()
+                 Dim frm As T_Pad.frmMain = Connect(dev)
+                 Dim cfg As T_Pad.frmSettingsConfig = T_Pad.My.MyProject.Forms.frmSettingsConfig
+                 Try
+                     cfg.Show()
+                     Assert.True(WaitFor(Function() cfg.txtFirmwareVersion.Text <> "", 5000), "no settings read")
+                     ' A click as a person gives it: the box toggles, then its Click handler runs.
+                     GetType(System.Windows.Forms.CheckBox).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(cfg.chkMode3, New Object() {EventArgs.Empty})
+                     Assert.Equal("3", cfg.txtDefaultMode.Text)
+                     cfg.cmdGetCurrentSettings.PerformClick()
+                     Assert.Equal("1", cfg.txtDefaultMode.Text)
+                     Assert.True(cfg.chkMode1.Checked)
+                     Assert.False(cfg.chkMode3.Checked, "the box clicked before the read stays checked")
+                 Finally
+                     cfg.Close()
+                     frm.cmdDisconnect.PerformClick()
+                     frm.Hide()
+                 End Try
+             End Sub)
+    End Sub
 End Class
