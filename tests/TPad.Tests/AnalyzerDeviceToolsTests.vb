@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Xunit
 Imports A = The_TelviZo_T_Pad_Data_Analyzer_v1
 
-''' <summary>The Analyzer's device tools on its hidden Tools menu (A16 opto thresholds, A17 Sensor Check, A18 format) against the stand-in.</summary>
+''' <summary>The Analyzer's device tools on its hidden Tools menu (opto thresholds, Sensor Check, format) against the stand-in.</summary>
 <Collection("Device")>
 Public Class AnalyzerDeviceToolsTests
     Private ReadOnly dev As Device

@@ -6,7 +6,7 @@ Imports Xunit
 Imports A = The_TelviZo_T_Pad_Data_Analyzer_v1
 
 ''' <summary>The Analyzer's main-window jobs from its start: new/close, save, exports, scope image,
-''' copies, view, window, help and switching to the T-Pad program (issue 8).</summary>
+''' copies, view, window, help and switching to the T-Pad program.</summary>
 Public Class AnalyzerFileJobsTests
     Implements IDisposable
     Private Shared ReadOnly Source As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "filejobs-elite.rtl")

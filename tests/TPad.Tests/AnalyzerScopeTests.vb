@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports Xunit
 Imports The_TelviZo_T_Pad_Data_Analyzer_v1
 
-''' <summary>Issue 9, jobs A8-A10: the Analyzer's scope window, Line Arranger and line labels, on
+''' <summary>The Analyzer's scope window, Line Arranger and line labels, on
 ''' Data/scope.rtl (B1 on 1000-1500 and 3000-3200, B2 on 2000-2600, Opto 1 on 500-4000 ms).</summary>
 Public Class AnalyzerScopeTests
 

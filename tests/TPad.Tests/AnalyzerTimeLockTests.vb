@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports Xunit
 Imports The_TelviZo_T_Pad_Data_Analyzer_v1
 
-''' <summary>Issue 10, job A15: the Data Analyzer's time-lock window and its child windows.</summary>
+''' <summary>The Data Analyzer's time-lock window and its child windows.</summary>
 Public Class AnalyzerTimeLockTests
 
     Private Shared ReadOnly DataFolder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data")

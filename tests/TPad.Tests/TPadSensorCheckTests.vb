@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
-''' <summary>Job T15, the Sensor Check Utility, opened from the T-Pad program's Tools menu.</summary>
+''' <summary>The Sensor Check Utility, opened from the T-Pad program's Tools menu.</summary>
 Public Class TPadSensorCheckTests
 
     Private Shared Function OpenSensorCheck() As T_Pad.frmSensorCheck
