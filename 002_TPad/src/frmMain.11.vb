@@ -645,7 +645,7 @@ Partial Public Class frmMain
         Dim dblAverageLatency As Double
         Dim dblMinTime As Double
         Dim dblMaxTime As Double
-        Dim strTempDTData As Double
+        Dim dblTempDTData As Double
         Dim dblVariance As Double
         Dim dblStdDev As Double
 
@@ -705,9 +705,9 @@ Partial Public Class frmMain
         ' Iterate the loop until the "smallest" number is found
         For intTrialCounter = 1 To intTTCycles
 
-            strTempDTData = dblArray(intTrialCounter)
+            dblTempDTData = dblArray(intTrialCounter)
 
-            If strTempDTData < dblMinTime Then dblMinTime = strTempDTData
+            If dblTempDTData < dblMinTime Then dblMinTime = dblTempDTData
 
         Next intTrialCounter
 
