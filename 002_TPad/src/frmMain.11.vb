@@ -794,14 +794,14 @@ Partial Public Class frmMain
         ' Any single trial over 1 ms fails the check. 1 ms is the driver latency the message asks
         ' the user to set.
         If dblMaxTime > 1 Then
-            Dim booDriverLatencyMsgResponse As DialogResult
+            Dim intDriverLatencyMsgResponse As DialogResult
             strMessageText = "The JALROTEC T-Pad driver latency is longer than expected." & vbCrLf & vbCrLf
             strMessageText = strMessageText & "Please check that the USB COM port driver is set to a latency of 1mS." & " " & "Once set to 1mS you should rerun this test." & vbCrLf & vbCrLf
             strMessageText = strMessageText & "You are advised not to use the JALROTEC T-Pad until this test has been passed." & vbCrLf & vbCrLf
             strMessageText = strMessageText & "Would like help on checking the latency of the USB COM port driver?"
             strMessageText = strMessageText & strResultText
-            booDriverLatencyMsgResponse = MessageBox.Show(strMessageText, "Driver Latency Validation Check", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
-            If booDriverLatencyMsgResponse = DialogResult.Yes Then
+            intDriverLatencyMsgResponse = MessageBox.Show(strMessageText, "Driver Latency Validation Check", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
+            If intDriverLatencyMsgResponse = DialogResult.Yes Then
                 Dim strFile As String
                 strFile = Application.StartupPath & "\Documentation\User Guide.pdf"
                 OpenDocument(strFile)
@@ -811,14 +811,14 @@ Partial Public Class frmMain
         ' This check must stay after the > 1 check and must end with Exit Sub. A maximum of 0 also
         ' satisfies <= 1, so without the exit the pass message would show as well.
         If dblMaxTime = 0 Then
-            Dim booDriverLatencyMsgResponse As DialogResult
+            Dim intDriverLatencyMsgResponse As DialogResult
             strMessageText = "The JALROTEC T-Pad latency validation check cannot communicate with the T-pad to obtain accurate timings." & vbCrLf & vbCrLf
             strMessageText = strMessageText & "Quit this utility, unplug the USB TTL Module, wait 5 seconds, replug and then retest." & vbCrLf & vbCrLf
             strMessageText = strMessageText & "You are advised not to use the JALROTEC T-Pad until this test has been passed." & vbCrLf & vbCrLf
             strMessageText = strMessageText & "Would like help on checking the latency of the USB COM port driver?"
             strMessageText = strMessageText & strResultText
-            booDriverLatencyMsgResponse = MessageBox.Show(strMessageText, "Driver Latency Validation Check", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
-            If booDriverLatencyMsgResponse = DialogResult.Yes Then
+            intDriverLatencyMsgResponse = MessageBox.Show(strMessageText, "Driver Latency Validation Check", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
+            If intDriverLatencyMsgResponse = DialogResult.Yes Then
                 Dim strFile As String
                 strFile = Application.StartupPath & "\Documentation\User Guide.pdf"
                 OpenDocument(strFile)
