@@ -85,12 +85,12 @@ Partial Public Class frmMain
         ' the index of the last one. For example, "A", "", "B", "C" becomes A, B, C at indexes 0
         ' to 2 with BufTell = 2. Entries past BufTell are stale and must not be read.
         BufTell = -1
-        Dim strLine As Integer
+        Dim intLine As Integer
         ' Blank entries come from consecutive or trailing vbCrLf pairs in strGetSettings.
-        For strLine = 0 To ToScreen.Length - 1
-            If Not (ToScreen(strLine) = "") Then
+        For intLine = 0 To ToScreen.Length - 1
+            If Not (ToScreen(intLine) = "") Then
                 BufTell = BufTell + 1
-                ToScreen(BufTell) = ToScreen(strLine)
+                ToScreen(BufTell) = ToScreen(intLine)
             End If
         Next
         ' The conversion counter restarts for each save, together with the slots above.
