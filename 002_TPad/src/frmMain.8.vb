@@ -186,9 +186,9 @@ Partial Public Class frmMain
             ' The counter difference divided by Freq is in seconds, and multiplying by 1000 gives
             ' ms. For example, a difference of 3,000,000 ticks at Freq 10,000,000 gives 300 ms.
             dblElapsedTime = (Ctr2 - Ctr1) / Freq * 1000  'ms
-            datTodaysDate = DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss.fff")
+            strTodaysDate = DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss.fff")
             ' Comma-separated: wall-clock time, elapsed ms, then the raw received line unchanged.
-            strRawTPEData(intLineCounter) = datTodaysDate & "," & dblElapsedTime & "," & strLastARMData
+            strRawTPEData(intLineCounter) = strTodaysDate & "," & dblElapsedTime & "," & strLastARMData
 
         End If
 

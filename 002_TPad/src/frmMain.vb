@@ -292,11 +292,7 @@ Partial Public Class frmMain
     ''' whenever no file has been opened.
     ''' </summary>
     Private file As System.IO.StreamWriter
-    ''' <summary>
-    ''' Despite the prefix, this is a String and not a Date, so it holds already-formatted text.
-    ''' Comparing or sorting it works on characters, not on dates.
-    ''' </summary>
-    Private datTodaysDate As String
+    Private strTodaysDate As String
     ''' <summary>
     ''' A Char is a 16-bit UTF-16 unit, not a byte. Text read through SerialPort with its
     ''' default ASCII encoding turns any byte above 127 into '?', so raw byte values over 127
