@@ -62,15 +62,10 @@ Public Class frmAbout
     End Sub
 
     Private Sub cmdSysInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSysInfo.Click
-        Dim ret As Integer
-        ret = Shell("msinfo32.exe", AppWinStyle.NormalFocus)
+        Shell("msinfo32.exe", AppWinStyle.NormalFocus)
     End Sub
 
     Private Sub cmdCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCopy.Click
-        Dim strTemp As String
-
-        strTemp = txtInfo.Text
-
-        Clipboard.SetText(strTemp, TextDataFormat.Text)
+        Clipboard.SetText(txtInfo.Text, TextDataFormat.Text)
     End Sub
 End Class

@@ -578,15 +578,13 @@ Partial Public Class frmMain
         Dim p As Process
         ' The launch is skipped when any running process name begins with either prefix.
         Dim ps() As Process = Process.GetProcesses()
-        Dim Dir As String
         For Each p In ps
             If p.ProcessName.StartsWith("JALROTEC T-Pad Data Analyzer") OrElse p.ProcessName.StartsWith("T-Pad Data Analyzer") Then booExists = True
         Next
         If booExists = False Then
             ' The analyzer executable is expected in the application's startup folder.
             ' Process.Start throws if no file exists there.
-            Dir = Application.StartupPath & "\" & "T-Pad Data Analyzer.exe"
-            Process.Start(Dir)
+            Process.Start(Application.StartupPath & "\" & "T-Pad Data Analyzer.exe")
         End If
     End Sub
 
