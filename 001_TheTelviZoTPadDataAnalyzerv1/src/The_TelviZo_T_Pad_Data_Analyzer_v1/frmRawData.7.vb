@@ -198,7 +198,7 @@ Partial Public Class frmRawData
                 ' Each line must start with 20 single-digit characters. A short line gives Mid$ an
                 ' empty string and CInt throws, as it does on any non-digit. strRawData is read
                 ' from index 1, so index 0 is never used.
-                strStringValue = CStr(Mid$(strRawData(i + 1), j, 1))
+                strStringValue = Mid$(strRawData(i + 1), j, 1)
                 intIntegerValues(j) = CInt(strStringValue)
                 ' Check number of active input lines less RKA, CAL and Time
                 If Not (j = 8) And Not (j = 10) And Not (j = 18) Then
@@ -256,7 +256,7 @@ Partial Public Class frmRawData
             ' TTLe lines skip their first four characters and map characters 5 to 20 onto inputs 1
             ' to 16. Entries 17 to 20 keep the values from the last main line but are not written.
             For j = 5 To 20
-                strStringValue = CStr(Mid$(strRawDataTTLe(i + 1), j, 1))
+                strStringValue = Mid$(strRawDataTTLe(i + 1), j, 1)
                 intIntegerValues(j - 4) = CInt(strStringValue)
 
                 ' All 16 TTLe inputs count towards the flag, with none left out.

@@ -426,7 +426,7 @@ Partial Public Class frmTimeLockMDI
         lngArrayTPadTimes(1) = 0
         lngArrayTPadTimes(2) = 0
         'Get height of TPAD data
-        lngTPadDataRowCount = CLng(frmTPadDataMDI.fpTPadData.Sheets(0).RowCount)
+        lngTPadDataRowCount = frmTPadDataMDI.fpTPadData.Sheets(0).RowCount
 
         'Start at line 2 (line 0 and 1 are read when they are a current line
         'in the loop below
@@ -436,10 +436,10 @@ Partial Public Class frmTimeLockMDI
             If intTPadLine < intCSVFileLineCounter Then
 
                 'Remove blanks
-                strArrayRegExpPreviousLineData = Split(CStr(strArrayTimeLock(2)), ",")
+                strArrayRegExpPreviousLineData = Split(strArrayTimeLock(2), ",")
 
                 'remove leading and lagging spaces
-                strTimeLock = Trim(CStr(strArrayRegExpPreviousLineData(1)))
+                strTimeLock = Trim(strArrayRegExpPreviousLineData(1))
 
                 'Extract the hours from TPAdData TIME-KEYDOWN data
                 'Convert hours to milliseconds
@@ -460,10 +460,10 @@ Partial Public Class frmTimeLockMDI
                 lngArrayTPadTimes(2) = intExpGenTimeHour + intExpGenTimeMin + intExpGenTimeSec + intExpGenTimemSec
 
                 'Remove blanks
-                strArrayRegExpVariablePrevLine = Split(CStr(strArrayTimeLock(1)), ",")
+                strArrayRegExpVariablePrevLine = Split(strArrayTimeLock(1), ",")
 
                 'remove leading and lagging spaces
-                strTimeLock = Trim(CStr(strArrayRegExpVariablePrevLine(1)))
+                strTimeLock = Trim(strArrayRegExpVariablePrevLine(1))
 
                 'Extract the hours from TPAdData TIME-KEYDOWN data
                 'Convert hours to milliseconds
@@ -571,7 +571,7 @@ Partial Public Class frmTimeLockMDI
                     ' At this point in the loop, row lngTPadDataLoop - 2 is the previous line of
                     ' the window and row lngTPadDataLoop - 1 is the current one. Column 12 gets
                     ' the 1-based ExpGen line number and column 13 its all-keys-up time string.
-                    frmTPadDataMDI.fpTPadData.Sheets(0).Cells(lngTPadDataLoop - 2, 13).Value = CStr(strTimeLockExpGenData)
+                    frmTPadDataMDI.fpTPadData.Sheets(0).Cells(lngTPadDataLoop - 2, 13).Value = strTimeLockExpGenData
 
                     'We read and wrote this line, so move on to the next line
                     boolUniValueDetected = False
@@ -621,7 +621,7 @@ Partial Public Class frmTimeLockMDI
                     ' Closer to the previous row, so the previous row is written, as for an exact
                     ' match. After any write the flag is cleared and the ExpGen line advances, so
                     ' each ExpGen line is placed on at most one TPad row per iteration.
-                    frmTPadDataMDI.fpTPadData.Sheets(0).Cells(lngTPadDataLoop - 2, 13).Value = CStr(strTimeLockExpGenData)
+                    frmTPadDataMDI.fpTPadData.Sheets(0).Cells(lngTPadDataLoop - 2, 13).Value = strTimeLockExpGenData
 
                     'We read and wrote this line, so move on to the next line
                     boolPrevRowDuplicate = False
@@ -672,7 +672,7 @@ Partial Public Class frmTimeLockMDI
                     ' Closer to the current row, so row lngTPadDataLoop - 1 is written. Only one
                     ' of the three flags can be set in an iteration, because an exact match stops
                     ' step 2 from running.
-                    frmTPadDataMDI.fpTPadData.Sheets(0).Cells(lngTPadDataLoop - 1, 13).Value = CStr(strTimeLockExpGenData)
+                    frmTPadDataMDI.fpTPadData.Sheets(0).Cells(lngTPadDataLoop - 1, 13).Value = strTimeLockExpGenData
 
                     'We read and wrote this line, so move on to the next line
                     boolBlankLineDetected = False
