@@ -103,9 +103,7 @@ Partial Public Class frmMain
         ' Clipboard.SetText throws on an empty string, so nothing is copied when the raw data box
         ' is empty.
         If frmRawData.txtRawData.Text.Length > 0 Then
-            Dim txtToCopy As String
-            txtToCopy = frmRawData.txtRawData.Text
-            Clipboard.SetText(txtToCopy, TextDataFormat.Text)
+            Clipboard.SetText(frmRawData.txtRawData.Text, TextDataFormat.Text)
         End If
     End Sub
 

@@ -340,8 +340,7 @@ Partial Public Class frmMain
 
     Private Sub CopyNotesToClipboardToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyNotesToClipboardToolStripMenuItem.Click
         If frmNotes.txtNotes.Text.Length <> 0 Then
-            Dim myText As String = frmNotes.txtNotes.Text
-            Clipboard.SetText(myText, TextDataFormat.Text)
+            Clipboard.SetText(frmNotes.txtNotes.Text, TextDataFormat.Text)
         End If
     End Sub
 

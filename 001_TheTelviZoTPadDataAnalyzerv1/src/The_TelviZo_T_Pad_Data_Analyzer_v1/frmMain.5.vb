@@ -418,11 +418,8 @@ Partial Public Class frmMain
         ' Clipboard.SetText throws on an empty string, so an empty TTL text box is skipped.
         If frmRawData.txtRawDataTTL.Text.Length > 0 Then
 
-            Dim strCopyTextTTL As String
-            strCopyTextTTL = frmRawData.txtRawDataTTL.Text
-
             ' copy text to clipboard
-            Clipboard.SetText(strCopyTextTTL, TextDataFormat.Text)
+            Clipboard.SetText(frmRawData.txtRawDataTTL.Text, TextDataFormat.Text)
         End If
 
 
