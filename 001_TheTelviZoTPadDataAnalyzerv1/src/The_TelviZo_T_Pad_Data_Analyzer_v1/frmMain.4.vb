@@ -375,7 +375,7 @@ Partial Public Class frmMain
         comPort.Close()
     End Sub
 
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel.Click
+    Private Sub ToolStripLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel.Click
         frmLineLabels.ShowDialog()
     End Sub
 
