@@ -186,6 +186,45 @@ Public Class AnalyzerDeviceToolsTests
              End Sub)
     End Sub
 
+    ''' <summary>The device unplugged (its cable gone) while Save As Default, Use Your Defaults and Adj. To Remote Screen
+    ''' write to it: each throws, and leaves the port closed and the form's buttons enabled.</summary>
+    <Fact>
+    Public Sub UnpluggingTheDeviceMidWriteClosesThePortAndFreesTheForm()
+        OnUi(Sub()
+                 Dim main As A.frmMain = StartAnalyzer()
+                 Dim aao As A.frmAutoAdjustOptos = DefaultOf(Of A.frmAutoAdjustOptos)()
+                 Dim cable As Process = Nothing
+                 Dim opened As DateTime = DateTime.MaxValue
+                 ' The cable is pulled 300 ms after the port opened.
+                 Dim answer As Timer = Answerer(Sub()
+                                                    If Not aao.comPort.IsOpen OrElse cable Is Nothing OrElse cable.HasExited Then Exit Sub
+                                                    If opened = DateTime.MaxValue Then opened = DateTime.Now
+                                                    If (DateTime.Now - opened).TotalMilliseconds > 300 Then cable.Kill()
+                                                End Sub)
+                 Dim unplug = Sub(button As Button)
+                                  Dim link As String = IO.Path.Combine(IO.Path.GetTempPath(), "tpad-unplug-" & button.Name & IO.Path.GetFileName(dev.Port))
+                                  cable = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & link & " pty,raw,echo=0") With {.UseShellExecute = False})
+                                  Assert.True(WaitFor(Function() IO.File.Exists(link)), "no cable")
+                                  A.Module1.strCOMPort = link
+                                  opened = DateTime.MaxValue
+                                  Assert.ThrowsAny(Of Exception)(Sub() button.PerformClick())
+                                  Assert.True(cable.HasExited, button.Name & ": the cable was not pulled")
+                                  Assert.False(aao.comPort.IsOpen, button.Name & ": the port is open")
+                                  Assert.True(aao.cmdCancel.Enabled, button.Name & ": the form is disabled")
+                              End Sub
+                 Try
+                     InTheDialog(main, aao, Sub()
+                                                unplug(aao.cmdSaveOpto1)
+                                                unplug(aao.cmdUseYourDefaults)
+                                                unplug(aao.cmdManualOpto2)
+                                            End Sub)
+                 Finally
+                     answer.Dispose()
+                     If cable IsNot Nothing AndAlso Not cable.HasExited Then cable.Kill()
+                 End Try
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub F9OpensTheSensorCheckUtility()
         OnUi(Sub()
