@@ -95,13 +95,16 @@ Partial Public Class frmAutoAdjustOptos
     Private Sub cmdOpto1SetAndCheck_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdOpto1SetAndCheck.Click
         If booCOMPortOrJALROTECConnected = True Then
             Open_Port()
-            comPort.Write("AAO1" & vbLf)
-            Wait(100)
-            comPort.Write("" & CInt(numOpto1.Value) & vbLf)
-            Wait(100)
-            Application.DoEvents()
-            ledOpto1.Value = (Mid(txtPotValue.Text, 1, 1) = "1")
-            comPort.Close()
+            Try
+                comPort.Write("AAO1" & vbLf)
+                Wait(100)
+                comPort.Write("" & CInt(numOpto1.Value) & vbLf)
+                Wait(100)
+                Application.DoEvents()
+                ledOpto1.Value = (Mid(txtPotValue.Text, 1, 1) = "1")
+            Finally
+                comPort.Close()
+            End Try
         End If
     End Sub
 
@@ -112,26 +115,29 @@ Partial Public Class frmAutoAdjustOptos
     Private Sub cmdTestBlackOpto1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdTestBlackOpto1.Click
         If booCOMPortOrJALROTECConnected = True Then
             Interface_Disable()
-            Open_Port()
-            panOpto1.BackColor = Color.Black
-            ledOpto1.Value = False
-            Dim intLoop As Integer
-            For intLoop = 127 To 0 Step -1
-                txtOpto1Black.Text = intLoop
-                txtOpto1Black.Refresh()
-                comPort.Write("AAO1" & vbLf)
-                Wait(50)
-                comPort.Write("" & intLoop & vbLf)
-                Wait(50)
-                Application.DoEvents()
-                Wait(50)
-                If Mid(txtPotValue.Text, 1, 1) = "0" Then
-                    ledOpto1.Value = True
-                    Exit For
-                End If
-            Next
-            comPort.Close()
-            Interface_Enable()
+            Try
+                Open_Port()
+                panOpto1.BackColor = Color.Black
+                ledOpto1.Value = False
+                Dim intLoop As Integer
+                For intLoop = 127 To 0 Step -1
+                    txtOpto1Black.Text = intLoop
+                    txtOpto1Black.Refresh()
+                    comPort.Write("AAO1" & vbLf)
+                    Wait(50)
+                    comPort.Write("" & intLoop & vbLf)
+                    Wait(50)
+                    Application.DoEvents()
+                    Wait(50)
+                    If Mid(txtPotValue.Text, 1, 1) = "0" Then
+                        ledOpto1.Value = True
+                        Exit For
+                    End If
+                Next
+            Finally
+                comPort.Close()
+                Interface_Enable()
+            End Try
         End If
     End Sub
 

@@ -315,26 +315,38 @@ Partial Public Class frmAutoAdjustOptos
 
     Private Sub cmdAdjustOpto1_Click(sender As System.Object, e As System.EventArgs) Handles cmdAdjustOpto1.Click
         Interface_Disable()
-        Auto_Adjust_Opto(1)
-        Interface_Enable()
+        Try
+            Auto_Adjust_Opto(1)
+        Finally
+            Interface_Enable()
+        End Try
     End Sub
 
     Private Sub cmdAdjustOpto2_Click(sender As System.Object, e As System.EventArgs) Handles cmdAdjustOpto2.Click
         Interface_Disable()
-        Auto_Adjust_Opto(2)
-        Interface_Enable()
+        Try
+            Auto_Adjust_Opto(2)
+        Finally
+            Interface_Enable()
+        End Try
     End Sub
 
     Private Sub cmdAdjustOpto3_Click(sender As System.Object, e As System.EventArgs) Handles cmdAdjustOpto3.Click
         Interface_Disable()
-        Auto_Adjust_Opto(3)
-        Interface_Enable()
+        Try
+            Auto_Adjust_Opto(3)
+        Finally
+            Interface_Enable()
+        End Try
     End Sub
 
     Private Sub cmdAdjustOpto4_Click(sender As System.Object, e As System.EventArgs) Handles cmdAdjustOpto4.Click
         Interface_Disable()
-        Auto_Adjust_Opto(4)
-        Interface_Enable()
+        Try
+            Auto_Adjust_Opto(4)
+        Finally
+            Interface_Enable()
+        End Try
     End Sub
 
     Private Sub panOpto1_Click(sender As System.Object, e As System.EventArgs) Handles panOpto1.Click
@@ -352,22 +364,25 @@ Partial Public Class frmAutoAdjustOptos
                 comPort.DataBits = 8
                 If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
                 comPort.Open()
-                comPort.BaseStream.Flush()
-                comPort.DiscardInBuffer()
-                comPort.DiscardOutBuffer()
-                comPort.Write("AAO1" & vbLf)
-                Wait(100)
-                comPort.Write("" & intThreshold & vbLf)
-                Wait(100)
-                Application.DoEvents()
-                ' The LED is lit only when the reply starts with "1". With no port connected the
-                ' patch turns white and the LED keeps its old state.
-                If Mid(txtPotValue.Text, 1, 1) = "1" Then
-                    ledOpto1.Value = True
-                Else
-                    ledOpto1.Value = False
-                End If
-                comPort.Close()
+                Try
+                    comPort.BaseStream.Flush()
+                    comPort.DiscardInBuffer()
+                    comPort.DiscardOutBuffer()
+                    comPort.Write("AAO1" & vbLf)
+                    Wait(100)
+                    comPort.Write("" & intThreshold & vbLf)
+                    Wait(100)
+                    Application.DoEvents()
+                    ' The LED is lit only when the reply starts with "1". With no port connected the
+                    ' patch turns white and the LED keeps its old state.
+                    If Mid(txtPotValue.Text, 1, 1) = "1" Then
+                        ledOpto1.Value = True
+                    Else
+                        ledOpto1.Value = False
+                    End If
+                Finally
+                    comPort.Close()
+                End Try
             End If
         Else
             ' No serial traffic here. Resetting txtPotValue to "0" locally keeps the next check
@@ -390,20 +405,23 @@ Partial Public Class frmAutoAdjustOptos
                 comPort.DataBits = 8
                 If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
                 comPort.Open()
-                comPort.BaseStream.Flush()
-                comPort.DiscardInBuffer()
-                comPort.DiscardOutBuffer()
-                comPort.Write("AAO2" & vbLf)
-                Wait(100)
-                comPort.Write("" & intThreshold & vbLf)
-                Wait(100)
-                Application.DoEvents()
-                If Mid(txtPotValue.Text, 1, 1) = "1" Then
-                    ledOpto2.Value = True
-                Else
-                    ledOpto2.Value = False
-                End If
-                comPort.Close()
+                Try
+                    comPort.BaseStream.Flush()
+                    comPort.DiscardInBuffer()
+                    comPort.DiscardOutBuffer()
+                    comPort.Write("AAO2" & vbLf)
+                    Wait(100)
+                    comPort.Write("" & intThreshold & vbLf)
+                    Wait(100)
+                    Application.DoEvents()
+                    If Mid(txtPotValue.Text, 1, 1) = "1" Then
+                        ledOpto2.Value = True
+                    Else
+                        ledOpto2.Value = False
+                    End If
+                Finally
+                    comPort.Close()
+                End Try
             End If
         Else
             panOpto2.BackColor = Color.Black
@@ -424,20 +442,23 @@ Partial Public Class frmAutoAdjustOptos
                 comPort.DataBits = 8
                 If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
                 comPort.Open()
-                comPort.BaseStream.Flush()
-                comPort.DiscardInBuffer()
-                comPort.DiscardOutBuffer()
-                comPort.Write("AAO3" & vbLf)
-                Wait(100)
-                comPort.Write("" & intThreshold & vbLf)
-                Wait(100)
-                Application.DoEvents()
-                If Mid(txtPotValue.Text, 1, 1) = "1" Then
-                    ledOpto3.Value = True
-                Else
-                    ledOpto3.Value = False
-                End If
-                comPort.Close()
+                Try
+                    comPort.BaseStream.Flush()
+                    comPort.DiscardInBuffer()
+                    comPort.DiscardOutBuffer()
+                    comPort.Write("AAO3" & vbLf)
+                    Wait(100)
+                    comPort.Write("" & intThreshold & vbLf)
+                    Wait(100)
+                    Application.DoEvents()
+                    If Mid(txtPotValue.Text, 1, 1) = "1" Then
+                        ledOpto3.Value = True
+                    Else
+                        ledOpto3.Value = False
+                    End If
+                Finally
+                    comPort.Close()
+                End Try
             End If
         Else
             panOpto3.BackColor = Color.Black
@@ -458,20 +479,23 @@ Partial Public Class frmAutoAdjustOptos
                 comPort.DataBits = 8
                 If Type.GetType("Mono.Runtime") Is Nothing Then comPort.ReceivedBytesThreshold = 1
                 comPort.Open()
-                comPort.BaseStream.Flush()
-                comPort.DiscardInBuffer()
-                comPort.DiscardOutBuffer()
-                comPort.Write("AAO4" & vbLf)
-                Wait(100)
-                comPort.Write("" & intThreshold & vbLf)
-                Wait(100)
-                Application.DoEvents()
-                If Mid(txtPotValue.Text, 1, 1) = "1" Then
-                    ledOpto4.Value = True
-                Else
-                    ledOpto4.Value = False
-                End If
-                comPort.Close()
+                Try
+                    comPort.BaseStream.Flush()
+                    comPort.DiscardInBuffer()
+                    comPort.DiscardOutBuffer()
+                    comPort.Write("AAO4" & vbLf)
+                    Wait(100)
+                    comPort.Write("" & intThreshold & vbLf)
+                    Wait(100)
+                    Application.DoEvents()
+                    If Mid(txtPotValue.Text, 1, 1) = "1" Then
+                        ledOpto4.Value = True
+                    Else
+                        ledOpto4.Value = False
+                    End If
+                Finally
+                    comPort.Close()
+                End Try
             End If
         Else
             panOpto4.BackColor = Color.Black
