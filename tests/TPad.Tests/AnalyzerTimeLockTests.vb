@@ -233,7 +233,7 @@ Public Class AnalyzerTimeLockTests
     End Sub
 
     ''' <summary>Matching rules of the time-lock: T-Pad rows at 09:59:59.900 (twice), .950, 10:00:00.000 and .050;
-    ''' one experiment event; the T-Pad row it lands on, the confidence and the difference in ms.</summary>
+    ''' one experiment event (and one with no key, which is skipped); the T-Pad row it lands on, the confidence and the difference in ms.</summary>
     <Theory>
     <InlineData("09:59:59.950", 2, "Exact", "")>
     <InlineData("09:59:59.920", 0, "Lower", "20")>
@@ -253,11 +253,13 @@ Public Class AnalyzerTimeLockTests
                      Next
                      Dim exp = Forms.frmExpGenDataMDI.fpExpGenData.Sheets(0)
                      exp.Rows.Clear()
-                     exp.RowCount = 2
+                     exp.RowCount = 3
                      exp.ColumnCount = 2
                      exp.Cells(0, 1).Value = "BEGIN"
                      exp.Cells(1, 0).Value = "2021/09/23 " & time
                      exp.Cells(1, 1).Value = "z"
+                     ' Row 2: an event with no key, its cell left empty.
+                     exp.Cells(2, 0).Value = "2021/09/23 " & time
                      Module1.intExpGenFirstKeyDownExpGenCol = 1
                      tl.ToolStripButtonTimeLock.PerformClick()
                      For i As Integer = 0 To 4

@@ -66,9 +66,9 @@ Partial Public Class frmTimeLockMDI
         ' column 20 keeps whatever it held before.
         Dim lngTimelockProxMillSecs As Long
         ' True only for ExpGen rows whose first-key-down cell holds something other than empty,
-        ' BEGIN or END. CStr of an empty cell gives "", so blank rows are skipped and write
-        ' nothing. A TPad row matched by several ExpGen lines keeps the last one written to
-        ' columns 18 to 20, and column 18 holds the ExpGen row number plus 1.
+        ' BEGIN or END. CStr of an empty cell gives Nothing, which Len counts as 0, so blank rows
+        ' are skipped and write nothing. A TPad row matched by several ExpGen lines keeps the
+        ' last one written to columns 18 to 20, and column 18 holds the ExpGen row number plus 1.
         Dim boolTimelock As Boolean
 
         'Initialise variables
@@ -89,7 +89,7 @@ Partial Public Class frmTimeLockMDI
             strExpGenKeyDown = CStr(frmExpGenDataMDI.fpExpGenData.Sheets(0).Cells(lngExpGenDataLoop, intExpGenFirstKeyDownExpGenCol).Value)
 
             'Check the ExpGenData key down cell is not empty and is not a "BEGIN" or "END" string
-            If strExpGenKeyDown.Length > 0 And strExpGenKeyDown <> "BEGIN" And strExpGenKeyDown <> "END" Then
+            If Len(strExpGenKeyDown) > 0 And strExpGenKeyDown <> "BEGIN" And strExpGenKeyDown <> "END" Then
 
                 'If so, this is a force sensor reading line
                 'Set boolean to true, showing we are on a line with force sensor data
