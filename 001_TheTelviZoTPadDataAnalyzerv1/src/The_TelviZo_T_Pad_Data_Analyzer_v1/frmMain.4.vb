@@ -370,7 +370,7 @@ Partial Public Class frmMain
         intPCDate = txtPCVer.Text
 
         booAutomaticUpdateCheck = False
-        wwwUpdateCheck.Navigate("http://" & strJALROTECUpdateServer & "/jalrotec_update_check/update.php?pc=" & intPCDate & "&arm=" & intARMDate & "&serial=" & strJALROTECSerial)
+        wwwUpdateCheck.Navigate("https://" & strJALROTECUpdateServer & "/jalrotec_update_check/update.php?pc=" & intPCDate & "&arm=" & intARMDate & "&serial=" & strJALROTECSerial)
         tmrUpdateCheck.Enabled = True
         comPort.Close()
     End Sub
@@ -460,7 +460,7 @@ Partial Public Class frmMain
             strUpdateMessage = ""
 
             booAutomaticUpdateCheck = True
-            wwwUpdateCheck.Navigate("http://" & strJALROTECUpdateServer & "/jalrotec_update_check/update.php?pc=" & intPCDate & "&arm=" & intARMDate & "&serial=" & strJALROTECSerial)
+            wwwUpdateCheck.Navigate("https://" & strJALROTECUpdateServer & "/jalrotec_update_check/update.php?pc=" & intPCDate & "&arm=" & intARMDate & "&serial=" & strJALROTECSerial)
             tmrUpdateCheck.Enabled = True
 
         Catch ex As Exception
