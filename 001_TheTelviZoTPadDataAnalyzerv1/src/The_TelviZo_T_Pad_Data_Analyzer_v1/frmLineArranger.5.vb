@@ -3,11 +3,10 @@ Partial Public Class frmLineArranger
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' This runs on every close request, and e.Cancel is never set, so no close is refused.
+    ''' This runs on every close request, and e.Cancel is never set, so no close is refused. The
+    ''' close under way finishes by itself; calling Close again here would start a second one.
     ''' </summary>
     Private Sub frmLineArranger_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-
-        Me.Close()
 
     End Sub
 End Class
