@@ -19,13 +19,13 @@ Module Module1
     '
     ' Used to detect if media player is already running
     '
-    Declare Function FindWindow Lib "user32.dll" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As String) As Long
+    Declare Function FindWindow Lib "user32.dll" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
 
     ' Used to send media playing window into focus
     '
-    Declare Function SetFocusAPI Lib "user32.dll" Alias "SetFocus" (ByVal hWnd As Long) As Long
+    Declare Function SetFocusAPI Lib "user32.dll" Alias "SetFocus" (ByVal hWnd As IntPtr) As IntPtr
 
-    Declare Function SetForegroundWindow Lib "user32" (ByVal hWnd As Long) As Long
+    Declare Function SetForegroundWindow Lib "user32" (ByVal hWnd As IntPtr) As Boolean
 
     '----------------------------------------------------------------------------------------------------------
     ' Global Variables - Can be rewritten easily from file
